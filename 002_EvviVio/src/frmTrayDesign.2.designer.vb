@@ -1,0 +1,42 @@
+Partial Class frmTrayDesign
+    Inherits System.Windows.Forms.Form
+    Public WithEvents txtDcmCenter21 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter20 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter19 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter18 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter17 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter16 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter15 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter14 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter13 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter12 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter11 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter10 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter9 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter8 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter7 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter6 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter5 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter3 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter4 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter0 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter1 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter2 As System.Windows.Forms.TextBox
+    Public WithEvents lblCenter As System.Windows.Forms.Label
+    Public WithEvents fraCntr As System.Windows.Forms.Panel
+    Public WithEvents cmdSketch As System.Windows.Forms.Button
+    Public WithEvents txtDcmSide22 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide21 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide20 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide19 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide18 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide17 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide16 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide15 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide14 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide13 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide12 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide11 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide10 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide9 As System.Windows.Forms.TextBox
+End Class

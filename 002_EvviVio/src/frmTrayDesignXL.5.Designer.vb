@@ -1,0 +1,54 @@
+Partial Class frmTrayDesignXL
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuWindowTrayResults As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindowPacking As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpContents As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpOffices As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpAssistance As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpAbout As System.Windows.Forms.MenuItem
+    Public WithEvents mnuEstimateDiameter As System.Windows.Forms.MenuItem
+    Public WithEvents mnuEstimateDowncomers As System.Windows.Forms.MenuItem
+    Public WithEvents cmdClose As System.Windows.Forms.Button
+    Public WithEvents txtMessage As System.Windows.Forms.TextBox
+    Public WithEvents txtTray10 As System.Windows.Forms.TextBox
+    Public WithEvents txtTray11 As System.Windows.Forms.TextBox
+    Public WithEvents mnuWindowMain As System.Windows.Forms.MenuItem
+    Public WithEvents mnuWindow As System.Windows.Forms.MenuItem
+    Public WithEvents lblPanels As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents lblDcm23 As System.Windows.Forms.Label
+    Public WithEvents lblDcm24 As System.Windows.Forms.Label
+    Public WithEvents lblDcmUnits24 As System.Windows.Forms.Label
+    Public WithEvents lblDcmUnits23 As System.Windows.Forms.Label
+    Public WithEvents txtDcmCenter24 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmCenter23 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter45 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter44 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter24 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter23 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter43 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter42 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter41 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter40 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter39 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter38 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter37 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter36 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter35 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter34 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmOffcenter33 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide24 As System.Windows.Forms.TextBox
+    Public WithEvents txtDcmSide23 As System.Windows.Forms.TextBox
+    Public WithEvents lblCPanel As System.Windows.Forms.Label
+    Public WithEvents lbl4Pass As System.Windows.Forms.Label
+    Public WithEvents lbl3Pass As System.Windows.Forms.Label
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuLicense As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuSchool As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuKGWebSite As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuWindowMeshpad As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,60 @@
+Partial Public Class frmPack
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents txtSystemLimit1 As System.Windows.Forms.TextBox
+	Public WithEvents txtCapacity1 As System.Windows.Forms.TextBox
+	Public WithEvents txtDiameter1 As System.Windows.Forms.TextBox
+	Public WithEvents txtTrayNumber1 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription1 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName1 As System.Windows.Forms.TextBox
+	Public WithEvents btnEfficiency1 As System.Windows.Forms.Button
+	Public WithEvents btnWarning1 As System.Windows.Forms.Button
+	Public WithEvents txtPressureDrop1 As System.Windows.Forms.Label
+	Public WithEvents txtLiquidLoad1 As System.Windows.Forms.Label
+	Public WithEvents txtCFactor1 As System.Windows.Forms.Label
+	Public WithEvents txtFFactor1 As System.Windows.Forms.Label
+	Public WithEvents lblSize1 As System.Windows.Forms.Label
+	Public WithEvents lblCategory1 As System.Windows.Forms.Label
+	Public WithEvents lblColumnID1 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad1 As System.Windows.Forms.Panel
+	Public WithEvents cmdComment As System.Windows.Forms.Button
+	Public WithEvents _lblLineName_8 As System.Windows.Forms.Label
+	Public WithEvents lblUnits6 As System.Windows.Forms.Label
+	Public WithEvents lblUnits5 As System.Windows.Forms.Label
+	Public WithEvents lblUnits4 As System.Windows.Forms.Label
+	Public WithEvents lblUnits3 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_13 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_12 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_11 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_10 As System.Windows.Forms.Label
+	Public WithEvents lblUnits2 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_9 As System.Windows.Forms.Label
+	Public WithEvents lblUnits0 As System.Windows.Forms.Label
+	Public WithEvents lblUnits1 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_7 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_6 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_5 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_0 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_1 As System.Windows.Forms.Label
+	Public WithEvents _lblLineName_2 As System.Windows.Forms.Label
+	Public WithEvents _mnuFile_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_4 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_7 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_11 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_16 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+	Public WithEvents mnuOptionsMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuWindow_4 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+	Public WithEvents btnC4Picture14 As System.Windows.Forms.Button
+	Public WithEvents txtPackHeight0 As System.Windows.Forms.TextBox
+	Public WithEvents txtPackHeight1 As System.Windows.Forms.TextBox
+	Public WithEvents txtPackHeight2 As System.Windows.Forms.TextBox
+	Public WithEvents txtPackHeight3 As System.Windows.Forms.TextBox
+#End Region 
+End Class

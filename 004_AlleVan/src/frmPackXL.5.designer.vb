@@ -1,0 +1,52 @@
+Partial Class frmPackXL
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents btnDes As System.Windows.Forms.Button
+    Public WithEvents btnMin As System.Windows.Forms.Button
+    Public WithEvents mnuWindowMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mskTrayNum_4 As System.Windows.Forms.TextBox
+    Public WithEvents btnC0Picture0 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture19 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture15 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture18 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture2 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture17 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture16 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture14 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture13 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture12 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture11 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture10 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture1 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture9 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture8 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture7 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture6 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture5 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture4 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture21 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture20 As System.Windows.Forms.Button
+    Public WithEvents btnC0Picture3 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture21 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture20 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture3 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture19 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture15 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture18 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture2 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture17 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture16 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture7 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture6 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture13 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture10 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture8 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture11 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture12 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture9 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture5 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture1 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture0 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture14 As System.Windows.Forms.Button
+    Public WithEvents btnC1Picture4 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmPackXL
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnC2Picture21 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture20 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture3 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture19 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture15 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture18 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture2 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture0 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture4 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture17 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture1 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture16 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture14 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture7 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture6 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture13 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture10 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture8 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture11 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture12 As System.Windows.Forms.Button
+    Friend WithEvents btnC2Picture5 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture21 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture20 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture3 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture19 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture15 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture18 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture2 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture17 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture1 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture16 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture14 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture7 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture6 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture13 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture10 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture8 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture11 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture12 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture9 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture5 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture4 As System.Windows.Forms.Button
+    Friend WithEvents btnC3Picture0 As System.Windows.Forms.Button
+    Friend WithEvents btnC4Picture21 As System.Windows.Forms.Button
+    Friend WithEvents btnC4Picture20 As System.Windows.Forms.Button
+    Friend WithEvents btnC4Picture3 As System.Windows.Forms.Button
+    Friend WithEvents btnC4Picture19 As System.Windows.Forms.Button
+    Friend WithEvents btnC4Picture15 As System.Windows.Forms.Button
+End Class

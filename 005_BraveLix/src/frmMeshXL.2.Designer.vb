@@ -1,0 +1,51 @@
+Partial Class frmMeshXL
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents lblUnits2 As System.Windows.Forms.Label
+    Public WithEvents lblUnits0 As System.Windows.Forms.Label
+    Public WithEvents _lblLineName_0 As System.Windows.Forms.Label
+    Public WithEvents _lblLineName_1 As System.Windows.Forms.Label
+    Public WithEvents _mnuFile_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_4 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_7 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_11 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_16 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuWindow_4 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+    Public WithEvents txtMeshThk0 As System.Windows.Forms.TextBox
+    Public WithEvents txtMeshThk1 As System.Windows.Forms.TextBox
+    Public WithEvents txtMeshThk2 As System.Windows.Forms.TextBox
+    Public WithEvents txtMeshThk3 As System.Windows.Forms.TextBox
+    Public WithEvents txtMeshThk4 As System.Windows.Forms.TextBox
+    Public WithEvents lblUnits7 As System.Windows.Forms.Label
+    Public WithEvents cmdClose As System.Windows.Forms.Button
+    Public WithEvents lblWarning5 As System.Windows.Forms.Label
+    Public WithEvents lblWarning6 As System.Windows.Forms.Label
+    Public WithEvents lblDate As System.Windows.Forms.Label
+    Public WithEvents lblMinMax As System.Windows.Forms.Label
+    Public WithEvents txtHeader3 As System.Windows.Forms.TextBox
+    Public WithEvents txtHeader4 As System.Windows.Forms.TextBox
+    Public WithEvents txtArea0 As System.Windows.Forms.TextBox
+    Public WithEvents txtArea1 As System.Windows.Forms.TextBox
+    Public WithEvents txtArea2 As System.Windows.Forms.TextBox
+    Public WithEvents txtArea3 As System.Windows.Forms.TextBox
+    Public WithEvents txtArea4 As System.Windows.Forms.TextBox
+    Public WithEvents mnuNewCase As System.Windows.Forms.MenuItem
+    Public WithEvents mnuOpenCase As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSave As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSaveCaseAs As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSelectPrinter As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrintPreview As System.Windows.Forms.MenuItem
+    Public WithEvents mnuPrint As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile1 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile2 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile3 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuSavedFile4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuExit As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,86 @@
+Namespace OBDEFEN54
+Partial Class frmQuotesXL
+    Inherits System.Windows.Forms.Form
+
+
+    Public WithEvents lblCreated1 As System.Windows.Forms.Label
+    Public WithEvents lblCreated2 As System.Windows.Forms.Label
+    Public WithEvents lblCreated3 As System.Windows.Forms.Label
+    Public WithEvents lblCreated4 As System.Windows.Forms.Label
+    Public WithEvents lblCreated5 As System.Windows.Forms.Label
+    Public WithEvents lblCreated6 As System.Windows.Forms.Label
+    Public WithEvents lblCreated7 As System.Windows.Forms.Label
+    Public WithEvents lblCreated8 As System.Windows.Forms.Label
+    Public WithEvents lblCreated9 As System.Windows.Forms.Label
+    Public WithEvents lblCreated10 As System.Windows.Forms.Label
+    Public WithEvents lblCreated11 As System.Windows.Forms.Label
+    Public WithEvents lblCreated12 As System.Windows.Forms.Label
+    Public WithEvents lblCreated13 As System.Windows.Forms.Label
+    Public WithEvents lblCreated14 As System.Windows.Forms.Label
+    Public WithEvents lblCreated15 As System.Windows.Forms.Label
+    Public WithEvents lblCreated16 As System.Windows.Forms.Label
+    Public WithEvents lblCreated17 As System.Windows.Forms.Label
+    Public WithEvents lblCreated18 As System.Windows.Forms.Label
+    Public WithEvents lblCreated19 As System.Windows.Forms.Label
+    Public WithEvents lblCreated20 As System.Windows.Forms.Label
+    Public WithEvents lblCreated21 As System.Windows.Forms.Label
+    Public WithEvents lblCreated22 As System.Windows.Forms.Label
+    Public WithEvents lblCreated23 As System.Windows.Forms.Label
+    Public WithEvents lblCreated24 As System.Windows.Forms.Label
+    Public WithEvents lblCreated25 As System.Windows.Forms.Label
+    Public WithEvents lblCreated26 As System.Windows.Forms.Label
+    Public WithEvents lblModified0 As System.Windows.Forms.Label
+    Public WithEvents lblModified1 As System.Windows.Forms.Label
+    Public WithEvents lblModified2 As System.Windows.Forms.Label
+    Public WithEvents lblModified3 As System.Windows.Forms.Label
+    Public WithEvents lblModified4 As System.Windows.Forms.Label
+    Public WithEvents lblModified5 As System.Windows.Forms.Label
+    Public WithEvents lblModified6 As System.Windows.Forms.Label
+    Public WithEvents lblModified7 As System.Windows.Forms.Label
+    Public WithEvents lblModified8 As System.Windows.Forms.Label
+    Public WithEvents lblModified9 As System.Windows.Forms.Label
+    Public WithEvents lblModified10 As System.Windows.Forms.Label
+    Public WithEvents lblModified11 As System.Windows.Forms.Label
+    Public WithEvents lblModified12 As System.Windows.Forms.Label
+    Public WithEvents lblModified13 As System.Windows.Forms.Label
+    Public WithEvents lblModified14 As System.Windows.Forms.Label
+    Public WithEvents lblModified15 As System.Windows.Forms.Label
+    Public WithEvents lblModified16 As System.Windows.Forms.Label
+    Public WithEvents lblModified17 As System.Windows.Forms.Label
+    Public WithEvents lblModified18 As System.Windows.Forms.Label
+    Public WithEvents lblModified19 As System.Windows.Forms.Label
+    Public WithEvents lblModified20 As System.Windows.Forms.Label
+    Public WithEvents lblModified21 As System.Windows.Forms.Label
+    Public WithEvents lblModified22 As System.Windows.Forms.Label
+    Public WithEvents lblModified23 As System.Windows.Forms.Label
+    Public WithEvents lblModified24 As System.Windows.Forms.Label
+    Public WithEvents lblModified25 As System.Windows.Forms.Label
+    Public WithEvents lblModified26 As System.Windows.Forms.Label
+    Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Public WithEvents _mnuFile_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuFile_4 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+    Public WithEvents mnuOptionMain As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+    Public WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
+    Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuOption As ContextMenu
+    Friend WithEvents MenuItem2 As MenuItem
+    Friend WithEvents mnuPROII As MenuItem
+    Friend WithEvents mnuAspen As MenuItem
+    Friend WithEvents MenuItem3 As MenuItem
+    Friend WithEvents MenuItem4 As MenuItem
+    Friend WithEvents MenuItem5 As MenuItem
+    Friend WithEvents MenuItem6 As MenuItem
+    Friend WithEvents MenuItem7 As MenuItem
+    Friend WithEvents MenuItem8 As MenuItem
+    Friend WithEvents MenuItem9 As MenuItem
+    Friend WithEvents MenuItem10 As MenuItem
+    Friend WithEvents MenuItem11 As MenuItem
+    Friend WithEvents MenuItem12 As MenuItem
+    Friend WithEvents MenuItem13 As MenuItem
+    Friend WithEvents MenuItem14 As MenuItem
+    Friend WithEvents MenuItem15 As MenuItem
+    Friend WithEvents MenuItem16 As MenuItem
+End Class
+End Namespace

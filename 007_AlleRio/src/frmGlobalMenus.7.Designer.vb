@@ -1,0 +1,56 @@
+Partial Class frmGlobalMenus
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmnuVA1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA2 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA3 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA4 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA5 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA6 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA7 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA8 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA9 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA10 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA11 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA12 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA13 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA14 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA15 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA16 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA17 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA18 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA19 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA20 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA21 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA22 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA23 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA24 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA25 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA26 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA27 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA28 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA29 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVA30 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN14 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN15 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN16 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN17 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN18 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN19 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuN20 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuPSize As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents cmnuPSize0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize11 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize12 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize13 As System.Windows.Forms.ToolStripMenuItem
+End Class

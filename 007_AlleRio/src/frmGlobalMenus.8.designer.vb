@@ -1,0 +1,34 @@
+Partial Class frmGlobalMenus
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents cmnuPSize14 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize15 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize16 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize17 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize18 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuPSize19 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuFPHC15 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuIntaloxUltraT As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuWireGauzeBX As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuWireGauzeAX As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFPHC10 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFPHC9 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuIntaloxUltraO As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuProfluxMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuProflux0 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuProflux1 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuDPVMain As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVane250 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuVane350 As System.Windows.Forms.MenuItem
+    Public WithEvents CmnuDPVanes As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents cmnuDPV0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuDPV1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents cmnuIntaloxUltraX As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuProflux2 As System.Windows.Forms.MenuItem
+    Friend WithEvents cmnuFPHC13 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuWireGauzeBXHC As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFPHC18 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFPHC19 As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuIntaloxUltraN As System.Windows.Forms.MenuItem
+    Public WithEvents cmnuFP23 As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,65 @@
+Partial Class frmLoadsMILATRA50
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+	Public WithEvents lblLineName6 As System.Windows.Forms.Label
+	Public WithEvents lblLineName5 As System.Windows.Forms.Label
+	Public WithEvents lblLineName4 As System.Windows.Forms.Label
+	Public WithEvents lblLineName3 As System.Windows.Forms.Label
+	Public WithEvents lblUnits3 As System.Windows.Forms.Label
+	Public WithEvents lblUnits4 As System.Windows.Forms.Label
+	Public WithEvents lblUnits5 As System.Windows.Forms.Label
+	Public WithEvents lblUnits6 As System.Windows.Forms.Label
+	Public WithEvents fraVapor As System.Windows.Forms.GroupBox
+	Public WithEvents txtHeader2 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader1 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader0 As System.Windows.Forms.TextBox
+	Public WithEvents lblHeader5 As System.Windows.Forms.Label
+	Public WithEvents lblHeader4 As System.Windows.Forms.Label
+	Public WithEvents lblHeader3 As System.Windows.Forms.Label
+	Public WithEvents fraHeader As System.Windows.Forms.GroupBox
+	Public WithEvents cmdComment As System.Windows.Forms.Button
+	Public WithEvents txtLoadInfo0 As System.Windows.Forms.TextBox
+	Public WithEvents txtLoadInfo4 As System.Windows.Forms.TextBox
+	Public WithEvents lblLineName13 As System.Windows.Forms.Label
+	Public WithEvents lblLineName12 As System.Windows.Forms.Label
+	Public WithEvents lblLineName2 As System.Windows.Forms.Label
+	Public WithEvents lblLineName1 As System.Windows.Forms.Label
+	Public WithEvents ColumnID4 As System.Windows.Forms.Label
+	Public WithEvents ColumnID3 As System.Windows.Forms.Label
+	Public WithEvents ColumnID2 As System.Windows.Forms.Label
+	Public WithEvents ColumnID1 As System.Windows.Forms.Label
+	Public WithEvents ColumnID0 As System.Windows.Forms.Label
+	Public WithEvents lblLineName0 As System.Windows.Forms.Label
+	Public WithEvents _mnuFile_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_4 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_7 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_11 As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuFile_16 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuFileMain As System.Windows.Forms.MenuItem
+	Public WithEvents mnuEditMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
+	Public WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
+	Public WithEvents _helpMenuItem2 As System.Windows.Forms.MenuItem
+	Public WithEvents _helpMenuItem5 As System.Windows.Forms.MenuItem
+	Public WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
+	Public WithEvents lblHeader0 As System.Windows.Forms.Label
+	Public WithEvents lblHeader1 As System.Windows.Forms.Label
+	Public WithEvents lblHeader2 As System.Windows.Forms.Label
+	Friend WithEvents lblDate As System.Windows.Forms.Label
+	Public WithEvents Label1 As System.Windows.Forms.Label
+	Public WithEvents Label2 As System.Windows.Forms.Label
+	Public WithEvents Label3 As System.Windows.Forms.Label
+	Public WithEvents Label4 As System.Windows.Forms.Label
+	Public WithEvents Label5 As System.Windows.Forms.Label
+	Public WithEvents Label6 As System.Windows.Forms.Label
+	Public WithEvents Label7 As System.Windows.Forms.Label
+	Public WithEvents Label8 As System.Windows.Forms.Label
+	Public WithEvents txtLiqMax4 As System.Windows.Forms.TextBox
+	Public WithEvents txtLiqMax3 As System.Windows.Forms.TextBox
+	Public WithEvents txtLiqMax2 As System.Windows.Forms.TextBox
+	Public WithEvents txtLiqMax1 As System.Windows.Forms.TextBox
+	Public WithEvents txtLiqMax0 As System.Windows.Forms.TextBox
+	Public WithEvents txtLiqMin4 As System.Windows.Forms.TextBox
+#End Region 
+End Class
