@@ -44,9 +44,9 @@ Public Class FldBELLAVIA
             ' The vapour-to-liquid load ratio picks the correlation; above 0.0102 the liquid load
             ' drops out.
             If (FSLA1 / GSLA1) > 0.0102 Then
-                uPnlOut.pctFldKRendabex960 = (FSLA1 * 100.0) / (0.46 * .SpacingFactor(uPnl.SpacingAboveIn, .VapDensLbFt3))
+                uPnlOut.pctFldKKoch960 = (FSLA1 * 100.0) / (0.46 * .SpacingFactor(uPnl.SpacingAboveIn, .VapDensLbFt3))
             Else
-                uPnlOut.pctFldKRendabex960 = (197.62845849802372 * (FSLA1 + (0.001012 * GSLA1))) / .SpacingFactor(uPnl.SpacingAboveIn, .VapDensLbFt3)
+                uPnlOut.pctFldKKoch960 = (197.62845849802372 * (FSLA1 + (0.001012 * GSLA1))) / .SpacingFactor(uPnl.SpacingAboveIn, .VapDensLbFt3)
             End If
             ' Expansion factor is held between 0.75 and 1.0.
             FSLFN1 = (.VapDensFact ^ 0.04) / 0.85
@@ -65,7 +65,7 @@ Public Class FldBELLAVIA
                 uPnlOut.pctFldBELLAVIA = (187.7581674802854 * ((FSLFNF) + 0.001012 * GSLA1)) / .SpacingFactor(uPnl.SpacingAboveIn, .VapDensLbFt3)
             End If
             uPnlOut.pctFldBELLAVIA = uPnlOut.pctFldBELLAVIA / .SystemFactor
-            uPnlOut.pctFldKRendabex960 = uPnlOut.pctFldKRendabex960 / .SystemFactor
+            uPnlOut.pctFldKKoch960 = uPnlOut.pctFldKKoch960 / .SystemFactor
         End With
 
     End Sub

@@ -131,10 +131,10 @@ Partial Class frmTrayDesign
         Me.mnuWindow.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuWindowMain, Me._mnuWindow_2, Me.mnuWindowLoadings, Me._mnuWindow_4, Me.mnuWindowTrayResults, Me._mnuWindow_6, Me.mnuWindowPacking, Me.MenuItem3, Me.mnuWindowMeshpad})
         Me.mnuWindow.Text = "&Window"
         Me.mnuHelpMain.Index = 4
-        Me.mnuHelpMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpContents, Me._mnuHelp_2, Me.mnuQuanoLin, Me.mnuHelpOffices, Me.mnuHelpAssistance, Me.mnuSchool, Me._mnuHelp_5, Me.mnuHelpAbout, Me.MenuItem1, Me.mnuLicense})
+        Me.mnuHelpMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpContents, Me._mnuHelp_2, Me.mnuKGWebSite, Me.mnuHelpOffices, Me.mnuHelpAssistance, Me.mnuSchool, Me._mnuHelp_5, Me.mnuHelpAbout, Me.MenuItem1, Me.mnuLicense})
         Me.mnuHelpMain.Text = "&Help"
-        Me.mnuQuanoLin.Index = 2
-        Me.mnuQuanoLin.Text = "www.traydesign.example"
+        Me.mnuKGWebSite.Index = 2
+        Me.mnuKGWebSite.Text = "www.traydesign.example"
         Me.mnuSchool.Index = 5
         Me.mnuSchool.Text = "&Mass Transfer School"
         Me.MenuItem1.Index = 8

@@ -304,7 +304,7 @@ Partial Class frmTrayDesign
         Me.mnuUnitsMain = New System.Windows.Forms.MenuItem()
         Me.mnuWindow = New System.Windows.Forms.MenuItem()
         Me.mnuHelpMain = New System.Windows.Forms.MenuItem()
-        Me.mnuQuanoLin = New System.Windows.Forms.MenuItem()
+        Me.mnuKGWebSite = New System.Windows.Forms.MenuItem()
         Me.mnuSchool = New System.Windows.Forms.MenuItem()
         Me.MenuItem1 = New System.Windows.Forms.MenuItem()
         Me.mnuLicense = New System.Windows.Forms.MenuItem()

@@ -126,7 +126,7 @@ Partial Class frmTrayHPTResults
         Me.btnMin = New System.Windows.Forms.Button()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.mnuQuanoLin = New System.Windows.Forms.MenuItem()
+        Me.mnuKGWebSite = New System.Windows.Forms.MenuItem()
         Me.fraWarn.SuspendLayout()
         Me.fraHPT.SuspendLayout()
         Me.fraHiCapResults.SuspendLayout()
@@ -1475,7 +1475,7 @@ Partial Class frmTrayHPTResults
         'mnuHelpMain
         '
         Me.mnuHelpMain.Index = 3
-        Me.mnuHelpMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpContents, Me._mnuHelp_2, Me.mnuQuanoLin, Me.mnuHelpOffices, Me.mnuHelpAssistance, Me.mnuSchool, Me._mnuHelp_5, Me.mnuHelpAbout, Me.MenuItem1, Me.mnuLicense})
+        Me.mnuHelpMain.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuHelpContents, Me._mnuHelp_2, Me.mnuKGWebSite, Me.mnuHelpOffices, Me.mnuHelpAssistance, Me.mnuSchool, Me._mnuHelp_5, Me.mnuHelpAbout, Me.MenuItem1, Me.mnuLicense})
         Me.mnuHelpMain.Text = "&Help"
         '
         'mnuSchool
@@ -1631,10 +1631,10 @@ Partial Class frmTrayHPTResults
         Me.Label2.TabIndex = 1863
         Me.Label2.Text = "Note:"
         '
-        'mnuQuanoLin
+        'mnuKGWebSite
         '
-        Me.mnuQuanoLin.Index = 2
-        Me.mnuQuanoLin.Text = "www.rendabex-sellavik.com"
+        Me.mnuKGWebSite.Index = 2
+        Me.mnuKGWebSite.Text = "www.rendabex-sellavik.com"
         '
         'frmTrayHPTResults
         '

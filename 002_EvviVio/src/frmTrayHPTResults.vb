@@ -16,7 +16,6 @@ Partial Public Class frmTrayHPTResults
     ''' Handles clause follows the swap.
     ''' </summary>
     Public MainMenu1 As System.Windows.Forms.MainMenu
-    Friend WithEvents mnuQuanoLin As System.Windows.Forms.MenuItem
 #End Region
 
 #Region "Upgrade Support "

@@ -125,6 +125,7 @@ GetOut:
         DelMin = 0.0001 ' Convergence criterion in Meters
         Dim Junk1 As Double = 0.001 '5/9/07
         Dim Junk2 As Double = 50
+        Dim X1, F1 As Double ' Iterate's previous point, kept between its calls
         Dim PctFloodValue As Double
 
         With mLoadings
@@ -145,7 +146,7 @@ GetOut:
                     GoTo NextIteration
                 End If
                 FracErrorMax = (FloodValue - PctFloodValue)
-                JunkFunc = F.Iterate(mAC, FracErrorMax, mBC, DelMin, Junk1, Junk2, mIterationCount, 0, 0)
+                JunkFunc = F.Iterate(mAC, FracErrorMax, mBC, DelMin, Junk1, Junk2, mIterationCount, X1, F1)
 
                 If JunkFunc > 0 Then Exit For
 NextIteration:

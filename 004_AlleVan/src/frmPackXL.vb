@@ -35,30 +35,30 @@ Partial Public Class frmPackXL
 #End Region
 
     ''' <summary>
-    ''' These events are Private, so only code inside frmPackXL can attach handlers to them or raise
-    ''' them. Because events are per instance, a handler attached on one frmPackXL receives nothing
+    ''' These events are Public, as on frmPack, so the host's Handles clauses can bind to them.
+    ''' Because events are per instance, a handler attached on one frmPackXL receives nothing
     ''' from another instance, including the shared one above. RaiseEvent with no handler attached
     ''' does nothing and does not throw.
     ''' </summary>
-    Private Event ActivateReport As ActivateReportEventHandler
-    Private Event OptChange As OptChangeEventHandler
-    Private Event UpdateUnits As UpdateUnitsEventHandler
-    Private Event ActivateHelp As ActivateHelpEventHandler
-    Private Event DisplayComment As DisplayCommentEventHandler
-    Private Event DisplayEfficiency As DisplayEfficiencyEventHandler
-    Private Event DisplayWarning As DisplayWarningEventHandler
-    Private Event DisplayPicture As DisplayPictureEventHandler
-    Private Event SetCursor As SetCursorEventHandler
-    Private Event LoadFieldAction As LoadFieldActionEventHandler
-    Private Event SetPackSizeList As SetPackSizeListEventHandler
-    Private Event DisplayPackType As DisplayPackTypeEventHandler
-    Private Event MenuClick As MenuClickEventHandler
-    Private Event CloseApplication As CloseApplicationEventHandler
-    Private Event PrintReport As PrintReportEventHandler
-    Private Event ActivateTrays As ActivateTraysEventHandler
-    Private Event ActivateMeshpad As ActivateMeshpadEventHandler
-    Private Event ActivateLoadings As ActivateLoadingsEventHandler
-    Private Event ErasePacking As ErasePackingEventHandler
-    Private Event UpdateProperty As UpdatePropertyEventHandler
+    Public Event ActivateReport As ActivateReportEventHandler
+    Public Event OptChange As OptChangeEventHandler
+    Public Event UpdateUnits As UpdateUnitsEventHandler
+    Public Event ActivateHelp As ActivateHelpEventHandler
+    Public Event DisplayComment As DisplayCommentEventHandler
+    Public Event DisplayEfficiency As DisplayEfficiencyEventHandler
+    Public Event DisplayWarning As DisplayWarningEventHandler
+    Public Event DisplayPicture As DisplayPictureEventHandler
+    Public Event SetCursor As SetCursorEventHandler
+    Public Event LoadFieldAction As LoadFieldActionEventHandler
+    Public Event SetPackSizeList As SetPackSizeListEventHandler
+    Public Event DisplayPackType As DisplayPackTypeEventHandler
+    Public Event MenuClick As MenuClickEventHandler
+    Public Event CloseApplication As CloseApplicationEventHandler
+    Public Event PrintReport As PrintReportEventHandler
+    Public Event ActivateTrays As ActivateTraysEventHandler
+    Public Event ActivateMeshpad As ActivateMeshpadEventHandler
+    Public Event ActivateLoadings As ActivateLoadingsEventHandler
+    Public Event ErasePacking As ErasePackingEventHandler
+    Public Event UpdateProperty As UpdatePropertyEventHandler
 
 End Class

@@ -14,7 +14,7 @@ Public Class MeshSupport
     Private F As New TrayFunc
 	Private MySup As UtType
 	Private WithEvents mUConv As New UConv
-	Public mMeshCalc As New clsMPad
+	Public mMeshCalc As New MeshPad
 
 	Private mEfficMain As New clsEffCalc
 	
@@ -47,7 +47,7 @@ Public Class MeshSupport
                 'Update densities and surface tension if they are not currently specified in mLoadings
                 If Not .isVapDensF(i) Then
                     dVal = .VapDensKgM3(i, "PACK")
-                    .VapDensKgM3(i) = dVal
+                    .VapDensKgM3(i, "") = dVal
                 End If
                 If Not .isVapViscF(i) Then
                     ' The modal message box halts the loop until dismissed, once for each column
@@ -57,7 +57,7 @@ Public Class MeshSupport
                 End If
                 If Not .isLiqDensF(i) Then
                     dVal = .LiqDensKgM3(i, "PACK")
-                    .LiqDensKgM3(i) = dVal
+                    .LiqDensKgM3(i, "") = dVal
                 End If
                 If Not .isLiqViscF(i) Then
                     ' Liquid viscosity and surface tension come from the TRAY basis, while both
@@ -99,7 +99,7 @@ Public Class MeshSupport
 						'sets particle size parameters after calculating PACK 401
 						mEfficMain.SetMinMaxRateParameters(isMin, isMax)
                         .MistLoadDesign(0) = mLoadings.EntrainedLiquidLoad(i, 1, 1) 'do not apply seader factor to calculate mist load for efficiency calcs
-                        .MistLoadMin(0) = mLoadings.EntrainedLiquidLoad(i, mLoadings.rtVapRate(i, True), mLoadings.rtLiqRate(i, True))
+                        .MistLoadMin(0) = mLoadings.EntrainedLiquidLoad(i, mLoadings.rtVapRate(i, True, False), mLoadings.rtLiqRate(i, True, False))
                         .MistLoadMax(0) = mLoadings.EntrainedLiquidLoad(i, mLoadings.rtVapRate(i, False, True), mLoadings.rtLiqRate(i, False, True))
 						.intDeviceID(0) = mMeshCalc.intDeviceIDx(j)
 						.CorrFactor(0) = mMeshCalc.DefaultCorrectionFactor(j)

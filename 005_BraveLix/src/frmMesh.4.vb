@@ -34,16 +34,16 @@ Partial Public Class frmMesh
         ' An empty Tag converts to 0.
         RaiseEvent DisplayWarning(CShort(CType(eventSender, System.Windows.Forms.Button).Tag))
     End Sub
-    Private Sub cmdWClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdWClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWClose.Click
         ' Only hides the warning frame, so its contents remain for the next display.
         fraWarn.Visible = False
     End Sub
-    Private Sub frmMesh_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub frmMesh_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Top = 0 : Left = 28
         Cursor = System.Windows.Forms.Cursors.Default
 
     End Sub
-    Private Sub frmMesh_Closing(ByVal eventSender As System.Object, ByVal eventArgs As CancelEventArgs)
+    Private Sub frmMesh_Closing(ByVal eventSender As System.Object, ByVal eventArgs As CancelEventArgs) Handles MyBase.Closing
         ' The host receives the close notice with True before the mesh data is erased. The other
         ' CloseApplication callers pass False, so the flag marks a window shutdown rather than a
         ' menu switch.
@@ -111,7 +111,7 @@ Partial Public Class frmMesh
 
 
     End Sub
-    Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click
         ' Behaves the same as the Print menu item.
         RaiseEvent ActivateReport(15, False, reportdoc)
 

@@ -60,7 +60,7 @@ Partial Public Class frmMeshXL
 	End Sub
 	
 	
-	Private Sub cmdWClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdWClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdWClose.Click
 		
 		fraWarn.Visible = False
 		
@@ -68,7 +68,7 @@ Partial Public Class frmMeshXL
 	
 	
 	'Initialize the main form
-	Private Sub frmMesh_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub frmMesh_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		' The form opens at the top edge of the screen, 28 pixels from the left.
 		Me.Top = 0
 		Me.Left = 28
@@ -77,7 +77,7 @@ Partial Public Class frmMeshXL
 	
 	
 	'Close all sub-forms
-	Private Sub frmMesh_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+	Private Sub frmMesh_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
 		' Events are raised synchronously, so every CloseApplication handler finishes before
 		' EraseMesh clears the entries. Keep this order so those handlers still see the data.
 		RaiseEvent CloseApplication(True)
@@ -146,7 +146,7 @@ Partial Public Class frmMeshXL
 		RaiseEvent ActivateReport((15), False, rptDocumentClass.reportdoc)
 	End Sub
 	
-	Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPrint.Click
 		RaiseEvent ActivateReport((15), False, rptDocumentClass.reportdoc)
 	End Sub
 	

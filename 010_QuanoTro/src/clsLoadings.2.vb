@@ -16,32 +16,17 @@ Partial Public Class clsLoadings
     ''' </summary>
     Private c87744e6b82f213e41d7b5957385a4054() As cedcef882293eb22a8244e9f89c37f2cc
 
-    ''' <summary>
-    ''' Rate and density setters compare the zone index against this value to decide whether
-    ''' intTotalZones must be raised.
-    ''' </summary>
-    Private cf480636606e1a98fc5db5b58147f2923 As Short
-
 #Region "Vapor Stream"
-    ''' <summary>
-    ''' The flag can only be written through this class, not read back.
-    ''' </summary>
-    Public WriteOnly Property isPreFlash(ByVal intLIndex As Short) As Boolean
-        Set(ByVal Value As Boolean)
-            c87744e6b82f213e41d7b5957385a4054(intLIndex).c6c836cbf21b91db970e08dbd403f12cd = Value
-        End Set
-    End Property
-
     Public Property VapMassRateKgHr(ByVal intLIndex As Short, ByVal strEqType As String) As Double
         Get
             With c87744e6b82f213e41d7b5957385a4054(intLIndex)
                 ' The stored rate is used only while its flag is set. Otherwise the value comes
-                ' from cfa876fcce0dcbca3b619ee4cb5572c55 with code 20, the same code passed to
-                ' cf9f21311ee2381a62ac877d01304b517 when the flag is set.
+                ' from GetCalculatedValue with code 20, the same code passed to
+                ' ClearCalculatedValue when the flag is set.
                 If .c887cb43e6b15ebcd550df2af17e34897 Then
                     VapMassRateKgHr = .c606b97d4e9b9eb61b363849a47ee77ce
                 Else
-                    VapMassRateKgHr = cfa876fcce0dcbca3b619ee4cb5572c55(intLIndex, strEqType, 20)
+                    VapMassRateKgHr = GetCalculatedValue(intLIndex, strEqType, 20)
                 End If
             End With
         End Get
@@ -53,7 +38,7 @@ Partial Public Class clsLoadings
                 If Value > 0 Then
                     'zone is on and user entered mass rate
                     .c887cb43e6b15ebcd550df2af17e34897 = True
-                    cf9f21311ee2381a62ac877d01304b517(intLIndex, 20)
+                    ClearCalculatedValue(intLIndex, 20)
                 Else
                     'user cleared field
                     .c887cb43e6b15ebcd550df2af17e34897 = False
@@ -61,8 +46,8 @@ Partial Public Class clsLoadings
             End With
 
             ' The zone count only grows here. It is raised to this index when the index is above
-            ' cf480636606e1a98fc5db5b58147f2923, and is never lowered.
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            ' intTotalZones, and is never lowered.
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -126,7 +111,7 @@ Partial Public Class clsLoadings
             ' Setting the flag to true repeats the code-20 call made by the kg/h setter. Clearing
             ' it leaves the stored value in place for later use.
             If Value = True Then
-                cf9f21311ee2381a62ac877d01304b517(intLIndex, 20)
+                ClearCalculatedValue(intLIndex, 20)
             End If
         End Set
     End Property
@@ -140,11 +125,11 @@ Partial Public Class clsLoadings
                 If .cc84b3138b4067b3da37484e34383ecbd Then
                     VapDryMassRateKgHr = .c09d49c4566bb15f05b4c9dfeefcb8a18
                 Else
-                    VapDryMassRateKgHr = cfa876fcce0dcbca3b619ee4cb5572c55(intLIndex, strEqType, 29)
+                    VapDryMassRateKgHr = GetCalculatedValue(intLIndex, strEqType, 29)
                 End If
             End With
             ' Reading this property can also raise the zone count.
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Get
         Set(ByVal Value As Double)
             With c87744e6b82f213e41d7b5957385a4054(intLIndex)
@@ -152,7 +137,7 @@ Partial Public Class clsLoadings
                 If Value > 0 Then
                     'zone is on and user entered mass rate
                     .cc84b3138b4067b3da37484e34383ecbd = True
-                    cf9f21311ee2381a62ac877d01304b517(intLIndex, 29)
+                    ClearCalculatedValue(intLIndex, 29)
                 Else
                     'user cleared field
                     .cc84b3138b4067b3da37484e34383ecbd = False
@@ -205,7 +190,7 @@ Partial Public Class clsLoadings
                 ElseIf strEqType = PropertyName.Plant_LndFlow_ndx And (isOilMassRateF(intLIndex) Or isOilVolRateF(intLIndex)) Then
                     LiqMassRateKgHr = OilMassRateKgHr(intLIndex) + WaterMassRateDPVKgHr(intLIndex)
                 Else
-                    LiqMassRateKgHr = cfa876fcce0dcbca3b619ee4cb5572c55(intLIndex, strEqType, 30)
+                    LiqMassRateKgHr = GetCalculatedValue(intLIndex, strEqType, 30)
                 End If
             End With
         End Get
@@ -215,14 +200,14 @@ Partial Public Class clsLoadings
                 If Value > 0 Then
                     'zone is on and user entered mass rate
                     .cf66fc9decac9b50703c287154258a64d = True
-                    cf9f21311ee2381a62ac877d01304b517(intLIndex, 30)
+                    ClearCalculatedValue(intLIndex, 30)
                 ElseIf strEqType <> PropertyName.Stream_LiqMasFlow_ndx Then
                     'user cleared field
                     .cf66fc9decac9b50703c287154258a64d = False
                 End If
             End With
 
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -273,7 +258,7 @@ Partial Public Class clsLoadings
         Set(ByVal Value As Boolean)
             c87744e6b82f213e41d7b5957385a4054(intLIndex).cf66fc9decac9b50703c287154258a64d = Value
             If Value = True Then
-                cf9f21311ee2381a62ac877d01304b517(intLIndex, 30)
+                ClearCalculatedValue(intLIndex, 30)
             End If
         End Set
     End Property
@@ -299,7 +284,7 @@ Partial Public Class clsLoadings
             c87744e6b82f213e41d7b5957385a4054(intLIndex).ca40247663fabe4feadba9fe21b9515e4 = Value
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c10bf5a7db18c6f66f5744178bcafa660 = False
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c7421bb7dfb14b379f911c611faa71848 = True
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -327,7 +312,7 @@ Partial Public Class clsLoadings
             ' Density setters in kg/m3 raise no event. Only the user-unit setters, OilDens and
             ' WaterDensDPV, ask the zone to recalculate.
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c49e0e5d692505f284fba5cbff39d1e51 = Value
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -359,7 +344,7 @@ Partial Public Class clsLoadings
             c87744e6b82f213e41d7b5957385a4054(intLIndex).cbaad80b3f9bf7efdd58dd3bf0f55ce1e = Value
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c10bf5a7db18c6f66f5744178bcafa660 = True
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c7421bb7dfb14b379f911c611faa71848 = False
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -396,7 +381,7 @@ Partial Public Class clsLoadings
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c11960c131f614ac1c645bbead2f47bf1 = Value
             c87744e6b82f213e41d7b5957385a4054(intLIndex).cb1ac23d5fb1c82b5866585f81730209f = False
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c1c5da6f4da8a7c58cb8f882b57b2731c = True
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -431,7 +416,7 @@ Partial Public Class clsLoadings
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c361726037eba118a72391bb906fe90d0 = Value
             c87744e6b82f213e41d7b5957385a4054(intLIndex).cb1ac23d5fb1c82b5866585f81730209f = True
             c87744e6b82f213e41d7b5957385a4054(intLIndex).c1c5da6f4da8a7c58cb8f882b57b2731c = False
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -457,7 +442,7 @@ Partial Public Class clsLoadings
         End Get
         Set(ByVal Value As Double)
             c87744e6b82f213e41d7b5957385a4054(intLIndex).cb1928c33717abe555287f34fd963d763 = Value
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -480,7 +465,7 @@ Partial Public Class clsLoadings
                     ' Use Flag
                     VapVolRateM3Hr = .ce4a0afc7af3bdbcf11c742c7d46b71a3
                 Else
-                    VapVolRateM3Hr = cfa876fcce0dcbca3b619ee4cb5572c55(intLIndex, strEqType, 22)
+                    VapVolRateM3Hr = GetCalculatedValue(intLIndex, strEqType, 22)
                 End If
             End With
 
@@ -494,10 +479,10 @@ Partial Public Class clsLoadings
                     .ce59f1f139da581c8c416029366c4e13b = False
                 Else
                     .ce59f1f139da581c8c416029366c4e13b = True
-                    cf9f21311ee2381a62ac877d01304b517(intLIndex, 22)
+                    ClearCalculatedValue(intLIndex, 22)
                 End If
             End With
-            If intLIndex > cf480636606e1a98fc5db5b58147f2923 Then intTotalZones = intLIndex
+            If intLIndex > intTotalZones Then intTotalZones = intLIndex
         End Set
     End Property
 
@@ -561,7 +546,7 @@ Partial Public Class clsLoadings
         Set(ByVal value As Boolean)
             c87744e6b82f213e41d7b5957385a4054(intLIndex).ce59f1f139da581c8c416029366c4e13b = value
             If value = True Then
-                cf9f21311ee2381a62ac877d01304b517(intLIndex, 22)
+                ClearCalculatedValue(intLIndex, 22)
             End If
         End Set
     End Property
@@ -575,19 +560,40 @@ Partial Public Class clsLoadings
         End Set
     End Property
 
-    Public ReadOnly Property VapDryVolRateM3Hr(ByVal intLIndex As Short, ByVal strEqType As String) As Double
+    Public Property VapDryVolRateM3Hr(ByVal intLIndex As Short, ByVal strEqType As String) As Double
         Get
             With c87744e6b82f213e41d7b5957385a4054(intLIndex)
                 If .ce97e92ebd62f5b2ab981e9677d27710d Then
                     ' Use Flag
                     VapDryVolRateM3Hr = .cef87da2a696a675d5a3ac602fa64162f
                 Else
-                    ' This property is read-only. Its flag and stored value are set elsewhere, and
-                    ' with the flag clear the value comes from code 151.
-                    VapDryVolRateM3Hr = cfa876fcce0dcbca3b619ee4cb5572c55(intLIndex, strEqType, 151)
+                    ' The setter below stores the value and its flag. With the flag clear the value
+                    ' comes from code 151.
+                    VapDryVolRateM3Hr = GetCalculatedValue(intLIndex, strEqType, 151)
                 End If
             End With
         End Get
+        'Set the value above
+        Set(ByVal Value As Double)
+
+            maudtLD(intLIndex).mdVapVolRateM3Hr = Value
+
+            'Need to set file open flag
+            If Value = 0 Then
+                maudtLD(intLIndex).mbIsVapVolRateOpen = False
+            Else
+                maudtLD(intLIndex).mbIsVapVolRateOpen = True
+                'set up file flag arrays
+                Call ClearCalculatedValue(intLIndex, KD.eWater)
+            End If
+
+            ' A write to an index above intTotalZones lifts intTotalZones to that index.
+            If intLIndex > intTotalZones Then
+                intTotalZones = intLIndex
+            End If
+
+        End Set
+
     End Property
 
 End Class

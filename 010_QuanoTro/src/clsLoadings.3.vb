@@ -6,46 +6,14 @@ Imports VelteRio
 
 Partial Public Class clsLoadings
 
-    ''' <summary>
-    ''' Raised with the zone index by the display-unit setters. The base-unit setters (M3Hr, CP,
-    ''' DynCm2, SortOrderSet) do not raise it, so bulk loads through them trigger no recalculation.
-    ''' </summary>
-    Public Event evUpdate As UpdateAndCalculateEventHandler
-
     Private moUC As UConv
     ''' <summary>
     ''' Holds one record per zone and is indexed directly by the zone index. Every accessor except
     ''' ZoneName assumes the index is within bounds.
     ''' </summary>
     Private maudtLD() As udtLoadingData
-    Private intNumZones As Short
 
 #Region "Vapor Volume Rate"
-    Public WriteOnly Property VapDryVolRateM3Hr(ByVal intLIndex As Short, ByVal strEqType As String) As Double
-
-        'Set the value above
-        Set(ByVal Value As Double)
-
-            maudtLD(intLIndex).mdVapVolRateM3Hr = Value
-
-            'Need to set file open flag
-            If Value = 0 Then
-                maudtLD(intLIndex).mbIsVapVolRateOpen = False
-            Else
-                maudtLD(intLIndex).mbIsVapVolRateOpen = True
-                'set up file flag arrays
-                Call SetFileReadFlag(intLIndex, KD.eWater)
-            End If
-
-            ' A write to an index above intNumZones lifts intTotalZones to that index.
-            If intLIndex > intNumZones Then
-                intTotalZones = intLIndex
-            End If
-
-        End Set
-
-    End Property
-
     Public Property VapDryVolRate(ByVal intLIndex As Short, ByVal strEqType As String) As Double
 
         'Returns the value above
@@ -63,7 +31,7 @@ Partial Public Class clsLoadings
             VapDryVolRateM3Hr(intLIndex, strEqType) = Value * moUC.VapVolRateConversionFactor
 
             ' Raised after the value is stored, so handlers read the new value.
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -84,7 +52,7 @@ Partial Public Class clsLoadings
             maudtLD(intLIndex).mbIsVapVolRateOpen = value
             If value Then
                 'If open set up file flag arrays
-                Call SetFileReadFlag(intLIndex, KD.eWater)
+                Call ClearCalculatedValue(intLIndex, KD.eWater)
             End If
         End Set
 
@@ -95,7 +63,7 @@ Partial Public Class clsLoadings
 #Region "Liquid Volume Rate"
     ''' <summary>
     ''' Resolves in priority order: a stored volume rate (never for condensers), then separator oil
-    ''' plus water, then liquid mass rate over density, then LoadValue. Reordering the branches
+    ''' plus water, then liquid mass rate over density, then GetCalculatedValue. Reordering the branches
     ''' changes which source wins when several are available.
     ''' </summary>
     Public Property LiqVolRateM3Hr(ByVal intLIndex As Short, ByVal strEqType As String) As Double
@@ -125,7 +93,7 @@ Partial Public Class clsLoadings
 
             Else
 
-                Return LoadValue(intLIndex, strEqType, KD.eLiqVolRateM3Hr)
+                Return GetCalculatedValue(intLIndex, strEqType, KD.eLiqVolRateM3Hr)
 
             End If
 
@@ -140,7 +108,7 @@ Partial Public Class clsLoadings
             If Value > 0 Then
                 maudtLD(intLIndex).mbIsLiqVolRateOpen = True
                 'set up file flag arrays
-                SetFileReadFlag(intLIndex, KD.eLiqVolRateM3Hr)
+                ClearCalculatedValue(intLIndex, KD.eLiqVolRateM3Hr)
             Else
                 maudtLD(intLIndex).mbIsLiqVolRateOpen = False
             End If
@@ -198,7 +166,7 @@ Partial Public Class clsLoadings
 
             Me.LiqVolRateM3Hr(intLIndex, strEqType) = Value * moUC.LiqVolRateConversionFactor
 
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -250,7 +218,12 @@ Partial Public Class clsLoadings
 #End Region
 
 #Region "Viscosity"
-    Public WriteOnly Property VapVisc(ByVal intLIndex As Short, ByVal strEqType As String) As Double
+    Public Property VapVisc(ByVal intLIndex As Short, ByVal strEqType As String) As Double
+
+        Get
+            If maudtLD(intLIndex).mbVapViscopen Then Return maudtLD(intLIndex).mdVapVisc
+            Return 0
+        End Get
 
         Set(ByVal Value As Double)
 
@@ -269,7 +242,7 @@ Partial Public Class clsLoadings
             End Select
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -351,7 +324,7 @@ Partial Public Class clsLoadings
             LiqViscCP(intLIndex) = Value
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -401,7 +374,12 @@ Partial Public Class clsLoadings
 #End Region
 
 #Region "Surface Tension"
-    Public WriteOnly Property SurfTension(ByVal intLIndex As Short, ByVal strEqType As String) As Double
+    Public Property SurfTension(ByVal intLIndex As Short, ByVal strEqType As String) As Double
+
+        Get
+            If maudtLD(intLIndex).mbSurfTen Then Return maudtLD(intLIndex).mdSurfTenDynCm2
+            Return 0
+        End Get
 
         Set(ByVal Value As Double)
 
@@ -409,7 +387,7 @@ Partial Public Class clsLoadings
             SurfTensionDynCm2(intLIndex) = Value
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -454,7 +432,7 @@ Partial Public Class clsLoadings
 
             Me.ContSurfTensionDynCm2(intLIndex) = Value
 
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -504,7 +482,7 @@ Partial Public Class clsLoadings
 
             DispSurfTensionDynCm2(intLIndex) = Value
 
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -623,14 +601,14 @@ Partial Public Class clsLoadings
             maudtLD(intLIndex).mintSortOrder = Value
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
     End Property
 
     ''' <summary>
-    ''' Same store as SortOrder but without evUpdate, for use where no recalculation should fire.
+    ''' Same store as SortOrder but without UpdateAndCalculate, for use where no recalculation should fire.
     ''' </summary>
     Public WriteOnly Property SortOrderSet(ByVal intLIndex As Short) As Short
 
@@ -671,7 +649,7 @@ Partial Public Class clsLoadings
 
             End If
 
-            If intLIndex > intNumZones Then
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
 
@@ -710,7 +688,7 @@ Partial Public Class clsLoadings
         Get
 
             ' Only IDs 0 (C), 1 (F) and 2 (K) are handled. Any other ID falls through, so the
-            ' getter returns 0 and the setter stores nothing but still raises evUpdate.
+            ' getter returns 0 and the setter stores nothing but still raises UpdateAndCalculate.
             Select Case moUC.intCurrentTemperatureUnitID
 
                 Case 0
@@ -748,7 +726,7 @@ Partial Public Class clsLoadings
             End With
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -850,7 +828,7 @@ Partial Public Class clsLoadings
             End Select
 
             'RaiseEvent
-            RaiseEvent evUpdate(intLIndex)
+            RaiseEvent UpdateAndCalculate(intLIndex)
 
         End Set
 
@@ -897,7 +875,7 @@ Partial Public Class clsLoadings
                 maudtLD(intLIndex).mblnPres = False
             End If
 
-            If intLIndex > intNumZones Then
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
 
@@ -910,29 +888,6 @@ Partial Public Class clsLoadings
         Get
             ' Example: 14.7 psia / 0.1450376808 = about 101.35 kPa.
             Return (Me.PressurePsia(intLIndex) / 0.1450376808)
-        End Get
-
-    End Property
-
-    Public ReadOnly Property Pressure(ByVal intLIndex As Short) As Double
-
-        Get
-
-            Select Case moUC.intCurrentPressureUnitID
-
-                ' These unit IDs are converted from absolute psia. Every other ID is treated as
-                ' gauge, so 14.7 is subtracted first. Example: 114.7 psia gives 100 before the
-                ' factor is applied.
-                Case 0, 1, 4, 6, 8, 10, 12, 14, 16, 18, 20
-
-                    Return Me.PressurePsia(intLIndex) / moUC.PressureConversionFactor
-
-                Case Else
-
-                    Return ((Me.PressurePsia(intLIndex) - 14.7) / moUC.PressureConversionFactor)
-
-            End Select
-
         End Get
 
     End Property

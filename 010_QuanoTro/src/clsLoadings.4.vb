@@ -11,8 +11,6 @@ Partial Public Class clsLoadings
     Private objF As TrayFunc
     Private LoadingPara() As tLoadingPara
     Private intGDMethod As Short
-    Private intLastZone As Short
-    Public Property intTotalZones As Short
 
 
     Public Property Pressure(ByVal intLIndex As Short) As Double
@@ -72,8 +70,8 @@ Partial Public Class clsLoadings
                     Humidity = .dblHmid
 
                 Else
-                    Humidity = MakePropModelCalcArray(intLIndex, strEqType, _
-                    AlleRio.Properties.Humidity)
+                    Humidity = GetCalculatedValue(intLIndex, strEqType, _
+                    Properties.Humidity)
                 End If
             End With
 
@@ -84,8 +82,8 @@ Partial Public Class clsLoadings
             ' The update is raised for zone 0, not for intLIndex.
             RaiseEvent UpdateAndCalculate(0)
 
-            ' intTotalZones is raised to the zone index only when the index exceeds intLastZone.
-            If intLIndex > intLastZone Then
+            ' intTotalZones is raised to the zone index only when the index exceeds intTotalZones.
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
 
@@ -109,7 +107,7 @@ Partial Public Class clsLoadings
                 ' uses the property model.
                 If Value > 0 Then
                     .booHmidFixed = True
-                    PropUpdateFirstPass(intLIndex, Properties.Humidity)
+                    ClearCalculatedValue(intLIndex, Properties.Humidity)
                 Else
                     .booHmidFixed = False
                 End If
@@ -511,7 +509,7 @@ Partial Public Class clsLoadings
         ' gap are not checked. It returns True for the first zone with a positive height.
         For i = 0 To 99
             With Me
-                If Not .isValidLoad(i, errSTR(638)) Then
+                If Not .isValidLoad(i, clsLoadingsResources.GetLoadingString(638)) Then
                     Exit For
                 ElseIf .PackingHeightM(i) > 0 Then
                     isPackingHeightDefined = True
@@ -955,12 +953,18 @@ Partial Public Class clsLoadings
     End Property
 
 
-    Public ReadOnly Property TwrAreaFt2(ByVal intLIndex As Short, ByVal WallDistanceM As Double, ByVal _
+    Public Property TwrAreaFt2(ByVal intLIndex As Short, ByVal WallDistanceM As Double, ByVal _
     strEqType As String) As Double
         Get
             ' Uses the same factor as TwrAreaDesignFt2, applied in reverse.
             TwrAreaFt2 = TwrAreaM2(intLIndex, WallDistanceM, strEqType) _
             / objU.M2toFt2CFac
         End Get
+        Set(ByVal Value As Double)
+            ' Zero or negative input is ignored, and the stored area stays unchanged.
+            If Value > 0 Then
+                mEloadings(intLIndex).mglgTowerArea = Value * UConv.M2toFt2CFac
+            End If
+        End Set
     End Property
 End Class

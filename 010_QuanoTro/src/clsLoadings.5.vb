@@ -20,15 +20,6 @@ Partial Public Class clsLoadings
 
 #Region "Common tower functions"
 
-    WriteOnly Property TwrAreaFt2(ByVal intLIndex As Short, ByVal WallDistanceM As Double, ByVal strEqType As String) As Double
-        Set(ByVal Value As Double)
-            ' Zero or negative input is ignored, and the stored area stays unchanged.
-            If Value > 0 Then
-                mEloadings(intLIndex).mglgTowerArea = Value * UConv.M2toFt2CFac
-            End If
-        End Set
-    End Property
-
     Property TwrArea(ByVal intLIndex As Short, ByVal WallDistanceM As Double, ByVal strEqType As String) As Double
         Get
             Return Me.TwrAreaM2(intLIndex, WallDistanceM, strEqType) / UConv.AreaConversionFactor
@@ -400,9 +391,9 @@ Partial Public Class clsLoadings
                 .mglgEntrainedLiquidLoad = Value
                 If Value > 0 Then
                     .mblMistEntrained = True
-                    ' ResetLinkedInput is called only for a positive value, so clearing with zero
+                    ' ClearCalculatedValue is called only for a positive value, so clearing with zero
                     ' or a negative number leaves linked inputs as they are.
-                    ResetLinkedInput(intLIndex, 155)
+                    ClearCalculatedValue(intLIndex, 155)
                 Else
                     .mblMistEntrained = False
                 End If
@@ -431,7 +422,7 @@ Partial Public Class clsLoadings
         End Get
         Set(ByVal Value As Boolean)
             mEloadings(intLIndex).mblMistEntrained = Value
-            If Value Then ResetLinkedInput(intLIndex, 155)
+            If Value Then ClearCalculatedValue(intLIndex, 155)
         End Set
     End Property
     Property PctLiquidEntrainedInGas(ByVal intLIndex As Short, ByVal rtVapRate As Double, ByVal rtLiqRate As Double) As Double
@@ -463,7 +454,7 @@ Partial Public Class clsLoadings
                 .mglgMistEntrained = value
                 If value > 0 Then
                     .mblPctMistEntrained = True
-                    ResetLinkedInput(intLIndex, 154)
+                    ClearCalculatedValue(intLIndex, 154)
                 Else
                     .mblPctMistEntrained = False
                 End If

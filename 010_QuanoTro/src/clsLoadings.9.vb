@@ -562,7 +562,7 @@ Partial Public Class clsLoadings
             ' Only packing ID 37 is limited: above 2.5 GPM/ft2 it fails. Every other packing
             ' always passes.
             If Me.intPackingID(intLIndex) = 37 Then
-                If Me.LiquidLoadGPMFt2(intLIndex, rtLiq) > 2.5 Then
+                If Me.LiquidLoadGPMFt2(intLIndex, rtLiq, 0, GenericOp) > 2.5 Then
                     isBXLoadOK = False
                 End If
             End If

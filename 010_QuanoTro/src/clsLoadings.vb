@@ -12,7 +12,6 @@ Partial Public Class clsLoadings
     Private strReC(100) As clsLoadings.sRecord
     Private strRpV(4), intYear, intMonth, intDay As Short
     Private xx, xy As Short
-    Private cTotalZones As Short
 
     ' Per Loading Variables
     Private sOutBufRows(20) As Short
@@ -72,6 +71,8 @@ Partial Public Class clsLoadings
 
     Public Event UpdateAndCalculate As UpdateAndCalculateEventHandler
     Public Event UpdateDistributor As UpdateDistributorEventHandler
+    Public Delegate Sub UpdateAndCalculateEventHandler(ByVal intLIndex As Short)
+    Public Delegate Sub UpdateDistributorEventHandler(ByVal intLIndex As Short)
 
 #End Region
 
@@ -82,6 +83,22 @@ Partial Public Class clsLoadings
 
         Dim intLi As Short
         Dim i As Short
+
+        ' The files name the zone records and the unit converter in several ways: all are this one
+        ' array and this one converter.
+        c87744e6b82f213e41d7b5957385a4054 = strReC : maudtLD = strReC : LoadingPara = strReC
+        mEloadings = strReC : aryLdgs = strReC : m_LoadInfo = strReC : zoneProps = strReC
+        mmPackingArray = strReC
+        c07076ef4b6aaaf8656e1dc0320835316 = UC : moUC = UC : objU = UC : UConv = UC
+        m_Imports2 = UC : m_ucUnitConverter = UC : oUConv = UC
+        objF = TF : TrayFunc = TF
+
+        ReDim m_isGasInRateF(100), m_isGasInDryRateF(100), m_isGasInVolRateF(100), m_isGasInDryVolRateF(100)
+        ReDim m_isGasInStdRateF(100), m_isGasInDryStdRateF(100), m_isGasOutRateF(100)
+        ReDim m_isLiqOutRateF(100), m_isLiqInRateF(100)
+        ReDim intHTTop(100), intHTBottom(100), intZoneTopArr(100), intZoneBtmArr(100)
+        ReDim m_intGasID(19), m_strGasName(19), GasMolecularWeight(19), intDH_ID(19)
+        ReDim strCommentLine(7), strCaseNoteLine(7)
 
 
         ' Records 0 to 99 are initialised with blank names and 1-based zone numbers.
@@ -129,7 +146,7 @@ Partial Public Class clsLoadings
         Set(ByVal value As Double)
             Me.VapDensKgM3(intLIndex, strEqType) = value * UC.KgM3toLbFt3CFac
             ' Setting an index above the current count raises intTotalZones to that index.
-            If intLIndex > cTotalZones Then
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
         End Set
@@ -175,7 +192,7 @@ Partial Public Class clsLoadings
                     .bVapDensF = False
                 End If
             End With
-            If intLIndex > cTotalZones Then
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
         End Set
@@ -291,7 +308,7 @@ Partial Public Class clsLoadings
                     .bLiqDensF = False
                 End If
             End With
-            If intLIndex > cTotalZones Then
+            If intLIndex > intTotalZones Then
                 intTotalZones = intLIndex
             End If
         End Set
@@ -462,7 +479,7 @@ Partial Public Class clsLoadings
         End Set
     End Property
 
-    Public ReadOnly Property isPreFlash(ByVal intLIndex As Short) As Boolean
+    Public Property isPreFlash(ByVal intLIndex As Short) As Boolean
         Get
             ' A zone with zero vapour mass rate is never treated as pre-flash, whatever bPreFlashF
             ' holds.
@@ -472,6 +489,9 @@ Partial Public Class clsLoadings
                 isPreFlash = strReC(intLIndex).bPreFlashF
             End If
         End Get
+        Set(ByVal Value As Boolean)
+            c87744e6b82f213e41d7b5957385a4054(intLIndex).c6c836cbf21b91db970e08dbd403f12cd = Value
+        End Set
     End Property
 
 #End Region

@@ -819,6 +819,112 @@ Breakout5:
     End Function
 
 
+    ''' <summary>
+    ''' Reads a simulator output file (PRO/II *.out when isProII, Aspen Plus *.rep otherwise) into
+    ''' Case1 through the scanners above. Records, one per line with ";" between fields:
+    ''' "Rigorous Data", one line, then "name;trays" starts a tower; "Feed Data By Phase;tray;T;P"
+    ''' gives a tray's temperature (Fahrenheit for PRO/II, Celsius for Aspen) and pressure;
+    ''' "LIQUID RATES;tray;MW;rate;dens;visc;surften" and "VAPOR RATES;tray;;MW;rate;dens;visc" the
+    ''' liquid and vapour leaving a tray; a "kJ/kg" line the transport properties of the last tray
+    ''' named (ExportErr22); "LIQUID ASSAY;name;phase;tray;rate;dens;visc;surften;P" a feed and
+    ''' "VAPOR ASSAY;name;phase;tray;rate" a product. Sections and tray loads are then worked out
+    ''' by SetTrayInfo and SetTrayFlows. Returns False, with no tower kept, when the file holds no
+    ''' tower or ends inside a record.
+    ''' </summary>
+    Public Function ImportSimFile(ByVal strFileName As String, ByVal isProII As Boolean, ByRef Case1 As SimCase) As Boolean
+        Dim ImportFile As Short, ImportCode As Short, intTray As Short, j1 As Short
+        Dim Twr As MainTwr = Nothing, CurTray As TrayPar = Nothing, SectTray As TwrSection
+        Dim dblRate As Double, intStream As Short
+
+        CONV_MSI = 1 : CONV_DensSI = 1 : CONV_ViscSI = 1 : CONV_ThConSI = 1 : CONV_SurfSI = 1 : CONV_Vstd = 1
+        isMainTwr = True : isHeatLoss = False
+        ImportFile = FreeFile()
+        FileOpen(ImportFile, strFileName, OpenMode.Input, OpenAccess.Read, OpenShare.Shared)
+        Try
+            Do
+                ImportCode = GetStrAssay(ImportFile, CalibFile)
+                Select Case ImportCode
+                    Case 11 'tower header
+                        SplitStrSimulator(CalibFile)
+                        Case1.SetNewTower()
+                        Twr = Case1.TowerP(Case1.intNumberOfTowers)
+                        Twr.TwrName = ImportStr(1)
+                        Twr.isTrayTower = True
+                        CreateAllMainTrays(CShort(Val(ImportStr(2))), Twr)
+                    Case 18 'tray temperature and pressure
+                        CurTray = TrayOfTower(Twr, ImportStr(2))
+                        CurTray.Temperature = Pow(If(isProII, 50, 1), GetValue(ImportStr(3)))
+                        CurTray.Pressure = GetValue(ImportStr(4))
+                    Case 6, 7 'liquid or vapour leaving the tray
+                        CurTray = TrayOfTower(Twr, ImportStr(2))
+                        SetLiquidMW(ImportCode = 6, False, True, CurTray)
+                    Case 22 'transport properties of the last tray named
+                        SplitStrSimulator(CalibFile)
+                        ExportErr22(CurTray)
+                    Case 3, 5 'feed or product
+                        CurTray = TrayOfTower(Twr, ImportStr(4))
+                        ImportFlowType(ImportCode = 3, CurTray)
+                        dblRate = GetValue(ImportStr(5)) * CONV_MSI
+                        intStream = Case1.intFindStream(ImportStr(2), True)
+                        With Case1.StreamP(intStream)
+                            .StreamPhase = ImportStr(3)
+                            .Rate = dblRate
+                            If ImportCode = 3 Then
+                                .Pressure = GetValue(ImportStr(9))
+                                If InStr(1, ImportStr(3), "VAPOR") > 0 Then
+                                    .VapDens = FluidDens(ImportStr(6)) * CONV_DensSI : .VapVisc = GetValue(ImportStr(7)) * CONV_ViscSI
+                                    CurTray.VapFeedRate1 = dblRate
+                                Else
+                                    .LiqDens = FluidDens(ImportStr(6)) * CONV_DensSI : .LiqVisc = GetValue(ImportStr(7)) * CONV_ViscSI
+                                    .SurfTen = GetValue(ImportStr(8)) * CONV_SurfSI
+                                    If Trim(CurTray.Feed2Name) = Trim(ImportStr(2)) Then CurTray.Feed2Rate = dblRate Else CurTray.LiqFeedRate = dblRate
+                                End If
+                            ElseIf ImportStr(3) = "STEAM & H2O" Then
+                                CurTray.WaterStrRate = dblRate
+                            ElseIf InStr(1, ImportStr(3), "VAPOR") > 0 Then
+                                CurTray.VapProductRate = dblRate
+                            Else
+                                CurTray.LiqProductRate = dblRate
+                            End If
+                        End With
+                End Select
+            Loop Until ImportCode = 100
+        Catch ex As Exception
+            ' A record cut short: LineInput ran past the end, or a tray record came before its tower.
+            FileClose(ImportFile)
+            Case1.intNumberOfTowers = 0
+            Return False
+        End Try
+        FileClose(ImportFile)
+
+        For intTower As Short = 1 To Case1.intNumberOfTowers
+            Twr = Case1.TowerP(intTower)
+            ' Sections from the top down; a section whose scan runs off the bottom ends there.
+            intTray = 1
+            Do While intTray <= Twr.NumberOfTrays
+                Twr.SetNewSection()
+                SectTray = Twr.SectD(Twr.NumberOfSections)
+                SectTray.intType = 3
+                SetTrayInfo(Twr, intTray, SectTray)
+                If SectTray.intLastTray < intTray Then
+                    SectTray.intLastTray = Twr.NumberOfTrays
+                    SectTray.intType = 4
+                End If
+                intTray = SectTray.intLastTray + 1
+            Loop
+            For j1 = 1 To Twr.NumberOfTrays
+                SetTrayFlows(j1, Twr.NumberOfTrays, Twr.TrayD(j1), Twr.TrayD(j1 - 1), Twr.TrayD(j1 + 1))
+            Next j1
+        Next intTower
+        Return Case1.intNumberOfTowers > 0
+    End Function
+
+    Private Function TrayOfTower(ByVal Twr As MainTwr, ByVal strTray As String) As TrayPar
+        Dim intTray As Short = CShort(Val(strTray))
+        If intTray < 1 Or intTray > Twr.NumberOfTrays Then Throw New System.IO.InvalidDataException("Tray " & strTray)
+        Return Twr.TrayD(intTray)
+    End Function
+
     Private Enum StreamRecordKind
         TrayStart = 1 : TwoTrayProduct = 2 : FeedStream = 3 : EndOfRecords = 4 : PumpAroundIn = 5 : PumpAroundOut = 6
         SideDraw = 7 : SideDrawLine = 8 : ColumnTop = 9 : ColumnBottom = 10 : SectionHeader = 11 : ReboilerSpec = 12

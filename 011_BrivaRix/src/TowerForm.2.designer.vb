@@ -1,4 +1,4 @@
-Partial Class TowerForm
+Partial Class frmTwr
     Inherits System.Windows.Forms.Form
 
     Public WithEvents lblLiqProduct5 As System.Windows.Forms.Label
@@ -48,7 +48,7 @@ Partial Class TowerForm
     Public WithEvents lbl5 As System.Windows.Forms.Label
     Public WithEvents lbl21 As System.Windows.Forms.Label
     Public WithEvents lblStrip As System.Windows.Forms.Label
-    Friend WithEvents mnuLoad As System.Windows.Forms.ContextMenu
+    Friend WithEvents cmnuSimOption As System.Windows.Forms.ContextMenu
     Public WithEvents lblH1 As System.Windows.Forms.Label
     Public WithEvents picStripper9 As System.Windows.Forms.PictureBox
     Public WithEvents picStripper8 As System.Windows.Forms.PictureBox

@@ -1,4 +1,4 @@
-Partial Public Class TowerForm
+Partial Public Class frmTwr
     Inherits System.Windows.Forms.Form
 	
     ''' <summary>

@@ -1,4 +1,4 @@
-Partial Class TowerForm
+Partial Class frmTwr
     Inherits System.Windows.Forms.Form
 
     Public WithEvents picRightArrow8 As System.Windows.Forms.PictureBox

@@ -1,4 +1,4 @@
-Partial Public Class TowerForm
+Partial Public Class frmTwr
     Inherits System.Windows.Forms.Form
 
 #Region "Class Declarations"
@@ -41,7 +41,7 @@ Partial Public Class TowerForm
 #End Region
 
 #Region "Factory part"
-    Public Shared Property DefInstance() As TowerForm
+    Public Shared Property DefInstance() As frmTwr
         Get
             ' A disposed instance is replaced, so a closed form comes back as a fresh window with
             ' new controls instead of a disposed object.
@@ -49,12 +49,12 @@ Partial Public Class TowerForm
                 ' _isInitialized is set True just before this constructor call and reset just
                 ' after it.
                 _isInitialized = True
-                _instance = New TowerForm
+                _instance = New frmTwr
                 _isInitialized = False
             End If
             Return _instance
         End Get
-        Set(ByVal value As TowerForm)
+        Set(ByVal value As frmTwr)
             ' Assigning Nothing makes the next Get build a new form.
             _instance = value
         End Set

@@ -1,4 +1,4 @@
-Partial Public Class TowerForm
+Partial Public Class frmTwr
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
@@ -10,13 +10,13 @@ Partial Public Class TowerForm
     ''' reachable from outside the form as well.
     ''' </summary>
     Public ToolTip1 As ToolTip
-    Friend WithEvents cmnuLoad As MenuItem
+    Friend WithEvents cmnuLoadSection As MenuItem
 
     ''' <summary>
-    ''' Shared, so one reference serves every TowerForm in the process. Whatever is stored here
+    ''' Shared, so one reference serves every frmTwr in the process. Whatever is stored here
     ''' outlives any single form unless code clears it.
     ''' </summary>
-    Private Shared _instance As TowerForm
+    Private Shared _instance As frmTwr
     ''' <summary>
     ''' Also Shared, so this flag belongs to the type rather than to one form. It starts False until
     ''' code sets it.

@@ -3,8 +3,6 @@ Option Explicit On
 Partial Public Class LoadingsMain
 
 
-    Private Property mLoading As QuanoTro.clsLoadings
-    Private Property intLoadIndex As Short
 
     Private ReadOnly Property isSurfTensionWarning(ByVal intLoadIndex As Short) As Boolean
         Get
@@ -21,7 +19,7 @@ Partial Public Class LoadingsMain
     End Property
     Private ReadOnly Property isLoadWarning(ByVal intLoadIndex As Short) As Boolean
         Get
-            If Me.isVaporLoadWarning(intLoadIndex) Or Me.isLiqDensWarning(intLoadIndex) Or Me.isDensRatioWarning(intLoadIndex) Then
+            If Me.isVapDensWarning(intLoadIndex) Or Me.isLiqDensWarning(intLoadIndex) Or Me.isDensRatioWarning(intLoadIndex) Then
                 Return True
             Else
                 Return False

@@ -6,7 +6,6 @@ Imports KGKOYSupport.KOYSupportFunctions47
 
 Partial Public Class LoadingsMain
     'KGT Menu Functions:
-    Private Property isChange As Boolean
     'Input From Dcm
     'Opt Estimation
 

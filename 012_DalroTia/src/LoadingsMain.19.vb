@@ -11,7 +11,6 @@ Imports BraveLix
 Imports CrystalDecisions.CrystalReports.Engine
 
 Partial Public Class LoadingsMain
-    Inherits System.Windows.Forms.Form
 
 #Region "Global Variables"
 

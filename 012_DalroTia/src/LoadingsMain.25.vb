@@ -24,14 +24,6 @@ Partial Public Class LoadingsMain
     'and status changes to be returned to the calling program.
     Public Delegate Sub SelectPrinterEventHandler()
 
-    ''' <summary>
-    ''' This index selects the loading whose area is compared and saved in AreaExit.
-    ''' </summary>
-    Private Property intLoadIndex As Short 'Current loading index
-    ''' <summary>
-    ''' This index selects which mesh area box receives focus after the area form exits.
-    ''' </summary>
-    Public Property intScreenIndex As Short 'Current screen index
 
     Public Delegate Sub ActivateHelpEventHandler(intCode As Short, intHelpIndex As Short)
     Public Delegate Sub ActivateReportEventHandler(intModuleID As Short, isPreview As Boolean)

@@ -121,7 +121,7 @@ Partial Public Class LoadingsMain
 
                             ' A date that CDate cannot parse is skipped by the error handler.
                             ' NDDD, NDDM and NDDY lines override the parts one by one.
-                            mLoading.intDayModified = Day(CDate(strData))
+                            mLoading.intDayModified = DateAndTime.Day(CDate(strData))
                             mLoading.intMonthModified = Month(CDate(strData))
                             mLoading.intYearModified = Year(CDate(strData))
                         Case "NCDD"

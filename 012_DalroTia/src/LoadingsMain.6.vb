@@ -138,7 +138,7 @@ Partial Public Class LoadingsMain
                 txtVaporMassRate(intLIndex).ForeColor = Color.Black
             End If
             ' update vapor density 
-            FormatField(txtVaporDensity(intLIndex), .VapDens(intLIndex, "PACK"), .isVapDensF(intLIndex), 4, mUConv.intCurrentVapDensityUnitID = .intVapDensUnitcode(intLIndex), (isDensRatioWarning(intLIndex) Or isVaporDensityWarning(intLIndex)))
+            FormatField(txtVaporDensity(intLIndex), .VapDens(intLIndex, "PACK"), .isVapDensF(intLIndex), 4, mUConv.intCurrentVapDensityUnitID = .intVapDensUnitcode(intLIndex), (isDensRatioWarning(intLIndex) Or isVapDensWarning(intLIndex)))
 
             'update vapor volume rate 
             If .isStandardVapVolRate Then

@@ -935,10 +935,10 @@ Partial Public Class LoadingsMain
                 intOldWarn_Number = 0
 
                 ' Warning labels are stacked without gaps. Each visible label is placed
-                ' intOldWarn_Number label heights below label 0. For example, with no clearance
+                ' intOldWarn_Number label heights below label 0. For example, with no vapour density
                 ' warning and a liquid density warning, label 1 sits at the top of label 0, and
                 ' the two density ratio labels sit 1 and 2 heights below.
-                If isClearanceWarning(intLIndex) Then
+                If isVapDensWarning(intLIndex) Then
                     lblWarningLoad(0).Visible = True
                     intOldWarn_Number = 1
                 Else

@@ -146,7 +146,7 @@ Partial Public Class LoadingsMain
         Else
             ' Only a case that already has a file gets its modified date stamped and its quote
             ' headers refreshed before the write.
-            mLoading.intDayModified = Day(Now)
+            mLoading.intDayModified = DateAndTime.Day(Now)
             mLoading.intMonthModified = Month(Now)
             mLoading.intYearModified = Year(Now)
 

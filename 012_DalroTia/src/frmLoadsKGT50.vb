@@ -127,8 +127,8 @@ Partial Public Class frmLoadsKGT50
    Friend WithEvents _mnuUnits_4 As System.Windows.Forms.MenuItem
    Friend WithEvents mnuUnitsMain As System.Windows.Forms.MenuItem
    Friend WithEvents _mnuWindow_2 As System.Windows.Forms.MenuItem
-   Friend WithEvents _helpMenuItem2 As System.Windows.Forms.MenuItem
-   Friend WithEvents _helpMenuItem5 As System.Windows.Forms.MenuItem
+   Friend WithEvents _mnuHelp_2 As System.Windows.Forms.MenuItem
+   Friend WithEvents _mnuHelp_5 As System.Windows.Forms.MenuItem
    Friend WithEvents mnuHelpMain As System.Windows.Forms.MenuItem
    ''' <summary>
    ''' Public and not WithEvents, like ToolTip1. Menu selections are handled through the WithEvents

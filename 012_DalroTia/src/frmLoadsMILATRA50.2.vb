@@ -4,7 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports System.ComponentModel
 Imports CrystalDecisions.CrystalReports.Engine
-Partial Public Class frmLoadsMILATRA50
+Partial Public Class frmLoadsKGT50
     Inherits System.Windows.Forms.Form
 
     ''' <summary>

@@ -1,4 +1,4 @@
-Partial Class frmLoadsMILATRA50
+Partial Class frmLoadsKGT50
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
 	Public WithEvents lblLineName6 As System.Windows.Forms.Label

@@ -1,4 +1,4 @@
-Partial Class frmLoadsMILATRA50
+Partial Class frmLoadsKGT50
     Inherits System.Windows.Forms.Form
 
     Public WithEvents txtLiqMin3 As System.Windows.Forms.TextBox

@@ -1,4 +1,4 @@
-Partial Public Class frmLoadsMILATRA50
+Partial Public Class frmLoadsKGT50
     Inherits System.Windows.Forms.Form
 
     Public Sub New()
@@ -27,39 +27,4 @@ Partial Public Class frmLoadsMILATRA50
         MyBase.Dispose(Disposing)
     End Sub
 
-    Public WithEvents txtSystemFactor As System.Windows.Forms.TextBox
-    Public WithEvents txtTrayNumber4 As System.Windows.Forms.TextBox
-    Public WithEvents txtTrayNumber3 As System.Windows.Forms.TextBox
-    Public WithEvents txtTrayNumber2 As System.Windows.Forms.TextBox
-    Public WithEvents txtTrayNumber1 As System.Windows.Forms.TextBox
-    Public WithEvents txtTrayNumber0 As System.Windows.Forms.TextBox
-    Public WithEvents txtDescription4 As System.Windows.Forms.TextBox
-    Public WithEvents txtDescription3 As System.Windows.Forms.TextBox
-    Public WithEvents txtDescription2 As System.Windows.Forms.TextBox
-    Public WithEvents txtDescription1 As System.Windows.Forms.TextBox
-    Public WithEvents txtDescription0 As System.Windows.Forms.TextBox
-    Public WithEvents txtZoneName4 As System.Windows.Forms.TextBox
-    Public WithEvents txtZoneName3 As System.Windows.Forms.TextBox
-    Public WithEvents txtZoneName2 As System.Windows.Forms.TextBox
-    Public WithEvents txtZoneName1 As System.Windows.Forms.TextBox
-    Public WithEvents txtZoneName0 As System.Windows.Forms.TextBox
-    Public WithEvents cmdClose As System.Windows.Forms.Button
-    Public WithEvents cmdWClose As System.Windows.Forms.Button
-    Public WithEvents txtTitleBar As System.Windows.Forms.TextBox
-    Public WithEvents lblWarning3 As System.Windows.Forms.Label
-    Public WithEvents lblWarning0 As System.Windows.Forms.Label
-    Public WithEvents lblWarning2 As System.Windows.Forms.Label
-    Public WithEvents lblWarning1 As System.Windows.Forms.Label
-    Public WithEvents fraWarn As System.Windows.Forms.GroupBox
-    Public WithEvents txtLoadInfo3 As System.Windows.Forms.TextBox
-    Public WithEvents txtLoadInfo2 As System.Windows.Forms.TextBox
-    Public WithEvents txtLoadInfo1 As System.Windows.Forms.TextBox
-    Public WithEvents cmdPacking As System.Windows.Forms.Button
-    Public WithEvents cmdTrays As System.Windows.Forms.Button
-    Public WithEvents btnWarning4 As System.Windows.Forms.Button
-    Public WithEvents btnWarning3 As System.Windows.Forms.Button
-    Public WithEvents btnWarning2 As System.Windows.Forms.Button
-    Public WithEvents btnWarning1 As System.Windows.Forms.Button
-    Public WithEvents btnWarning0 As System.Windows.Forms.Button
-    Public WithEvents txtLiqViscosity4 As System.Windows.Forms.TextBox
 End Class

@@ -5,13 +5,11 @@ Imports System.Math
 Imports DalroTia.modLoadings54
 Imports DalroTia.modloadlimits50
 
-Partial Public Class frmLoadsMILATRA50
+Partial Public Class frmLoadsKGT50
 	Inherits System.Windows.Forms.Form
 
-    Private Shared m_vb6FormDefInstance As frmLoadsMILATRA50
-    Private Shared m_InitializingDefInstance As Boolean
 
-    Public Shared Property DefInstance() As frmLoadsMILATRA50
+    Public Shared Property DefInstance() As frmLoadsKGT50
         Get
             ' A disposed form cannot be shown again, so a new instance is built both on first use
             ' and after the previous one was closed and disposed.
@@ -19,7 +17,7 @@ Partial Public Class frmLoadsMILATRA50
                 ' The flag stays True only while the constructor runs, so code reached during
                 ' construction can tell it is part of this default-instance creation.
                 m_InitializingDefInstance = True
-                m_vb6FormDefInstance = New frmLoadsMILATRA50()
+                m_vb6FormDefInstance = New frmLoadsKGT50()
                 m_InitializingDefInstance = False
             End If
             DefInstance = m_vb6FormDefInstance
@@ -30,22 +28,6 @@ Partial Public Class frmLoadsMILATRA50
         End Set
     End Property
 
-    Public Event ActivateReport As ActivateReportEventHandler
-    Public Event ActivatePackings As ActivatePackingsEventHandler
-    Public Event ActivateTrays As ActivateTraysEventHandler
-    Public Event ActivateMeshpad As ActivateMeshpadEventHandler
-    Public Event DisplayComment As DisplayCommentEventHandler
-    Public Event CalculateGasDensity As CalculateGasDensityEventHandler
-    Public Event ActivateHelp As ActivateHelpEventHandler
-    Public Event EditLoads As EditLoadsEventHandler
-    Public Event CloseApplication As CloseApplicationEventHandler
-    Public Event OptChange As OptChangeEventHandler
-    Public Event MenuClick As MenuClickEventHandler
-    Public Event SetCursor As SetCursorEventHandler
-    Public Event LoadFieldAction As LoadFieldActionEventHandler
-    Public Event PrintReport As PrintReportEventHandler
-    Public Event UpdateUnits As UpdateUnitsEventHandler
-    Public Event UpdateProperty As UpdatePropertyEventHandler
 
     Friend Sub cmdPacking_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdPacking.Click
 

@@ -113,6 +113,18 @@ Partial Public Class UConv
         Return strName
     End Function
 
+    ''' <summary>Labels of temperature units 1 (Centigrade) and 2 (Fahrenheit), as frmUnits lists them.</summary>
+    Public ReadOnly Property centigrade() As String
+        Get
+            Return GetUnitLabel(UnitCodesEnum.TEMPERATUREID, 1)
+        End Get
+    End Property
+    Public ReadOnly Property fahrenheit() As String
+        Get
+            Return GetUnitLabel(UnitCodesEnum.TEMPERATUREID, 2)
+        End Get
+    End Property
+
     ReadOnly Property mmHgtoInWCFac() As Double
         Get
             mmHgtoInWCFac = _auxiliaryFactorA 'get conversion factor

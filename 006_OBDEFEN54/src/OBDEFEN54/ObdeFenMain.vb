@@ -53,11 +53,6 @@ Partial Friend Module ObdeFenMain
     Dim mintDayModified, mintMonthModified, mintYearModified As Short
     Dim isPrirarex As Boolean
 	Dim isNewUser As Boolean
-	Dim isA4Paper As Boolean
-	Dim isMetricDefaultUnits As Boolean
-	Dim strActiveFileName As String
-	Dim mintQuoteIndex As Short
-	Public strVersionNumber As String
 	
 	'****************************************************************************
 	'=	Main Program - Form registry
@@ -266,7 +261,7 @@ Partial Friend Module ObdeFenMain
         End With
     End Sub
 	
-    Private Sub SetPreferences() Handles mfrmTools.SetPreferences
+    Private Sub SetPreferences() Handles mfrmTools.CloseClicked
         With mfrmTools
 
             strUserName = Trim(.txtName.Text)

@@ -3,7 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 
 Namespace OBDEFEN54
-Friend Class frmDisclaimer
+Partial Friend Class frmDisclaimer
     Inherits System.Windows.Forms.Form
     Private Shared m_vb6FormDefInstance As frmDisclaimer
     Private Shared m_InitializingDefInstance As Boolean

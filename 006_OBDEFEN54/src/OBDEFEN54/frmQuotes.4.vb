@@ -25,7 +25,7 @@ Partial Friend Class frmQuotes
     Public Delegate Sub SelectLineEventHandler(ByVal intColIndex As Short, ByVal intRowIndex As Short)
     Public Delegate Sub TopClickEventHandler(ByVal intSortRuleID As Short)
 
-    Private Sub btnCase_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btnCase_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnCase.Click
         ' The sort direction is the sign of the argument and the Tag records the next one. Any Tag
         ' other than "1", including an unset one, sorts with 9 and then stores "1", so the first
         ' click always sends 9.
@@ -64,7 +64,7 @@ Partial Friend Class frmQuotes
         RaiseEvent ActivateHelp(118, 6)
     End Sub
 
-    Private Sub VScroll1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs)
+    Private Sub VScroll1_Scroll(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ScrollEventArgs) Handles VScroll1.Scroll
         Select Case eventArgs.Type
             Case Windows.Forms.ScrollEventType.EndScroll
             Case Else : Exit Sub
@@ -75,7 +75,7 @@ Partial Friend Class frmQuotes
         RaiseEvent ScrollScreen(eventArgs.NewValue)
     End Sub
 
-    Private Sub VScroll1_SetCursor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub VScroll1_SetCursor(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VScroll1.MouseEnter
         Call ObdeFenMain.ActivateScroll()
     End Sub
 
@@ -102,7 +102,7 @@ Partial Friend Class frmQuotes
     ''' <summary>
     ''' Trap the forms closing event and inform the ObdeFen main form of the close down event
     ''' </summary>
-    Private Sub frmQuotes_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmQuotes_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' The handler gets no CancelEventArgs and Cancel is never set here, so this cannot stop
         ' the form from closing.
         RaiseEvent ExitObdeFen()

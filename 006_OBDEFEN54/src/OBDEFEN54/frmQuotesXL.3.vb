@@ -73,7 +73,7 @@ Partial Friend Class frmQuotesXL
 	''' raises SelectLine twice, and a double click raises it again before LoadCase. SelectLine
 	''' handlers must accept repeats for the same row.
 	''' </summary>
-	Private Sub lblCase_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblCase0.MouseDown, lblCase1.MouseDown, lblCase10.MouseDown, lblCase11.MouseDown, lblCase12.MouseDown, lblCase13.MouseDown, lblCase14.MouseDown, lblCase15.MouseDown, lblCase16.MouseDown, lblCase17.MouseDown, lblCase18.MouseDown, lblCase19.MouseDown, lblCase2.MouseDown, lblCase20.MouseDown, lblCase21.MouseDown, lblCase22.MouseDown, lblCase23.MouseDown, lblCase24.MouseDown, lblCase25.MouseDown, lblCase26.MouseDown, lblCase3.Click, lblCase4.MouseDown, lblCase5.MouseDown, lblCase6.MouseDown, lblCase7.MouseDown, lblCase8.MouseDown, lblCase9.MouseDown
+	Private Sub lblCase_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblCase0.MouseDown, lblCase1.MouseDown, lblCase10.MouseDown, lblCase11.MouseDown, lblCase12.MouseDown, lblCase13.MouseDown, lblCase14.MouseDown, lblCase15.MouseDown, lblCase16.MouseDown, lblCase17.MouseDown, lblCase18.MouseDown, lblCase19.MouseDown, lblCase2.MouseDown, lblCase20.MouseDown, lblCase21.MouseDown, lblCase22.MouseDown, lblCase23.MouseDown, lblCase24.MouseDown, lblCase25.MouseDown, lblCase26.MouseDown, lblCase3.MouseDown, lblCase4.MouseDown, lblCase5.MouseDown, lblCase6.MouseDown, lblCase7.MouseDown, lblCase8.MouseDown, lblCase9.MouseDown
 		RaiseEvent SelectLine(3, CShort(CType(eventSender, Label).Tag))
 		' The selection is raised first so the host can set up the options for that row before
 		' either menu appears.
@@ -98,7 +98,7 @@ Partial Friend Class frmQuotesXL
 		RaiseEvent SelectLine(10, CShort(CType(eventSender, Label).Tag))
 	End Sub
 	
-	Private Sub lblFile_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblFile0.MouseDown, lblFile1.MouseDown, lblFile10.MouseDown, lblFile11.MouseDown, lblFile12.MouseDown, lblFile13.MouseDown, lblFile14.MouseDown, lblFile15.MouseDown, lblFile16.MouseDown, lblFile17.MouseDown, lblFile18.MouseDown, lblFile19.MouseDown, lblFile2.MouseDown, lblFile20.MouseDown, lblFile21.MouseDown, lblFile22.MouseDown, lblFile23.MouseDown, lblFile24.MouseDown, lblFile25.MouseDown, lblFile26.MouseDown, lblFile3.Click, lblFile4.MouseDown, lblFile5.MouseDown, lblFile6.MouseDown, lblFile7.MouseDown, lblFile8.MouseDown, lblFile9.MouseDown
+	Private Sub lblFile_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblFile0.MouseDown, lblFile1.MouseDown, lblFile10.MouseDown, lblFile11.MouseDown, lblFile12.MouseDown, lblFile13.MouseDown, lblFile14.MouseDown, lblFile15.MouseDown, lblFile16.MouseDown, lblFile17.MouseDown, lblFile18.MouseDown, lblFile19.MouseDown, lblFile2.MouseDown, lblFile20.MouseDown, lblFile21.MouseDown, lblFile22.MouseDown, lblFile23.MouseDown, lblFile24.MouseDown, lblFile25.MouseDown, lblFile26.MouseDown, lblFile3.MouseDown, lblFile4.MouseDown, lblFile5.MouseDown, lblFile6.MouseDown, lblFile7.MouseDown, lblFile8.MouseDown, lblFile9.MouseDown
 		' Same order as lblCase_MouseDown, with column 10: select the row, let the host prepare
 		' the options, then show a menu.
 		RaiseEvent SelectLine(10, CShort(CType(eventSender, Label).Tag))
@@ -120,7 +120,7 @@ Partial Friend Class frmQuotesXL
 		RaiseEvent SelectLine(1, CShort(CType(eventSender, Label).Tag))
 	End Sub
 	
-	Private Sub lblRevision_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblRevision0.MouseDown, lblRevision1.MouseDown, lblRevision10.MouseDown, lblRevision11.MouseDown, lblRevision12.MouseDown, lblRevision13.MouseDown, lblRevision14.MouseDown, lblRevision15.MouseDown, lblRevision16.MouseDown, lblRevision17.MouseDown, lblRevision18.MouseDown, lblRevision19.MouseDown, lblRevision2.MouseDown, lblRevision20.MouseDown, lblRevision21.MouseDown, lblRevision22.MouseDown, lblRevision23.MouseDown, lblRevision24.MouseDown, lblRevision25.MouseDown, lblRevision26.MouseDown, lblRevision3.Click, lblRevision4.MouseDown, lblRevision5.MouseDown, lblRevision6.MouseDown, lblRevision7.MouseDown, lblRevision8.MouseDown, lblRevision9.MouseDown
+	Private Sub lblRevision_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblRevision0.MouseDown, lblRevision1.MouseDown, lblRevision10.MouseDown, lblRevision11.MouseDown, lblRevision12.MouseDown, lblRevision13.MouseDown, lblRevision14.MouseDown, lblRevision15.MouseDown, lblRevision16.MouseDown, lblRevision17.MouseDown, lblRevision18.MouseDown, lblRevision19.MouseDown, lblRevision2.MouseDown, lblRevision20.MouseDown, lblRevision21.MouseDown, lblRevision22.MouseDown, lblRevision23.MouseDown, lblRevision24.MouseDown, lblRevision25.MouseDown, lblRevision26.MouseDown, lblRevision3.MouseDown, lblRevision4.MouseDown, lblRevision5.MouseDown, lblRevision6.MouseDown, lblRevision7.MouseDown, lblRevision8.MouseDown, lblRevision9.MouseDown
 		' Same order as lblCase_MouseDown, with column 1.
 		RaiseEvent SelectLine(1, CShort(CType(eventSender, Label).Tag))
 		RaiseEvent DisplaySelectionOptions(1)
@@ -139,7 +139,7 @@ Partial Friend Class frmQuotesXL
 		RaiseEvent SelectLine(2, CShort(CType(eventSender, Label).Tag))
 	End Sub
 	
-	Private Sub lblTower_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblTower0.MouseDown, lblTower1.MouseDown, lblTower10.MouseDown, lblTower11.MouseDown, lblTower12.MouseDown, lblTower13.MouseDown, lblTower14.MouseDown, lblTower15.MouseDown, lblTower16.MouseDown, lblTower17.MouseDown, lblTower18.MouseDown, lblTower19.MouseDown, lblTower2.MouseDown, lblTower20.MouseDown, lblTower21.MouseDown, lblTower22.MouseDown, lblTower23.MouseDown, lblTower24.MouseDown, lblTower25.MouseDown, lblTower26.MouseDown, lblTower3.Click, lblTower4.MouseDown, lblTower5.MouseDown, lblTower6.MouseDown, lblTower7.MouseDown, lblTower8.MouseDown, lblTower9.MouseDown
+	Private Sub lblTower_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblTower0.MouseDown, lblTower1.MouseDown, lblTower10.MouseDown, lblTower11.MouseDown, lblTower12.MouseDown, lblTower13.MouseDown, lblTower14.MouseDown, lblTower15.MouseDown, lblTower16.MouseDown, lblTower17.MouseDown, lblTower18.MouseDown, lblTower19.MouseDown, lblTower2.MouseDown, lblTower20.MouseDown, lblTower21.MouseDown, lblTower22.MouseDown, lblTower23.MouseDown, lblTower24.MouseDown, lblTower25.MouseDown, lblTower26.MouseDown, lblTower3.MouseDown, lblTower4.MouseDown, lblTower5.MouseDown, lblTower6.MouseDown, lblTower7.MouseDown, lblTower8.MouseDown, lblTower9.MouseDown
 		' Same order as lblCase_MouseDown, with column 2.
 		RaiseEvent SelectLine(2, CShort(CType(eventSender, Label).Tag))
 		RaiseEvent DisplaySelectionOptions(2)
@@ -160,7 +160,7 @@ Partial Friend Class frmQuotesXL
 		RaiseEvent SelectLine(0, CShort(CType(eventSender, Label).Tag))
 	End Sub
 	
-	Private Sub lblCustomer_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblCustomer0.MouseDown, lblCustomer1.MouseDown, lblCustomer10.MouseDown, lblCustomer11.MouseDown, lblCustomer12.MouseDown, lblCustomer13.MouseDown, lblCustomer14.MouseDown, lblCustomer15.MouseDown, lblCustomer16.MouseDown, lblCustomer17.MouseDown, lblCustomer18.MouseDown, lblCustomer19.MouseDown, lblCustomer2.MouseDown, lblCustomer20.MouseDown, lblCustomer21.MouseDown, lblCustomer22.MouseDown, lblCustomer23.MouseDown, lblCustomer24.MouseDown, lblCustomer25.MouseDown, lblCustomer26.MouseDown, lblCustomer3.Click, lblCustomer4.MouseDown, lblCustomer5.MouseDown, lblCustomer6.MouseDown, lblCustomer7.MouseDown, lblCustomer8.MouseDown, lblCustomer9.MouseDown
+	Private Sub lblCustomer_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblCustomer0.MouseDown, lblCustomer1.MouseDown, lblCustomer10.MouseDown, lblCustomer11.MouseDown, lblCustomer12.MouseDown, lblCustomer13.MouseDown, lblCustomer14.MouseDown, lblCustomer15.MouseDown, lblCustomer16.MouseDown, lblCustomer17.MouseDown, lblCustomer18.MouseDown, lblCustomer19.MouseDown, lblCustomer2.MouseDown, lblCustomer20.MouseDown, lblCustomer21.MouseDown, lblCustomer22.MouseDown, lblCustomer23.MouseDown, lblCustomer24.MouseDown, lblCustomer25.MouseDown, lblCustomer26.MouseDown, lblCustomer3.MouseDown, lblCustomer4.MouseDown, lblCustomer5.MouseDown, lblCustomer6.MouseDown, lblCustomer7.MouseDown, lblCustomer8.MouseDown, lblCustomer9.MouseDown
 		RaiseEvent SelectLine(0, CShort(CType(eventSender, Label).Tag))
 		RaiseEvent DisplaySelectionOptions(1)
 		If eventArgs.Button = Windows.Forms.MouseButtons.Left Then

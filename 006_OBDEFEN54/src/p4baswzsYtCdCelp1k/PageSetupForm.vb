@@ -48,8 +48,6 @@ Namespace p4baswzsYtCdCelp1k
     #End Region
 
     	Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
-    		' The form neither closes nor saves here; with no CloseClicked handler attached, the
-    		' button does nothing.
     		RaiseEvent CloseClicked()
     	End Sub
     End Class

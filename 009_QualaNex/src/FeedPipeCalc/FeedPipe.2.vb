@@ -3,16 +3,8 @@ Option Explicit On
 Imports VelteRio
 Imports KGKOYSupport
 
-Namespace FeedPipeCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
-
-    Private _unitConverter As UConv
-
-    ''' <summary>
-    ''' Every accessor indexes this array directly with intDIndex, so an index outside its bounds
-    ''' throws rather than returning a default.
-    ''' </summary>
-    Private _pipes() As PipeRecord
 
 
 #Region " Extensions "

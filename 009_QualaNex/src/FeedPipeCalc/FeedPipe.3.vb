@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Math
 Imports VelteRio
 
-Namespace FeedPipeCalc
+Namespace QualaNex
 
 Partial Public Class FeedPipe
 

@@ -7,11 +7,10 @@ Imports VelteRio
 Imports QuanoTro47
 Imports DRAVILORSupport47.ShearGradientDataAccess
 
-Namespace FeedPipeCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 
 #Region "Definitions"
-    Public Event UpdateValues As UpdateValuesEventHandler
 #End Region
 
 #Region "Entry Properties"

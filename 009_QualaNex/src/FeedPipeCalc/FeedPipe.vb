@@ -1,6 +1,6 @@
 Imports App.Resources
 
-Namespace FeedPipeCalc
+Namespace QualaNex
 Partial Public Class FeedPipe
 	'Ver 4.06.050411
 

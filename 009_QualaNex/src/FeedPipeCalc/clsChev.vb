@@ -1,16 +1,11 @@
 Option Strict Off
 Option Explicit On
 
-Namespace FeedPipeCalc
+Namespace QualaNex
 Partial Public Class clsChev
 
 #Region " local - private variables "
-    Private _unitConverter As VelteRio.UConv
-    Private _solver As AlleRio.TrayFunc
-    Private _capacityPoints() As CalcState
-    Private _designs() As DesignRecord
 
-    Public Event UpdateValues As UpdateValuesEventHandler
 
 #End Region
 

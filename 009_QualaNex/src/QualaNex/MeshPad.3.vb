@@ -12,15 +12,6 @@ Namespace QualaNex
 Partial Public Class MeshPad
 
 #Region "Mesh Entries"
-	Public WriteOnly Property Zone2FiberDiaX(ByVal intDIndex As Short) As Double
-		Set(ByVal Value As Double)
-			' Entries arrive in user units and are stored in SI by multiplying by the factor,
-			' while getters divide by it. This property has no getter.
-			_designSettings(intDIndex).OutletZone.FiberDiaM = Value * _unitConversion.TwrDiaConversionFactor
-			RaiseEvent CalculateResults()
-		End Set
-	End Property
-	
 	Public Property Zone3FiberDiaX(ByVal intDIndex As Short) As Double
 		Get
 			Zone3FiberDiaX = _designSettings(intDIndex).MeshZone.FiberDiaM / _unitConversion.TwrDiaConversionFactor

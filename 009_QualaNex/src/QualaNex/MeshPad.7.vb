@@ -42,7 +42,6 @@ Partial Public Class MeshPad
         End Sub
     End Structure
 
-    Public Delegate Sub CalculateResultsEventHandler()
 
     Private Structure DesignParams
         Dim Diameter As Double

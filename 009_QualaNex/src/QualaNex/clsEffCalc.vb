@@ -1014,7 +1014,7 @@ Partial Public Class clsEffCalc
             For intOptCnt = intFirstIndex To intFirstIndex + 4
                 Select Case m_EffPar.intBasicStyle(intOptCnt)
                     Case 13
-                        If (mLoading.isValidLoad(intOptCnt) And (Not mLoading.strDesignName(intOptCnt) = C_STR_NAMES)) Then
+                        If (mLoading.isValidLoad(intOptCnt, "") And (Not mLoading.strDesignName(intOptCnt) = C_STR_NAMES)) Then
                             intIndexCnt = intOptCnt
                             If sngStrPinch = 0 Then sngStrPinch = 100.0#
                         Else
@@ -1028,7 +1028,7 @@ Partial Public Class clsEffCalc
                             Exit For
                         End If
                     Case 15
-                        If ((mLoading.isValidLoad(intOptCnt, C_STR_SCRUBBER) Or (isChevronCall And (mLoading.isValidLoad(intOptCnt)))) And (Not mLoading.strDesignName(intOptCnt) = C_STR_NAMES)) Then
+                        If ((mLoading.isValidLoad(intOptCnt, C_STR_SCRUBBER) Or (isChevronCall And (mLoading.isValidLoad(intOptCnt, "")))) And (Not mLoading.strDesignName(intOptCnt) = C_STR_NAMES)) Then
                             intIndexCnt = intOptCnt
                             sngStrPinch = 100.0# / 5.0
                         Else
@@ -1140,7 +1140,7 @@ Partial Public Class clsEffCalc
                                         Case 2
                                             sngVelocityValue = mLoading.rtVapRate(intFirstIndex, False, True)
                                     End Select
-                                    sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(0), m_EffPar.intWashOption(0), mLoading.VapVisc(intFirstIndex), mLoading.LiqDensLbFt3(intFirstIndex), m_EffPar.GasVelocityFtS(0) * sngVelocityValue)
+                                    sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(0), m_EffPar.intWashOption(0), mLoading.VapVisc(intFirstIndex, ""), mLoading.LiqDensLbFt3(intFirstIndex, ""), m_EffPar.GasVelocityFtS(0) * sngVelocityValue)
 
                                     strRange = C_STR_B & Trim(Str(intReport3 + 2))
                                     intPtsCnt2 = intPtsCnt2 + 1
@@ -1332,7 +1332,7 @@ Partial Public Class clsEffCalc
                         For intOptCnt = intFirstIndex To intIndexCnt
                             intCalcMI = intOptCnt - intFirstIndex
                             If m_EffPar.intBasicStyle(intCalcMI) = 13 Then
-                                sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(intCalcMI), m_EffPar.intWashOption(intCalcMI), mLoading.VapVisc(intOptCnt), mLoading.LiqDensLbFt3(intOptCnt), m_EffPar.GasVelocityFtS(intCalcMI) * mLoading.rtVapRate(intOptCnt, m_isMin, m_isMax))
+                                sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(intCalcMI), m_EffPar.intWashOption(intCalcMI), mLoading.VapVisc(intOptCnt, ""), mLoading.LiqDensLbFt3(intOptCnt, ""), m_EffPar.GasVelocityFtS(intCalcMI) * mLoading.rtVapRate(intOptCnt, m_isMin, m_isMax))
 
                                 strRange = C_STR_B & Trim(Str(intReport3 + 2))
                                 strRange2 = mUtType.strExcelColName(intCalcMI + 1) & Trim(Str(intReport3 + 2))
@@ -1611,7 +1611,7 @@ Partial Public Class clsEffCalc
                     ' Values are written as text formatted under C_LOCALE.
                     objApp.Range(strRange).Value = Format$(sngDropDia, C_STR_EXCEL_DROP_DIA_FORMAT)
                 End If
-                sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(0), m_EffPar.intWashOption(0), mLoading.VapVisc(intLoadIndex), mLoading.LiqDensLbFt3(intLoadIndex), sngCurVelFt)
+                sngOutLetWt = ChevEffCalc(sngDropDia, m_EffPar.intDeviceID(0), m_EffPar.intWashOption(0), mLoading.VapVisc(intLoadIndex, ""), mLoading.LiqDensLbFt3(intLoadIndex, ""), sngCurVelFt)
 
                 strRange = strExcelColumn & Trim$(Str$(intPtsCnt + 1))
                 objApp.Range(strRange).Value = Format$(sngOutLetWt, C_STR_EXCEL_DROP_DIA_FORMAT)

@@ -1,7 +1,7 @@
 Imports System.Math
-Imports CyriVikObjects
+Imports KGTrayObjects
 
-Namespace BelneVia
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
 
     Private Sub CalculatePanelLoads(ByRef myPanelRes As wPnlRes, ByVal myPanel As Panel)
@@ -34,7 +34,7 @@ Partial Public Class TrDTray
 
     End Sub
 
-    Private Sub RecalculateHydraulicsDefault() Handles DcmdZone.UpdHydraulics
+    Private Sub RecalculateHydraulicsDefault() Handles ActiveZone.UpdHydraulics
         RunHydraulicsCalc(1)
     End Sub
     Private Sub RunHydraulicsCalc(ByVal intCalcCode As Short)

@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Math
 Imports BelmeRo.TrayUnitFlowCalc
 
-Namespace BelneVia
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
 
     Public Property SlotWdtBtmM() As Double
@@ -590,7 +590,7 @@ Partial Public Class TrDTray
     ''' 0.5 m² top is 0.4 m². The first trial is top width times SlopeRatio, with the top width as
     ''' the previous estimate.
     ''' </summary>
-    Public Sub EstimateBtmDcmWidthSlope(ByRef Dcm As SylaVo.Downcomer, ByVal SlopeRatio As Double)
+    Public Sub EstimateBtmDcmWidthSlope(ByRef Dcm As KGTrayObjects.Downcomer, ByVal SlopeRatio As Double)
         '----------------------------------------
         'Description:   Estimates the dcm btm width so that btm area = Slope ratio (ie 80%) of top area.
         '----------------------------------------
@@ -616,7 +616,7 @@ Partial Public Class TrDTray
                 ErrorEst = dblBtmTopArea * SlopeRatio - .BtmNetAreaM2
 
                 ' A positive result from Iterate ends the search.
-                If Iterate(TrialEstimateCO, ErrorEst, ErrorEstCO, minCO, StepCO, LastEstimateCO, StepType, BkupStep, LastEstimate) > 0 Then
+                If _trayFunc.Iterate(TrialEstimateCO, ErrorEst, ErrorEstCO, minCO, StepCO, LastEstimateCO, StepType, BkupStep, LastEstimate) > 0 Then
                     Exit For
                 End If
 

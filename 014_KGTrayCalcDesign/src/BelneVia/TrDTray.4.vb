@@ -1,11 +1,10 @@
 Option Strict Off
 Option Explicit On
 
-Imports CyriVikObjects
-Namespace BelneVia
+Imports KGTrayObjects
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
 	
-	Dim _applySieveJetFactor As Boolean
 	
     ''' <summary>
     ''' Copies the results of the chosen pressure-drop model and of the SF or TR123 method into the
@@ -151,13 +150,13 @@ Partial Public Class TrDTray
                         .isFinalBackupOK = True
                     End If
                 ElseIf TrayName.isNyeTrays Then
-					.BackupInFinal = .BackupInSellavik
+					.BackupInFinal = .BackupInGlitsch
 					.isFinalBackupOK = True
 				ElseIf TrayName.isNewBalMethod Or isNyeMSFandBTmethodBoolean Then 
                     .BackupInFinal = .BackupInBELLAVIA
                     .isFinalBackupOK = True
                 Else
-					.BackupInFinal = .BackupInSellavik
+					.BackupInFinal = .BackupInGlitsch
                     .BackupInFinal = .BackupInBELLAVIA
                     .isFinalBackupOK = True
 				End If

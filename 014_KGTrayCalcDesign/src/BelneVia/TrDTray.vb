@@ -2,15 +2,12 @@ Option Strict On
 Imports AlleRio
 Imports AlleRio.TrayFunc
 Imports KGTrayCalcFlood.Flooding
-Namespace BelneVia
+Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
-    Private _trayFunc As TrayFunc
 
     ''' <summary>
     ''' The handlers named Fifth and Sixth are wired to ThirdDowncomer2 and DcmSix.
     ''' </summary>
-    Private WithEvents FirstDowncomer, CenterDowncomer, ThirdDowncomer2, DcmSix, ThirdDowncomer, FourthDowncomer As KGTrayObjects.Downcomer
-    Private WithEvents FirstPanel2, SecondPanel2, ThirdPanel2, FourthPanel2, FifthPanel2, SixthPanel2 As KGTrayObjects.Panel
 
     Private Function ComputeBottomDowncomerArea() As Double
         'Mod#C-0253 - for MFmmOr3T, the "effective" area includes only the panel area

@@ -1,6 +1,6 @@
 Imports System.Math
-Imports CyriVikObjects
-Namespace BelneVia
+Imports KGTrayObjects
+Namespace KGTrayCalcDesign
 Partial Public Class TrDZone
 
     Public ReadOnly Property NyeRatio As Double

@@ -288,34 +288,34 @@ Partial Public Class TrDTray
                     End If
                 End If
 
-                If ispctCoverageF Then
+                If ispctCoverageFPF Then
                     ' When the coverage percent changed, the tray value is written to the first
                     ' four panels. Otherwise the tray value is released if it disagrees with a
                     ' panel that has its own value.
                     If intChgIndex = 6 Then
-                        FirstPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        SecondPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        ThirdPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        FourthPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
+                        FirstPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        SecondPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        ThirdPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        FourthPanel2.SetpctCoverage = _coverageState.CoverageValue
                     ElseIf FirstPanel2.ispctCoverageF Then
                         If _panelCount = 1 Then
-                            If _zoneValueAlt.CoverageValue <> FirstPanel2.pctCoverage _
-                             Then _zoneValueAlt.HasCoverage = False
+                            If _coverageState.CoverageValue <> FirstPanel2.pctCoverage _
+                             Then _coverageState.HasCoverage = False
                         ElseIf SecondPanel2.ispctCoverageF Then
                             If _panelCount > 1 Then
-                                If _zoneValueAlt.CoverageValue <> SecondPanel2.pctCoverage _
-                                 Then _zoneValueAlt.HasCoverage = False
+                                If _coverageState.CoverageValue <> SecondPanel2.pctCoverage _
+                                 Then _coverageState.HasCoverage = False
                             ElseIf ThirdPanel2.ispctCoverageF Then
                                 If _panelCount > 2 Then
-                                    If _zoneValueAlt.CoverageValue <> ThirdPanel2.pctCoverage _
-                                     Then _zoneValueAlt.HasCoverage = False
+                                    If _coverageState.CoverageValue <> ThirdPanel2.pctCoverage _
+                                     Then _coverageState.HasCoverage = False
                                 ElseIf FourthPanel2.ispctCoverageF Then
                                     If _panelCount > 3 Then
-                                        If _zoneValueAlt.CoverageValue <> FourthPanel2.pctCoverage _
-                                         Then _zoneValueAlt.HasCoverage = False
-                                    ElseIf _zoneValueAlt.CoverageValue <> FifthPanel2.pctCoverage _
-                                     Or _zoneValueAlt.CoverageValue <> FifthPanel2.pctCoverage Then
-                                        _zoneValueAlt.HasCoverage = False
+                                        If _coverageState.CoverageValue <> FourthPanel2.pctCoverage _
+                                         Then _coverageState.HasCoverage = False
+                                    ElseIf _coverageState.CoverageValue <> FifthPanel2.pctCoverage _
+                                     Or _coverageState.CoverageValue <> FifthPanel2.pctCoverage Then
+                                        _coverageState.HasCoverage = False
                                     End If
                                 End If
                             End If
@@ -690,31 +690,31 @@ Partial Public Class TrDTray
                     End If
                 End If
 
-                If ispctCoverageF Then
+                If ispctCoverageFPF Then
                     If intChgIndex = 6 Then
-                        FirstPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        SecondPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        ThirdPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
-                        FourthPanel2.SetpctCoverage = _zoneValueAlt.CoverageValue
+                        FirstPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        SecondPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        ThirdPanel2.SetpctCoverage = _coverageState.CoverageValue
+                        FourthPanel2.SetpctCoverage = _coverageState.CoverageValue
                     ElseIf FirstPanel2.ispctCoverageF Then
                         If _panelCount = 1 Then
-                            If _zoneValueAlt.CoverageValue <> FirstPanel2.pctCoverage _
-                             Then _zoneValueAlt.HasCoverage = False
+                            If _coverageState.CoverageValue <> FirstPanel2.pctCoverage _
+                             Then _coverageState.HasCoverage = False
                         ElseIf SecondPanel2.ispctCoverageF Then
                             If _panelCount > 1 Then
-                                If _zoneValueAlt.CoverageValue <> SecondPanel2.pctCoverage _
-                                 Then _zoneValueAlt.HasCoverage = False
+                                If _coverageState.CoverageValue <> SecondPanel2.pctCoverage _
+                                 Then _coverageState.HasCoverage = False
                             ElseIf ThirdPanel2.ispctCoverageF Then
                                 If _panelCount > 2 Then
-                                    If _zoneValueAlt.CoverageValue <> ThirdPanel2.pctCoverage _
-                                     Then _zoneValueAlt.HasCoverage = False
+                                    If _coverageState.CoverageValue <> ThirdPanel2.pctCoverage _
+                                     Then _coverageState.HasCoverage = False
                                 ElseIf FourthPanel2.ispctCoverageF Then
                                     If _panelCount > 3 Then
-                                        If _zoneValueAlt.CoverageValue <> FourthPanel2.pctCoverage _
-                                         Then _zoneValueAlt.HasCoverage = False
-                                    ElseIf _zoneValueAlt.CoverageValue <> FifthPanel2.pctCoverage _
-                                     Or _zoneValueAlt.CoverageValue <> FifthPanel2.pctCoverage Then
-                                        _zoneValueAlt.HasCoverage = False
+                                        If _coverageState.CoverageValue <> FourthPanel2.pctCoverage _
+                                         Then _coverageState.HasCoverage = False
+                                    ElseIf _coverageState.CoverageValue <> FifthPanel2.pctCoverage _
+                                     Or _coverageState.CoverageValue <> FifthPanel2.pctCoverage Then
+                                        _coverageState.HasCoverage = False
                                     End If
                                 End If
                             End If

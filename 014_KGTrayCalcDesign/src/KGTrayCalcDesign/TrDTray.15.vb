@@ -72,7 +72,7 @@ Partial Public Class TrDTray
                 Else
                     If intValveTypeNum = 9 Or intValveTypeNum = 7 Then
                         'NetRise is constant for all panels and rises from inlet to outlet side.
-                        .NetRiseIn = NetRiseIn(plDn)
+                        .NetRiseIn = NetRiseInches(plDn)
                     End If
 
                     If ispctOpenAreaF Then
@@ -99,12 +99,12 @@ Partial Public Class TrDTray
                 ' message event fires only for side 1, so one message is raised per tray.
                 If isFixedValves() Then
                     If isNetRiseF Then
-                        .NetRiseIn = NetRiseIn(plDn)
+                        .NetRiseIn = NetRiseInches(plDn)
                     Else
                         strDesignMsg = TrayCalcResources.StringTable.ReadString(3131)
                         blnDesignError = False
                         If lngSide = 1 Then
-                            RaiseEvent _designUpdate()
+                            RaiseEvent DesignUpdate()
                         End If
                         Exit Sub
                     End If
@@ -730,11 +730,11 @@ Partial Public Class TrDTray
                     .SetpctOpenArea = 100 * .OpenAreaM2 / (.OpenAreaM2 + .GrossActiveAreaM2)
                 End If
 
-                .TALLEVIOOpenAreaFt2 = TALLEVIOUnitOpAreaFt2(plDn) * .Units
-                .TALLEVIOPctOpenArea = 100 * .TALLEVIOOpenAreaFt2 / .GrossActiveAreaSqFt
+                .KTDOpenAreaFt2 = KTDUnitOpAreaFt2(plDn) * .Units
+                .KTDPctOpenArea = 100 * .KTDOpenAreaFt2 / .GrossActiveAreaSqFt
 
-                If ispctCoverageF Then
-                    .SetpctCoverage = _zoneValueAlt.CoverageValue
+                If ispctCoverageFPF Then
+                    .SetpctCoverage = _coverageState.CoverageValue
                 End If
 
                 If isSFrType3or4Trays Or isSFrType1Trays Then

@@ -103,7 +103,7 @@ Partial Public Class TrDTray
             Else : .ValveMatDensLbFt3 = ValveMatDensLbFt3
             End If
 
-            .NetRiseIn = RiserHtInM(FirstPanel2)
+            .NetRiseIn = NetRiseInches(FirstPanel2)
             .NetRiseStdIn = NetRiseStdIn(FirstPanel2)
 
             .VG9NetRiseIn = VG9NetRiseM / _unitConverter.MtoInCFac
@@ -335,7 +335,7 @@ Partial Public Class TrDTray
                 ' PnlA defaults to the first downcomer. The blocks below overwrite the mapping by
                 ' panel count: more than 2 panels reassigns A-C, and more than 4 panels reassigns
                 ' all six.
-                .PnlA.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
+                .PanelA.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
                 If (_panelCount > 1) Then
                     ApplyPanelSizing(SecondPanel2)
                 End If
@@ -343,29 +343,29 @@ Partial Public Class TrDTray
                     ' Kittel and disc-and-donut trays keep PnlA on the first downcomer. Other
                     ' 2-pass trays swap, so that PnlA takes the centre downcomer.
                     If (isKittelTray Or isDiscAndDonutTray) Then
-                        .PnlB.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
+                        .PanelB.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
                     Else
-                        .PnlA.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
-                        .PnlB.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
+                        .PanelA.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
+                        .PanelB.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
                     End If
                 End If
                 If (_panelCount > 2) Then
-                    .PnlA.AreaUDSqFt = FourthDowncomer.EscAreaSqFt
-                    .PnlB.AreaUDSqFt = ThirdDowncomer.EscAreaSqFt
-                    .PnlC.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
+                    .PanelA.AreaUDSqFt = FourthDowncomer.EscAreaSqFt
+                    .PanelB.AreaUDSqFt = ThirdDowncomer.EscAreaSqFt
+                    .PanelC.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
                     ApplyPanelSizing(ThirdPanel2)
                 End If
                 If (_panelCount > 3) Then
-                    .PnlD.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
+                    .PanelD.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
                     ApplyPanelSizing(FourthPanel2)
                 End If
                 If (_panelCount > 4) Then
-                    .PnlA.AreaUDSqFt = DcmSix.EscAreaSqFt
-                    .PnlB.AreaUDSqFt = ThirdDowncomer2.EscAreaSqFt
-                    .PnlC.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
-                    .PnlD.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
-                    .PnlE.AreaUDSqFt = FourthDowncomer.EscAreaSqFt
-                    .PnlF.AreaUDSqFt = ThirdDowncomer.EscAreaSqFt
+                    .PanelA.AreaUDSqFt = DcmSix.EscAreaSqFt
+                    .PanelB.AreaUDSqFt = ThirdDowncomer2.EscAreaSqFt
+                    .PanelC.AreaUDSqFt = CenterDowncomer.EscAreaSqFt
+                    .PanelD.AreaUDSqFt = FirstDowncomer.EscAreaSqFt
+                    .PanelE.AreaUDSqFt = FourthDowncomer.EscAreaSqFt
+                    .PanelF.AreaUDSqFt = ThirdDowncomer.EscAreaSqFt
                     ApplyPanelSizing(FifthPanel2)
                     ApplyPanelSizing(SixthPanel2)
                 End If
@@ -398,8 +398,8 @@ Partial Public Class TrDTray
 
                 ' blnDistOK and strWhyBalancesNotOK are outputs of TrayHydrCalc and are read back
                 ' right after the call.
-                TrayHydrCalc(_tray, .PnlA, .PnlB, .PnlC, .PnlD,
-                             .PnlE, .PnlF, blnDistOK, strWhyBalancesNotOK, blnCalcDrillPwrEvaporation)
+                TrayHydrCalc(_tray, .PanelA, .PanelB, .PanelC, .PanelD,
+                             .PanelE, .PanelF, blnDistOK, strWhyBalancesNotOK, blnCalcDrillPwrEvaporation)
 
                 .isDistributionWarning = Not blnDistOK
                 .strWhyBalancesNotOK = strWhyBalancesNotOK
@@ -411,7 +411,7 @@ Partial Public Class TrDTray
 
                 Dim pctActualJetFlood As Double
                 If (isKittelTray Or isDiscAndDonutTray) Then
-                    pctActualJetFlood = DesignLoad.PnlA.pctJetFldFinal
+                    pctActualJetFlood = DesignLoad.PanelA.pctJetFldFinal
                 Else
                     pctActualJetFlood = DesignLoad.pctJetFldFinal
                 End If
@@ -419,30 +419,30 @@ Partial Public Class TrDTray
                 ' The Nye insert heights, clearances and escape areas computed for the panels are
                 ' copied back onto the downcomer geometry, one block per active panel.
                 If (_isNyeInsertEnabled) Then
-                    DcmIn(FirstPanel2, False).NyeInsertHtIn = .PnlA.NyeInsertHtIn
-                    DcmIn(FirstPanel2, True).ClearanceIn = .PnlA.ClearanceIn
-                    FirstPanel2.ClearanceIn = .PnlA.ClearanceIn
-                    DcmIn(FirstPanel2, True).EscAreaSqFt = .PnlA.AreaUDSqFt
+                    DcmIn(FirstPanel2, False).NyeInsertHtIn = .PanelA.NyeInsertHtIn
+                    DcmIn(FirstPanel2, True).ClearanceIn = .PanelA.ClearanceIn
+                    FirstPanel2.ClearanceIn = .PanelA.ClearanceIn
+                    DcmIn(FirstPanel2, True).EscAreaSqFt = .PanelA.AreaUDSqFt
                     DcmIn(FirstPanel2, True).BtmEfChordLgtFt = FirstPanel2.DcmInBtmEfChordLgtFt
                     If (_panelCount > 1) Then
-                        DcmIn(SecondPanel2, False).NyeInsertHtIn = .PnlB.NyeInsertHtIn
-                        DcmIn(SecondPanel2, False).ClearanceIn = .PnlB.ClearanceIn
-                        SecondPanel2.ClearanceIn = .PnlB.ClearanceIn
-                        DcmIn(SecondPanel2, False).EscAreaSqFt = .PnlB.AreaUDSqFt
+                        DcmIn(SecondPanel2, False).NyeInsertHtIn = .PanelB.NyeInsertHtIn
+                        DcmIn(SecondPanel2, False).ClearanceIn = .PanelB.ClearanceIn
+                        SecondPanel2.ClearanceIn = .PanelB.ClearanceIn
+                        DcmIn(SecondPanel2, False).EscAreaSqFt = .PanelB.AreaUDSqFt
                         DcmIn(SecondPanel2, False).BtmEfChordLgtFt = SecondPanel2.DcmInBtmEfChordLgtFt
                     End If
                     If (_panelCount > 2) Then
-                        DcmIn(ThirdPanel2, False).NyeInsertHtIn = .PnlC.NyeInsertHtIn
-                        DcmIn(ThirdPanel2, False).ClearanceIn = .PnlC.ClearanceIn
-                        ThirdPanel2.ClearanceIn = .PnlC.ClearanceIn
-                        DcmIn(ThirdPanel2, False).EscAreaSqFt = .PnlC.AreaUDSqFt
+                        DcmIn(ThirdPanel2, False).NyeInsertHtIn = .PanelC.NyeInsertHtIn
+                        DcmIn(ThirdPanel2, False).ClearanceIn = .PanelC.ClearanceIn
+                        ThirdPanel2.ClearanceIn = .PanelC.ClearanceIn
+                        DcmIn(ThirdPanel2, False).EscAreaSqFt = .PanelC.AreaUDSqFt
                         DcmIn(ThirdPanel2, False).BtmEfChordLgtFt = ThirdPanel2.DcmInBtmEfChordLgtFt
                     End If
                     If (_panelCount > 3) Then
-                        DcmIn(FourthPanel2, False).NyeInsertHtIn = .PnlD.NyeInsertHtIn
-                        DcmIn(FourthPanel2, False).ClearanceIn = .PnlD.ClearanceIn
-                        FourthPanel2.ClearanceIn = .PnlD.ClearanceIn
-                        DcmIn(FourthPanel2, False).EscAreaSqFt = .PnlD.AreaUDSqFt
+                        DcmIn(FourthPanel2, False).NyeInsertHtIn = .PanelD.NyeInsertHtIn
+                        DcmIn(FourthPanel2, False).ClearanceIn = .PanelD.ClearanceIn
+                        FourthPanel2.ClearanceIn = .PanelD.ClearanceIn
+                        DcmIn(FourthPanel2, False).EscAreaSqFt = .PanelD.AreaUDSqFt
                         DcmIn(FourthPanel2, False).BtmEfChordLgtFt = FourthPanel2.DcmInBtmEfChordLgtFt
                     End If
                 End If
@@ -452,74 +452,74 @@ Partial Public Class TrDTray
                 ' Panels that share a downcomer always get the same flag.
                 Select Case _panelCount
                     Case 1
-                        If (FirstDowncomer.BtmNetAreaSqFt > .PnlA.AreaUDSqFt) Then
-                            .PnlA.isEscAreaOK = True
+                        If (FirstDowncomer.BtmNetAreaSqFt > .PanelA.AreaUDSqFt) Then
+                            .PanelA.isEscAreaOK = True
                         Else
-                            .PnlA.isEscAreaOK = False
+                            .PanelA.isEscAreaOK = False
                         End If
                     Case 2
-                        If (FirstDowncomer.BtmNetAreaSqFt > .PnlB.AreaUDSqFt) Then
-                            .PnlB.isEscAreaOK = True
+                        If (FirstDowncomer.BtmNetAreaSqFt > .PanelB.AreaUDSqFt) Then
+                            .PanelB.isEscAreaOK = True
                         Else
-                            .PnlB.isEscAreaOK = False
+                            .PanelB.isEscAreaOK = False
                         End If
 
-                        If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PnlA.AreaUDSqFt) Then
-                            .PnlA.isEscAreaOK = True
+                        If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PanelA.AreaUDSqFt) Then
+                            .PanelA.isEscAreaOK = True
                         Else
-                            .PnlA.isEscAreaOK = False
+                            .PanelA.isEscAreaOK = False
                         End If
 
                     Case 3, 4
-                        If (FirstDowncomer.BtmNetAreaSqFt > .PnlC.AreaUDSqFt) Then
-                            .PnlC.isEscAreaOK = True
+                        If (FirstDowncomer.BtmNetAreaSqFt > .PanelC.AreaUDSqFt) Then
+                            .PanelC.isEscAreaOK = True
                         Else
-                            .PnlC.isEscAreaOK = False
+                            .PanelC.isEscAreaOK = False
                         End If
 
-                        If (ThirdDowncomer.BtmNetAreaSqFt > .PnlB.AreaUDSqFt _
-                            And FourthDowncomer.BtmNetAreaSqFt > .PnlA.AreaUDSqFt) Then
-                            .PnlA.isEscAreaOK = True
-                            .PnlB.isEscAreaOK = True
+                        If (ThirdDowncomer.BtmNetAreaSqFt > .PanelB.AreaUDSqFt _
+                            And FourthDowncomer.BtmNetAreaSqFt > .PanelA.AreaUDSqFt) Then
+                            .PanelA.isEscAreaOK = True
+                            .PanelB.isEscAreaOK = True
                         Else
-                            .PnlA.isEscAreaOK = False
-                            .PnlB.isEscAreaOK = False
+                            .PanelA.isEscAreaOK = False
+                            .PanelB.isEscAreaOK = False
                         End If
 
                         If (_panelCount = 4) Then
-                            If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PnlD.AreaUDSqFt) Then
-                                .PnlD.isEscAreaOK = True
+                            If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PanelD.AreaUDSqFt) Then
+                                .PanelD.isEscAreaOK = True
                             Else
-                                .PnlD.isEscAreaOK = False
+                                .PanelD.isEscAreaOK = False
                             End If
                         End If
 
                     Case 6
-                        If (FirstDowncomer.BtmNetAreaSqFt > .PnlD.AreaUDSqFt) Then
-                            .PnlD.isEscAreaOK = True
+                        If (FirstDowncomer.BtmNetAreaSqFt > .PanelD.AreaUDSqFt) Then
+                            .PanelD.isEscAreaOK = True
                         Else
-                            .PnlD.isEscAreaOK = False
+                            .PanelD.isEscAreaOK = False
                         End If
                         ' In 6-pass, each off-centre downcomer is checked against the summed
                         ' escape areas of its two panels.
-                        If (ThirdDowncomer2.BtmNetAreaSqFt > .PnlA.AreaUDSqFt + .PnlB.AreaUDSqFt) Then
-                            .PnlA.isEscAreaOK = True
-                            .PnlB.isEscAreaOK = True
+                        If (ThirdDowncomer2.BtmNetAreaSqFt > .PanelA.AreaUDSqFt + .PanelB.AreaUDSqFt) Then
+                            .PanelA.isEscAreaOK = True
+                            .PanelB.isEscAreaOK = True
                         Else
-                            .PnlA.isEscAreaOK = False
-                            .PnlB.isEscAreaOK = False
+                            .PanelA.isEscAreaOK = False
+                            .PanelB.isEscAreaOK = False
                         End If
-                        If (ThirdDowncomer.BtmNetAreaSqFt > .PnlE.AreaUDSqFt + .PnlF.AreaUDSqFt) Then
-                            .PnlE.isEscAreaOK = True
-                            .PnlF.isEscAreaOK = True
+                        If (ThirdDowncomer.BtmNetAreaSqFt > .PanelE.AreaUDSqFt + .PanelF.AreaUDSqFt) Then
+                            .PanelE.isEscAreaOK = True
+                            .PanelF.isEscAreaOK = True
                         Else
-                            .PnlE.isEscAreaOK = False
-                            .PnlF.isEscAreaOK = False
+                            .PanelE.isEscAreaOK = False
+                            .PanelF.isEscAreaOK = False
                         End If
-                        If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PnlC.AreaUDSqFt) Then
-                            .PnlC.isEscAreaOK = True
+                        If ((CenterDowncomer.BtmNetAreaSqFt / 2) > .PanelC.AreaUDSqFt) Then
+                            .PanelC.isEscAreaOK = True
                         Else
-                            .PnlC.isEscAreaOK = False
+                            .PanelC.isEscAreaOK = False
                         End If
 
                 End Select
@@ -554,84 +554,84 @@ Partial Public Class TrDTray
 
                 ' These are sums weighted by each active panel's rtActiveArea; inactive panels add
                 ' nothing.
-                Dim UnitAreaSum As Double = .PnlA.UnitRefLights * FirstPanel2.rtActiveArea
-                If (_panelCount > 1) Then UnitAreaSum = UnitAreaSum + .PnlB.UnitRefLights * SecondPanel2.rtActiveArea
-                If (_panelCount > 2) Then UnitAreaSum = UnitAreaSum + .PnlC.UnitRefLights * ThirdPanel2.rtActiveArea
-                If (_panelCount > 3) Then UnitAreaSum = UnitAreaSum + .PnlD.UnitRefLights * FourthPanel2.rtActiveArea
+                Dim UnitAreaSum As Double = .PanelA.UnitRefLights * FirstPanel2.rtActiveArea
+                If (_panelCount > 1) Then UnitAreaSum = UnitAreaSum + .PanelB.UnitRefLights * SecondPanel2.rtActiveArea
+                If (_panelCount > 2) Then UnitAreaSum = UnitAreaSum + .PanelC.UnitRefLights * ThirdPanel2.rtActiveArea
+                If (_panelCount > 3) Then UnitAreaSum = UnitAreaSum + .PanelD.UnitRefLights * FourthPanel2.rtActiveArea
                 If (_panelCount > 4) Then
-                    UnitAreaSum = UnitAreaSum + .PnlE.UnitRefLights * FifthPanel2.rtActiveArea
-                    UnitAreaSum = UnitAreaSum + .PnlF.UnitRefLights * SixthPanel2.rtActiveArea
+                    UnitAreaSum = UnitAreaSum + .PanelE.UnitRefLights * FifthPanel2.rtActiveArea
+                    UnitAreaSum = UnitAreaSum + .PanelF.UnitRefLights * SixthPanel2.rtActiveArea
                 End If
 
                 .UnitRefLights = UnitAreaSum
 
-                UnitAreaSum = .PnlA.UnitRefHeavys * FirstPanel2.rtActiveArea
-                If (_panelCount > 1) Then UnitAreaSum = UnitAreaSum + .PnlB.UnitRefHeavys * SecondPanel2.rtActiveArea
-                If (_panelCount > 2) Then UnitAreaSum = UnitAreaSum + .PnlC.UnitRefHeavys * ThirdPanel2.rtActiveArea
-                If (_panelCount > 3) Then UnitAreaSum = UnitAreaSum + .PnlD.UnitRefHeavys * FourthPanel2.rtActiveArea
+                UnitAreaSum = .PanelA.UnitRefHeavys * FirstPanel2.rtActiveArea
+                If (_panelCount > 1) Then UnitAreaSum = UnitAreaSum + .PanelB.UnitRefHeavys * SecondPanel2.rtActiveArea
+                If (_panelCount > 2) Then UnitAreaSum = UnitAreaSum + .PanelC.UnitRefHeavys * ThirdPanel2.rtActiveArea
+                If (_panelCount > 3) Then UnitAreaSum = UnitAreaSum + .PanelD.UnitRefHeavys * FourthPanel2.rtActiveArea
                 If (_panelCount > 4) Then
-                    UnitAreaSum = UnitAreaSum + .PnlE.UnitRefHeavys * FifthPanel2.rtActiveArea
-                    UnitAreaSum = UnitAreaSum + .PnlF.UnitRefHeavys * SixthPanel2.rtActiveArea
+                    UnitAreaSum = UnitAreaSum + .PanelE.UnitRefHeavys * FifthPanel2.rtActiveArea
+                    UnitAreaSum = UnitAreaSum + .PanelF.UnitRefHeavys * SixthPanel2.rtActiveArea
                 End If
 
                 .UnitRefHeavys = UnitAreaSum
 
-                CalculatePanelLoads(.PnlA, FirstPanel2)
+                CalculatePanelLoads(.PanelA, FirstPanel2)
 
                 ' The guard avoids dividing by zero. With no projected weir length, LoadInPrjWeir1
                 ' keeps its reset value. For example, a load of 10 with a 4 ft outlet and a 5 ft
                 ' projection gives 8.
                 If (FirstPanel2.WeirPrjLgtFt > 0) Then
-                    .LoadInPrjWeir1 = .PnlA.LoadInWeirWithoutBypass * (FirstPanel2.WeirLgtOutletFt / FirstPanel2.WeirPrjLgtFt)
+                    .LoadInPrjWeir1 = .PanelA.LoadInWeirWithoutBypass * (FirstPanel2.WeirLgtOutletFt / FirstPanel2.WeirPrjLgtFt)
                 End If
 
                 ' The maximum starts from PnlA and is raised by each later active panel.
-                .MaxLoadInBtmChord = .PnlA.LoadInBtmChord
+                .MaxLoadInBtmChord = .PanelA.LoadInBtmChord
 
 
                 ' Panel counts not listed here leave FHSafeDesignFtS unset. Every listed case gets
                 ' the same value from the tray spacing.
                 Select Case _panelCount
                     Case 1
-                        .PnlA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
                     Case 2
-                        .PnlA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlB.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelB.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
                     Case 3
-                        .PnlA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlB.FHSafeDesignFtS = .PnlA.FHSafeDesignFtS
-                        .PnlC.FHSafeDesignFtS = .PnlA.FHSafeDesignFtS
+                        .PanelA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelB.FHSafeDesignFtS = .PanelA.FHSafeDesignFtS
+                        .PanelC.FHSafeDesignFtS = .PanelA.FHSafeDesignFtS
                     Case 4
-                        .PnlA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlB.FHSafeDesignFtS = .PnlA.FHSafeDesignFtS
-                        .PnlC.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlD.FHSafeDesignFtS = .PnlC.FHSafeDesignFtS
+                        .PanelA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelB.FHSafeDesignFtS = .PanelA.FHSafeDesignFtS
+                        .PanelC.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelD.FHSafeDesignFtS = .PanelC.FHSafeDesignFtS
                     Case 6
-                        .PnlA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlB.FHSafeDesignFtS = .PnlA.FHSafeDesignFtS
-                        .PnlC.FHSafeDesignFtS = .PnlA.FHSafeDesignFtS
-                        .PnlD.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
-                        .PnlE.FHSafeDesignFtS = .PnlD.FHSafeDesignFtS
-                        .PnlF.FHSafeDesignFtS = .PnlD.FHSafeDesignFtS
+                        .PanelA.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelB.FHSafeDesignFtS = .PanelA.FHSafeDesignFtS
+                        .PanelC.FHSafeDesignFtS = .PanelA.FHSafeDesignFtS
+                        .PanelD.FHSafeDesignFtS = _tray.FHSafeDesignFtS(SpacingAboveIn)
+                        .PanelE.FHSafeDesignFtS = .PanelD.FHSafeDesignFtS
+                        .PanelF.FHSafeDesignFtS = .PanelD.FHSafeDesignFtS
                 End Select
 
                 If (_panelCount > 1) Then
-                    CalculatePanelLoads(.PnlB, SecondPanel2)
-                    If (.PnlB.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PnlB.LoadInBtmChord
+                    CalculatePanelLoads(.PanelB, SecondPanel2)
+                    If (.PanelB.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PanelB.LoadInBtmChord
                 End If
                 If (_panelCount > 2) Then
-                    CalculatePanelLoads(.PnlC, ThirdPanel2)
-                    If (.PnlC.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PnlC.LoadInBtmChord
+                    CalculatePanelLoads(.PanelC, ThirdPanel2)
+                    If (.PanelC.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PanelC.LoadInBtmChord
                 End If
                 If (_panelCount > 3) Then
-                    CalculatePanelLoads(.PnlD, FourthPanel2)
-                    If (.PnlD.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PnlD.LoadInBtmChord
+                    CalculatePanelLoads(.PanelD, FourthPanel2)
+                    If (.PanelD.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PanelD.LoadInBtmChord
                 End If
                 If (_panelCount > 4) Then
-                    CalculatePanelLoads(.PnlE, FifthPanel2)
-                    CalculatePanelLoads(.PnlF, SixthPanel2)
-                    If (.PnlE.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PnlE.LoadInBtmChord
-                    If (.PnlF.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PnlF.LoadInBtmChord
+                    CalculatePanelLoads(.PanelE, FifthPanel2)
+                    CalculatePanelLoads(.PanelF, SixthPanel2)
+                    If (.PanelE.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PanelE.LoadInBtmChord
+                    If (.PanelF.LoadInBtmChord > .MaxLoadInBtmChord) Then .MaxLoadInBtmChord = .PanelF.LoadInBtmChord
                 End If
 
                 .isLiquidTightConstruction = False
@@ -673,64 +673,64 @@ Partial Public Class TrDTray
                     ' so the splits are not cleared.
                     ResetZoneResults(DesignLoad)
 
-                    .PnlA.rtLiqFlow = Zone.PnlA.rtLiqFlow
-                    .PnlB.rtLiqFlow = Zone.PnlB.rtLiqFlow
-                    .PnlC.rtLiqFlow = Zone.PnlC.rtLiqFlow
-                    .PnlD.rtLiqFlow = Zone.PnlD.rtLiqFlow
-                    .PnlE.rtLiqFlow = Zone.PnlE.rtLiqFlow
-                    .PnlF.rtLiqFlow = Zone.PnlF.rtLiqFlow
-                    .PnlA.rtVapFlow = Zone.PnlA.rtVapFlow
-                    .PnlB.rtVapFlow = Zone.PnlB.rtVapFlow
-                    .PnlC.rtVapFlow = Zone.PnlC.rtVapFlow
-                    .PnlD.rtVapFlow = Zone.PnlD.rtVapFlow
-                    .PnlE.rtVapFlow = Zone.PnlE.rtVapFlow
-                    .PnlF.rtVapFlow = Zone.PnlF.rtVapFlow
-                    .PnlA.rtVapFlowNyeIns = Zone.PnlA.rtVapFlowNyeIns
-                    .PnlB.rtVapFlowNyeIns = Zone.PnlB.rtVapFlowNyeIns
-                    .PnlC.rtVapFlowNyeIns = Zone.PnlC.rtVapFlowNyeIns
-                    .PnlD.rtVapFlowNyeIns = Zone.PnlD.rtVapFlowNyeIns
-                    .PnlE.rtVapFlowNyeIns = Zone.PnlE.rtVapFlowNyeIns
-                    .PnlF.rtVapFlowNyeIns = Zone.PnlF.rtVapFlowNyeIns
+                    .PanelA.rtLiqFlow = Zone.PanelA.rtLiqFlow
+                    .PanelB.rtLiqFlow = Zone.PanelB.rtLiqFlow
+                    .PanelC.rtLiqFlow = Zone.PanelC.rtLiqFlow
+                    .PanelD.rtLiqFlow = Zone.PanelD.rtLiqFlow
+                    .PanelE.rtLiqFlow = Zone.PanelE.rtLiqFlow
+                    .PanelF.rtLiqFlow = Zone.PanelF.rtLiqFlow
+                    .PanelA.rtVapFlow = Zone.PanelA.rtVapFlow
+                    .PanelB.rtVapFlow = Zone.PanelB.rtVapFlow
+                    .PanelC.rtVapFlow = Zone.PanelC.rtVapFlow
+                    .PanelD.rtVapFlow = Zone.PanelD.rtVapFlow
+                    .PanelE.rtVapFlow = Zone.PanelE.rtVapFlow
+                    .PanelF.rtVapFlow = Zone.PanelF.rtVapFlow
+                    .PanelA.rtVapFlowNyeIns = Zone.PanelA.rtVapFlowNyeIns
+                    .PanelB.rtVapFlowNyeIns = Zone.PanelB.rtVapFlowNyeIns
+                    .PanelC.rtVapFlowNyeIns = Zone.PanelC.rtVapFlowNyeIns
+                    .PanelD.rtVapFlowNyeIns = Zone.PanelD.rtVapFlowNyeIns
+                    .PanelE.rtVapFlowNyeIns = Zone.PanelE.rtVapFlowNyeIns
+                    .PanelF.rtVapFlowNyeIns = Zone.PanelF.rtVapFlowNyeIns
 
-                    .PnlA.rtDcmLiqFlow = Zone.PnlA.rtDcmLiqFlow
-                    .PnlB.rtDcmLiqFlow = Zone.PnlB.rtDcmLiqFlow
-                    .PnlC.rtDcmLiqFlow = Zone.PnlC.rtDcmLiqFlow
-                    .PnlD.rtDcmLiqFlow = Zone.PnlD.rtDcmLiqFlow
-                    .PnlE.rtDcmLiqFlow = Zone.PnlE.rtDcmLiqFlow
-                    .PnlF.rtDcmLiqFlow = Zone.PnlF.rtDcmLiqFlow
+                    .PanelA.rtDcmLiqFlow = Zone.PanelA.rtDcmLiqFlow
+                    .PanelB.rtDcmLiqFlow = Zone.PanelB.rtDcmLiqFlow
+                    .PanelC.rtDcmLiqFlow = Zone.PanelC.rtDcmLiqFlow
+                    .PanelD.rtDcmLiqFlow = Zone.PanelD.rtDcmLiqFlow
+                    .PanelE.rtDcmLiqFlow = Zone.PanelE.rtDcmLiqFlow
+                    .PanelF.rtDcmLiqFlow = Zone.PanelF.rtDcmLiqFlow
 
-                    .PnlA.rtDcmVapFlow = Zone.PnlA.rtDcmVapFlow
-                    .PnlB.rtDcmVapFlow = Zone.PnlB.rtDcmVapFlow
-                    .PnlC.rtDcmVapFlow = Zone.PnlC.rtDcmVapFlow
-                    .PnlD.rtDcmVapFlow = Zone.PnlD.rtDcmVapFlow
-                    .PnlE.rtDcmVapFlow = Zone.PnlE.rtDcmVapFlow
-                    .PnlF.rtDcmVapFlow = Zone.PnlF.rtDcmVapFlow
+                    .PanelA.rtDcmVapFlow = Zone.PanelA.rtDcmVapFlow
+                    .PanelB.rtDcmVapFlow = Zone.PanelB.rtDcmVapFlow
+                    .PanelC.rtDcmVapFlow = Zone.PanelC.rtDcmVapFlow
+                    .PanelD.rtDcmVapFlow = Zone.PanelD.rtDcmVapFlow
+                    .PanelE.rtDcmVapFlow = Zone.PanelE.rtDcmVapFlow
+                    .PanelF.rtDcmVapFlow = Zone.PanelF.rtDcmVapFlow
 
-                    .PnlA.AreaUDSqFt = Zone.PnlA.AreaUDSqFt
-                    .PnlB.AreaUDSqFt = Zone.PnlB.AreaUDSqFt
-                    .PnlC.AreaUDSqFt = Zone.PnlC.AreaUDSqFt
-                    .PnlD.AreaUDSqFt = Zone.PnlD.AreaUDSqFt
-                    .PnlE.AreaUDSqFt = Zone.PnlE.AreaUDSqFt
-                    .PnlF.AreaUDSqFt = Zone.PnlF.AreaUDSqFt
+                    .PanelA.AreaUDSqFt = Zone.PanelA.AreaUDSqFt
+                    .PanelB.AreaUDSqFt = Zone.PanelB.AreaUDSqFt
+                    .PanelC.AreaUDSqFt = Zone.PanelC.AreaUDSqFt
+                    .PanelD.AreaUDSqFt = Zone.PanelD.AreaUDSqFt
+                    .PanelE.AreaUDSqFt = Zone.PanelE.AreaUDSqFt
+                    .PanelF.AreaUDSqFt = Zone.PanelF.AreaUDSqFt
 
                     If (_isDetailDesign) Then
                         ' In detail design the ratio is 1 plus the Nye vapour fraction; for
                         ' example, 0.05 gives 1.05. Only panels A-D get a ratio.
-                        .PnlA.NyeRatio = 1 + Zone.PnlA.rtVapFlowNyeIns
-                        .PnlB.NyeRatio = 1 + Zone.PnlB.rtVapFlowNyeIns
-                        .PnlC.NyeRatio = 1 + Zone.PnlC.rtVapFlowNyeIns
-                        .PnlD.NyeRatio = 1 + Zone.PnlD.rtVapFlowNyeIns
+                        .PanelA.NyeRatio = 1 + Zone.PanelA.rtVapFlowNyeIns
+                        .PanelB.NyeRatio = 1 + Zone.PanelB.rtVapFlowNyeIns
+                        .PanelC.NyeRatio = 1 + Zone.PanelC.rtVapFlowNyeIns
+                        .PanelD.NyeRatio = 1 + Zone.PanelD.rtVapFlowNyeIns
                     Else
-                        .PnlA.NyeRatio = Zone.PnlA.NyeRatio
-                        .PnlB.NyeRatio = Zone.PnlB.NyeRatio
-                        .PnlC.NyeRatio = Zone.PnlC.NyeRatio
-                        .PnlD.NyeRatio = Zone.PnlD.NyeRatio
+                        .PanelA.NyeRatio = Zone.PanelA.NyeRatio
+                        .PanelB.NyeRatio = Zone.PanelB.NyeRatio
+                        .PanelC.NyeRatio = Zone.PanelC.NyeRatio
+                        .PanelD.NyeRatio = Zone.PanelD.NyeRatio
                     End If
 
                     ' isDesignSet stays True on the shared _tray after this call.
                     _tray.isDesignSet = True
-                    TrayHydrCalc85(_tray, FirstPanel2, SecondPanel2, ThirdPanel2, FourthPanel2, FifthPanel2, SixthPanel2, .PnlA, _
-                                   .PnlB, .PnlC, .PnlD, .PnlE, .PnlF)
+                    TrayHydrCalc85(_tray, FirstPanel2, SecondPanel2, ThirdPanel2, FourthPanel2, FifthPanel2, SixthPanel2, .PanelA, _
+                                   .PanelB, .PanelC, .PanelD, .PanelE, .PanelF)
                 End If
 
                 ' Backups map from panels to downcomer positions. Off-centre and off-side
@@ -738,48 +738,48 @@ Partial Public Class TrDTray
                 ' 11 in.
                 Select Case intPasses
                     Case 1
-                        Zone.DcmSide.Backup85In = .PnlA.BackupInFinal
-                        Zone.DcmSide.Backup85TR101In = .PnlA.BackupInTR101
-                        Zone.DcmSide.Backup85TR123In = .PnlA.BackupInTR123
+                        Zone.DcmSide.Backup85In = .PanelA.BackupInFinal
+                        Zone.DcmSide.Backup85TR101In = .PanelA.BackupInTR101
+                        Zone.DcmSide.Backup85TR123In = .PanelA.BackupInTR123
 
                     Case 2
-                        Zone.DcmSide.Backup85In = .PnlB.BackupInFinal
-                        Zone.DcmSide.Backup85TR101In = .PnlB.BackupInTR101
-                        Zone.DcmSide.Backup85TR123In = .PnlB.BackupInTR123
-                        Zone.DcmCenter.Backup85In = .PnlA.BackupInFinal
-                        Zone.DcmCenter.Backup85TR101In = .PnlA.BackupInTR101
-                        Zone.DcmCenter.Backup85TR123In = .PnlA.BackupInTR123
+                        Zone.DcmSide.Backup85In = .PanelB.BackupInFinal
+                        Zone.DcmSide.Backup85TR101In = .PanelB.BackupInTR101
+                        Zone.DcmSide.Backup85TR123In = .PanelB.BackupInTR123
+                        Zone.DcmCenter.Backup85In = .PanelA.BackupInFinal
+                        Zone.DcmCenter.Backup85TR101In = .PanelA.BackupInTR101
+                        Zone.DcmCenter.Backup85TR123In = .PanelA.BackupInTR123
 
                     Case 3, 4
-                        Zone.DcmSide.Backup85In = .PnlC.BackupInFinal
-                        Zone.DcmSide.Backup85TR101In = .PnlC.BackupInTR101
-                        Zone.DcmSide.Backup85TR123In = .PnlC.BackupInTR123
+                        Zone.DcmSide.Backup85In = .PanelC.BackupInFinal
+                        Zone.DcmSide.Backup85TR101In = .PanelC.BackupInTR101
+                        Zone.DcmSide.Backup85TR123In = .PanelC.BackupInTR123
 
-                        Zone.DcmOffCenter.Backup85In = (.PnlA.BackupInFinal + .PnlB.BackupInFinal) / 2
-                        Zone.DcmOffCenter.Backup85TR101In = (.PnlA.BackupInTR101 + .PnlB.BackupInTR101) / 2
-                        Zone.DcmOffCenter.Backup85TR123In = (.PnlA.BackupInTR123 + .PnlB.BackupInTR123) / 2
+                        Zone.DcmOffCenter.Backup85In = (.PanelA.BackupInFinal + .PanelB.BackupInFinal) / 2
+                        Zone.DcmOffCenter.Backup85TR101In = (.PanelA.BackupInTR101 + .PanelB.BackupInTR101) / 2
+                        Zone.DcmOffCenter.Backup85TR123In = (.PanelA.BackupInTR123 + .PanelB.BackupInTR123) / 2
 
                         If (intPasses = 4) Then
-                            Zone.DcmCenter.Backup85In = .PnlD.BackupInFinal
-                            Zone.DcmCenter.Backup85TR101In = .PnlD.BackupInTR101
-                            Zone.DcmCenter.Backup85TR123In = .PnlD.BackupInTR123
+                            Zone.DcmCenter.Backup85In = .PanelD.BackupInFinal
+                            Zone.DcmCenter.Backup85TR101In = .PanelD.BackupInTR101
+                            Zone.DcmCenter.Backup85TR123In = .PanelD.BackupInTR123
                         End If
                     Case 6
-                        Zone.DcmSide.Backup85In = .PnlD.BackupInFinal
-                        Zone.DcmSide.Backup85TR101In = .PnlD.BackupInTR101
-                        Zone.DcmSide.Backup85TR123In = .PnlD.BackupInTR123
+                        Zone.DcmSide.Backup85In = .PanelD.BackupInFinal
+                        Zone.DcmSide.Backup85TR101In = .PanelD.BackupInTR101
+                        Zone.DcmSide.Backup85TR123In = .PanelD.BackupInTR123
 
-                        Zone.DcmOffSide.Backup85In = (.PnlA.BackupInFinal + .PnlB.BackupInFinal) / 2
-                        Zone.DcmOffSide.Backup85TR101In = (.PnlA.BackupInTR101 + .PnlB.BackupInTR101) / 2
-                        Zone.DcmOffSide.Backup85TR123In = (.PnlA.BackupInTR123 + .PnlB.BackupInTR123) / 2
+                        Zone.DcmOffSide.Backup85In = (.PanelA.BackupInFinal + .PanelB.BackupInFinal) / 2
+                        Zone.DcmOffSide.Backup85TR101In = (.PanelA.BackupInTR101 + .PanelB.BackupInTR101) / 2
+                        Zone.DcmOffSide.Backup85TR123In = (.PanelA.BackupInTR123 + .PanelB.BackupInTR123) / 2
 
-                        Zone.DcmOffCenter.Backup85In = (.PnlE.BackupInFinal + .PnlF.BackupInFinal) / 2
-                        Zone.DcmOffCenter.Backup85TR101In = (.PnlE.BackupInTR101 + .PnlF.BackupInTR101) / 2
-                        Zone.DcmOffCenter.Backup85TR123In = (.PnlE.BackupInTR123 + .PnlF.BackupInTR123) / 2
+                        Zone.DcmOffCenter.Backup85In = (.PanelE.BackupInFinal + .PanelF.BackupInFinal) / 2
+                        Zone.DcmOffCenter.Backup85TR101In = (.PanelE.BackupInTR101 + .PanelF.BackupInTR101) / 2
+                        Zone.DcmOffCenter.Backup85TR123In = (.PanelE.BackupInTR123 + .PanelF.BackupInTR123) / 2
 
-                        Zone.DcmCenter.Backup85In = .PnlC.BackupInFinal
-                        Zone.DcmCenter.Backup85TR101In = .PnlC.BackupInTR101
-                        Zone.DcmCenter.Backup85TR123In = .PnlC.BackupInTR123
+                        Zone.DcmCenter.Backup85In = .PanelC.BackupInFinal
+                        Zone.DcmCenter.Backup85TR101In = .PanelC.BackupInTR101
+                        Zone.DcmCenter.Backup85TR123In = .PanelC.BackupInTR123
 
                 End Select
             End With

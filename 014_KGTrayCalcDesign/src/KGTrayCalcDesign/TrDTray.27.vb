@@ -8,39 +8,39 @@ Partial Public Class TrDTray
         'provides the Results by Input of Panel Code.  The Result class has that of Res in
         'the dimension coding system.
         With Dcm
-            ' Type 1 always gives FirstPanel and type 6 always gives FourthPanel. Types 2, 3 and 4
-            ' also depend on _panelCount, and any other type, e.g. 5, gives FifthPanel. For
-            ' example, type 2 with 6 panels gives SixthPanel, and type 4 with 6 panels gives
-            ' SecondPanel.
+            ' Type 1 always gives PanelA and type 6 always gives PanelD. Types 2, 3 and 4
+            ' also depend on _panelCount, and any other type, e.g. 5, gives PanelE. For
+            ' example, type 2 with 6 panels gives PanelF, and type 4 with 6 panels gives
+            ' PanelB.
             Select Case .intType
                 Case 1
-                    PnlResIn = FirstPanel
+                    PnlResIn = ResultZone.PanelA
                 Case 2
                     Select Case _panelCount
                         Case 2, 4
-                            PnlResIn = SecondPanel
+                            PnlResIn = ResultZone.PanelB
                         Case Else
-                            PnlResIn = SixthPanel
+                            PnlResIn = ResultZone.PanelF
                     End Select
                 Case 4
                     If _panelCount = 6 Then
-                        PnlResIn = SecondPanel
+                        PnlResIn = ResultZone.PanelB
                     Else
-                        PnlResIn = ThirdPanel
+                        PnlResIn = ResultZone.PanelC
                     End If
                 Case 3
                     Select Case _panelCount
                         Case 3
-                            PnlResIn = SecondPanel
+                            PnlResIn = ResultZone.PanelB
                         Case 4
-                            PnlResIn = FourthPanel
+                            PnlResIn = ResultZone.PanelD
                         Case Else
-                            PnlResIn = ThirdPanel
+                            PnlResIn = ResultZone.PanelC
                     End Select
                 Case 6
-                    PnlResIn = FourthPanel
+                    PnlResIn = ResultZone.PanelD
                 Case Else
-                    PnlResIn = FifthPanel
+                    PnlResIn = ResultZone.PanelE
             End Select
 
         End With

@@ -721,7 +721,7 @@ Partial Public Class TrDTray
         NetRiseM(FirstPanel2) = 0
         VG9NetRiseM = 0
         VG19NetRiseM = 0
-        pctCoverageSet = 0
+        pctCoverageFPSet = 0
         _designSetting5 = 0
 
         _isVapTunnel = False

@@ -303,11 +303,11 @@ Namespace KGTrayCalcDesign
             Tray.intValveTypeNum = 16 Or _
             Tray.intValveTypeNum = 17 Or _
             Tray.intValveTypeNum = 18 Or Tray.intValveTypeNum = 11 Then
-            .pctLoadsAtWeepPointFinal = .pctLoadsAtWeepPointSellavik
-            .pctWeepFinal = .pctWeepSellavik
+            .pctLoadsAtWeepPointFinal = .pctLoadsAtWeepPointGlitsch
+            .pctWeepFinal = .pctWeepGlitsch
             'tray eff. is not known below flood.
-            .pctLeak25Final = .pctLeak25Sellavik
-            .pctDumpFinal = .pctDumpSellavik
+            .pctLeak25Final = .pctLeak25Glitsch
+            .pctDumpFinal = .pctDumpGlitsch
           ElseIf Tray.intValveTypeNum = 6 Then            'Bi-Frac in UF, with Bi-Flow formerly
             .pctWeepFinal = .pctWeepBiFrac
             .pctLoadsAtWeepPointFinal = 0.0
@@ -316,8 +316,8 @@ Namespace KGTrayCalcDesign
             .pctLoadsAtWeepPointFinal = .pctLoadsAtWeepPointFRIKER
             .pctWeepFinal = .pctWeepFRIKER
             'tray eff. is not known below flood.
-            .pctLeak25Final = .pctLeak25Sellavik
-            .pctDumpFinal = .pctDumpSellavik
+            .pctLeak25Final = .pctLeak25Glitsch
+            .pctDumpFinal = .pctDumpGlitsch
           End If
           ' This keeps the method-specific weep before the optional override below, so
           ' pctWeepFinalCurr never holds the pctWeepSFNewX value.

@@ -511,11 +511,11 @@ Partial Public Class TrDTray
 									STCount = 2
 									intFComp = intFComp - 1
 								Else
-									dblMoveVar = dblMoveVar + searchSteps(intFComp)
+									dblMoveVar = dblMoveVar + mFacAccum(intFComp)
 									dblDEPBuffer(1) = dblDEPBuffer(2)
 									STCount = 1
 								End If
-								dblDEPMinFound = dblMoveVar + searchSteps(intFComp)
+								dblDEPMinFound = dblMoveVar + mFacAccum(intFComp)
 							Else
 								If dblDEPBuffer(2) < dblDEPBuffer(1) Then
 									' 1/144 matches the starting StepSize of 0.006944444.
@@ -533,7 +533,7 @@ Partial Public Class TrDTray
 							dblDEPBuffer(2) = dblBackupError
 							intFComp = intFComp - 1
 							STCount = 2
-							dblDEPMinFound = dblMoveVar + searchSteps(intFComp)
+							dblDEPMinFound = dblMoveVar + mFacAccum(intFComp)
 						Case 3
 							' Worse than the reference: the step is halved, unless an improvement
 							' was already found, in which case refinement starts.
@@ -542,7 +542,7 @@ Partial Public Class TrDTray
 									dblMoveVar = 0
 									intVTComp = 2
 									intFComp = 9
-									dblDEPMinFound = searchSteps(intFComp)
+									dblDEPMinFound = mFacAccum(intFComp)
 								Else
 									StepSize = StepSize * 0.5
 									' An error over 100 times the reference also cuts the step by
@@ -561,7 +561,7 @@ Partial Public Class TrDTray
 									dblMoveVar = 0
 									intVTComp = 2
 									intFComp = 9
-									dblDEPMinFound = searchSteps(intFComp)
+									dblDEPMinFound = mFacAccum(intFComp)
 								Else
 									dblDEPMax = dblBackupError
 									blnDEPMaxFound = True

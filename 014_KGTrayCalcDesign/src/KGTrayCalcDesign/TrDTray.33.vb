@@ -344,7 +344,7 @@ Partial Public Class TrDTray
 
     Public ReadOnly Property isSFrType3Trays() As Boolean
         Get
-            Return _isSFrType3Trays
+            Return FirstDowncomer.isSFType3
         End Get
     End Property
 

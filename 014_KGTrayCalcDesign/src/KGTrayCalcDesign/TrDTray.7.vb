@@ -517,7 +517,7 @@ Partial Public Class TrDTray
 
   Public ReadOnly Property isUnitsOK() As Boolean
     Get
-      isUnitsOK = _isUnitsOK
+      isUnitsOK = _allUnitsDensOK
 
     End Get
   End Property

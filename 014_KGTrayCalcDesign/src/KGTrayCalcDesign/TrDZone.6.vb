@@ -228,12 +228,12 @@ Partial Public Class TrDZone
 	Public ReadOnly Property pctFldKRendabex960() As Double
 		Get
 			'Return the highest flood from the RENDABEX 960 correlation
-			Dim Result As Double = _firstPanel.pctFldKRendabex960
-			If _passCount > 1 And Result < _secondPanel.pctFldKRendabex960 Then Result = _secondPanel.pctFldKRendabex960
-			If _passCount > 2 And Result < _thirdPanel.pctFldKRendabex960 Then Result = _thirdPanel.pctFldKRendabex960
-			If _passCount > 3 And Result < _fourthPanel.pctFldKRendabex960 Then Result = _fourthPanel.pctFldKRendabex960
-			If _passCount > 4 And Result < _fifthPanel.pctFldKRendabex960 Then Result = _fifthPanel.pctFldKRendabex960
-			If _passCount > 5 And Result < _sixthPanel.pctFldKRendabex960 Then Result = _sixthPanel.pctFldKRendabex960
+			Dim Result As Double = _firstPanel.pctFldKKoch960
+			If _passCount > 1 And Result < _secondPanel.pctFldKKoch960 Then Result = _secondPanel.pctFldKKoch960
+			If _passCount > 2 And Result < _thirdPanel.pctFldKKoch960 Then Result = _thirdPanel.pctFldKKoch960
+			If _passCount > 3 And Result < _fourthPanel.pctFldKKoch960 Then Result = _fourthPanel.pctFldKKoch960
+			If _passCount > 4 And Result < _fifthPanel.pctFldKKoch960 Then Result = _fifthPanel.pctFldKKoch960
+			If _passCount > 5 And Result < _sixthPanel.pctFldKKoch960 Then Result = _sixthPanel.pctFldKKoch960
 			Return Result
 		End Get
 	End Property

@@ -1,5 +1,5 @@
 Namespace KGTrayCalcPDrop
-Public Class NormalProValveDrop
+Public Class PDrNorPro
     Dim cTrayFunc As New AlleRio.TrayFunc
     Dim cUConv As New VelteRio.UConv
 

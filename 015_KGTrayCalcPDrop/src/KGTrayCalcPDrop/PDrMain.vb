@@ -2,9 +2,9 @@ Namespace KGTrayCalcPDrop
 Public Class PDrMain
     Dim cPDrDry As New PressureDropDry
     Dim cPDrWet As New WetDropCalc
-    Dim cPDrNorPro As NormalProValveDrop
+    Dim cPDrNorPro As PDrNorPro
     Dim cPDrBubCap As PDrBubCap
-    Dim cPDrTR123 As New TrayPressureDropCalculator
+    Dim cPDrTR123 As New PDrTR123
 
     Dim cTrayFunc As New AlleRio.TrayFunc
 
@@ -63,7 +63,7 @@ Public Class PDrMain
             ' When isNewSFForProValves is False, the pro valve dry and wet drops overwrite the
             ' standard ones. When it is True, they are kept only in the PV fields.
             If Tray.isProValve = True Then
-                cPDrNorPro = New NormalProValveDrop
+                cPDrNorPro = New PDrNorPro
                 cPDrNorPro.PDropNorProCalc(Tray, Pnl, PnlRes)
                 cPDrNorPro = Nothing
 

@@ -6,12 +6,12 @@ Namespace KGTrayCalcPDrop
     Public Class PressureDropBackup
         Private aTFn As New TrayFunc
         Private aUC As New UConv
-        Private aNorPro As NormalProValveDrop
+        Private aNorPro As PDrNorPro
         '************************************************************************************************************************************
         Public Sub BackupCalcNew(ByVal Tray As wTray, ByVal Pnl As Panel, ByVal PnlUp As Panel, ByRef PnlRes As wPnlRes, ByVal PnlUpRes As wPnlRes)
             '************************************************************************************************************************************
             'This subroutine calculates:
-            '   - Backup going into Pnl in inches (PnlRes.BackupInBELLAVIA, PnlRes.BackupInTR101, PnlRes.BackupInSellavik)
+            '   - Backup going into Pnl in inches (PnlRes.BackupInBELLAVIA, PnlRes.BackupInTR101, PnlRes.BackupInGlitsch)
             '   - Backup BU4900 in inches (PnlRes.BackupBU4900In)
 
             'Function arguments:
@@ -200,17 +200,17 @@ Namespace KGTrayCalcPDrop
                 BackupIn = PnlRes.ClearLiqHtInStd + _
                         (PnlUpRes.PDropInStd + PnlRes.HeadLossInStd) * Tray.LiqDensFact
             End If
-            PnlRes.BackupInSellavik = BackupIn
+            PnlRes.BackupInGlitsch = BackupIn
 
             '*********************************************************************************************************************
             'Calculate backup BU4900In in inches
             '*********************************************************************************************************************
             PnlRes.BackupBU4900In = DCBackupBU4900In(Tray, Pnl, PnlUp, PnlRes, PnlUpRes)
 
-            ' For Nye trays, the BackupInSellavik value stored above is replaced. The outlet weir
+            ' For Nye trays, the BackupInGlitsch value stored above is replaced. The outlet weir
             ' clear height is swapped for the back pressure of the weir insert.
             If Tray.isNyeTrays Then
-                PnlRes.BackupInSellavik = BackupIn - WeirClearLiqHtIn + PnlRes.NyeWeirInsBackPresIn
+                PnlRes.BackupInGlitsch = BackupIn - WeirClearLiqHtIn + PnlRes.NyeWeirInsBackPresIn
                 PnlRes.NyeSealDiffIn = PnlRes.HeadLossInStd - PnlRes.NyeInsGapOverCrestIn
             End If
 

@@ -2,8 +2,8 @@ Imports AlleRio
 Imports VelteRio
 Imports KGTrayObjects
 
-Namespace LorriLio
-    Partial Public Class TrayPressureDropCalculator
+Namespace KGTrayCalcPDrop
+    Partial Public Class PDrTR123
 
         Private _trayFunctions As New AlleRio.TrayFunc
         Private m_UConv As New VelteRio.UConv
@@ -921,7 +921,7 @@ Namespace LorriLio
                                       ByRef LiqRate As Double, ByVal CffJetDensM3 As Double, ByVal ColChord As Double, _
                                       ByVal FloodLimit As Double, ByVal Ferff As Double, ByRef HeadLoss As Double, _
                                       Optional ByVal isHeadOnly As Boolean = False, Optional ByVal isMSD As Boolean = False)
-            Dim WeepPrev, dYa, dYb, EscVel As Double
+            Dim WeepPrev, dYa, dYb, EscVel, WeepMax As Double
             Dim AreaMean, AreaBtm, AreaTop, HydDia, WeepFrac, ShapeFac, DischCoeff, WeepCalc, JetVel As Double
             Dim VelGuess, VelPrev, StepHt, MixDens, VapLiqDens, Slope, HoleThk, PtHt, Frac, ResHead, WeepTol As Double
             Dim DensRatio, dStep, dTol, DensPrev, DensPt As Double

@@ -1,6 +1,6 @@
 Imports SylaVo
 
-Namespace SylaVo
+Namespace KGTrayObjects
 
 ''' <summary>
 ''' Results holder for one tray panel. Most numeric results are kept in one internal basis.
