@@ -56,7 +56,7 @@ Partial Public Class frmPackXL
 	
     Private Sub mnuWindowMain_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuWindowMain.Click
 		
-		' This raises the same CloseApplicationEvent(False) as cmdClose and mnuExit, so the host
+		' This raises the same CloseApplication(False) as cmdClose and mnuExit, so the host
 		' cannot tell these three apart from the event alone.
 		RaiseEvent CloseApplication(False)
 		
@@ -96,7 +96,7 @@ Partial Public Class frmPackXL
 	
     Private Sub ZoneName_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtZoneName0.Enter, txtZoneName4.Enter, txtZoneName3.Enter, txtZoneName2.Enter, txtZoneName1.Enter
         ' Enter passes only the Tag index and no field code, so every box for the same bed raises
-        ' the same call. The header boxes have no Enter handler and raise no SetCursorEvent.
+        ' the same call. The header boxes have no Enter handler and raise no SetCursor.
         RaiseEvent SetCursor(CShort(CType(eventSender, System.Windows.Forms.TextBox).Tag))
 	End Sub
 	

@@ -349,8 +349,10 @@ Public Class TrayFunc
     End Function
 
     ' ---------------------------------------------------------------- correlations
-    ' The constants of these correlations stand nowhere in the repo and are not public; they
-    ' give 0 (the callers' "no result" value) and are listed in the README as not computable here.
+    ' Kittel, B6B7New/FSCritCalc, FANew, the FRI system limits and Colwell: their constants stand
+    ' nowhere in the repo and are not public here; they give 0 (the callers' "no result" value) and
+    ' are listed in the README as not computable here. The notched weir and the equivalent valve
+    ' diameter follow from the weir equation and the valve geometry.
 
     Public Shared Function intKittelIndex(ByVal intValveType As Short, ByVal isCT As Boolean, ByVal SpacingIn As Double, ByVal PctOpenArea As Double) As Short
         Return 0
@@ -392,40 +394,87 @@ Public Class TrayFunc
         Return 0
     End Function
 
-    Public Shared Function HtOverNotchedWeirIn(ByVal LiqLoad As Double, ByVal Notches As Double, ByVal NotchAngleDeg As Double, ByVal NotchHeightIn As Double) As Double
-        Return 0
+    ''' <summary>
+    ''' Crest height (in) of a liquid flow (gpm) shared by a number of V-notches of the given
+    ''' angle, by the V-notch (Thomson) weir equation Q = 8/15 Cd sqrt(2g) tan(angle/2) h^2.5 with
+    ''' the usual discharge coefficient 0.585. No flow or no notches gives 0.
+    ''' </summary>
+    Public Shared Function HtOverNotchedWeirIn(ByVal LiqGPM As Double, ByVal Notches As Double, ByVal NotchAngleDeg As Double, ByVal NotchHeightIn As Double) As Double
+        Const C_CD As Double = 0.585
+        Dim dblTan As Double = Math.Tan(NotchAngleDeg * Math.PI / 360.0#)
+        Dim dblQNotchFt3S As Double
+
+        If LiqGPM <= 0 Or Notches <= 0 Or dblTan <= 0 Then Return 0
+        ' 1 ft3/s = 448.83 gpm
+        dblQNotchFt3S = LiqGPM / Notches / 448.83
+        Return 12.0# * (dblQNotchFt3S / (8.0# / 15.0# * C_CD * Math.Sqrt(2.0# * Gc) * dblTan)) ^ 0.4
     End Function
 
     Public Shared Function CalcLiqHtColwellM(ByVal VapDensFact As Double, ByVal FracOpenArea As Double, ByVal WeirHtM As Double, ByVal VapVelMS As Double,
-                                             ByVal LiqRateM3SM As Double, ByVal ChForDefl As Double, ByVal Factor As Double) As Double
+                                             ByVal LiqRateM3SM As Double, ByRef ChForDefl As Double, ByVal Factor As Double) As Double
         Return 0
     End Function
 
+    ''' <summary>
+    ''' Equivalent orifice diameter (in) of a lifted valve: the smaller of the hole area and the
+    ''' curtain area (hole rim times lift) taken as a circle. The valve type adds nothing here.
+    ''' </summary>
     Public Shared Function EqValveDiaCalc(ByVal NetRiseIn As Double, ByVal intValveType As Short, ByVal HoleDiaIn As Double, ByVal ValveDiaIn As Double) As Double
-        Return 0
+        Dim dblArea As Double = Math.Min(CircleAreaCalc(HoleDiaIn), Math.PI * HoleDiaIn * Math.Max(NetRiseIn, 0.0#))
+        Return CircleDiaCalc(dblArea)
     End Function
 
     ' ---------------------------------------------------------------- mist-eliminator areas
 
+    ''' <summary>
+    ''' Area of all elements of a zone: type 1 (round column) a circle of diameter Dia per
+    ''' element, type 5 (annular) a ring of width Width inside Dia. Other shapes give 0, which
+    ''' keeps the stored area.
+    ''' </summary>
     Public Shared Function TwrAreaCalc(ByVal intAreaType As Short, ByVal Dia As Double, ByVal Width As Double, ByVal StartDeg As Double, ByVal EndDeg As Double,
                                        ByVal intElements As Short, ByVal isElliDeg As Boolean, ByVal isAreaDeg As Boolean, ByVal isWidthMeas As Boolean) As Double
-        Return CircleAreaCalc(Dia)
+        Dim intN As Short = intElements
+
+        If intN < 1 Then intN = 1
+        Select Case intAreaType
+            Case 1
+                Return intN * CircleAreaCalc(Dia)
+            Case 5
+                If Width <= 0 Or Width > Dia / 2.0# Then Return 0
+                Return intN * (CircleAreaCalc(Dia) - CircleAreaCalc(Dia - 2.0# * Width))
+            Case Else
+                Return 0
+        End Select
     End Function
 
+    ''' <summary>
+    ''' Diameter of one element of a round column (type 1) from its area; other shapes have no
+    ''' diameter here (0).
+    ''' </summary>
     Public Shared Function TwrDiaCalc(ByVal intAreaType As Short, ByVal Area As Double) As Double
-        Return CircleDiaCalc(Area)
+        If intAreaType = 1 Then Return CircleDiaCalc(Area)
+        Return 0
     End Function
 
+    ''' <summary>
+    ''' Height of a rectangular pad (type 2, where height and width fix the area) from the zone
+    ''' area, the element count and an entered width; 0 otherwise.
+    ''' </summary>
     Public Shared Function HeightCalc(ByVal intAreaType As Short, ByVal Length As Double, ByVal Width As Double, ByVal PadAngleDeg As Double,
                                       ByVal TowerArea As Double, ByVal intElements As Short, ByVal isWidthSet As Boolean) As Double
-        Return 0
+        If intAreaType <> 2 Or Not isWidthSet Or Width <= 0 Or TowerArea <= 0 Then Return 0
+        Return TowerArea / Math.Max(intElements, 1S) / Width
     End Function
 
+    ''' <summary>Width of a rectangular pad (type 2) from an entered height, as HeightCalc.</summary>
     Public Shared Function WidthCalc(ByVal intAreaType As Short, ByVal Length As Double, ByVal Height As Double, ByVal PadAngleDeg As Double,
                                      ByVal TowerArea As Double, ByVal intElements As Short, ByVal isHeightSet As Boolean) As Double
-        Return 0
+        Return HeightCalc(intAreaType, Length, Height, PadAngleDeg, TowerArea, intElements, isHeightSet)
     End Function
 
+    ''' <summary>
+    ''' Inclination of a pad not entered: nothing in the program gives it, so 0 (not inclined).
+    ''' </summary>
     Public Shared Function PadAngleCalc(ByVal intAreaType As Short, ByVal Length As Double, ByVal Width As Double, ByVal Height As Double,
                                         ByVal TowerArea As Double, ByVal isRectangular As Boolean, ByVal isWidthSet As Boolean, ByVal isHeightSet As Boolean) As Double
         Return 0

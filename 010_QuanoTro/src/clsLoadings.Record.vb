@@ -248,7 +248,6 @@ Partial Public Class clsLoadings
         Public TraySpacingM As Double
         Public intQRates As Short
         Public intTrayType As Short
-        Public intVarType As Short
         Public isDesRating As Boolean
         Public isMaxRating As Boolean
         Public isMinRating As Boolean
@@ -397,6 +396,14 @@ Partial Public Class clsLoadings
             End Set
         End Property
         Public Property intPackingID As Short
+            Get
+                Return c8872e82d09852c25c60f807c3a50e37d
+            End Get
+            Set(ByVal Value As Short)
+                c8872e82d09852c25c60f807c3a50e37d = Value
+            End Set
+        End Property
+        Public Property intVarType As Short
             Get
                 Return c8872e82d09852c25c60f807c3a50e37d
             End Get

@@ -109,8 +109,8 @@ Partial Public Class LoadingsMain
             If .isValveMatDensF Then WriteLine(i, "MDNV = " & Format(.ValveMatDensKgM3 / 1000, "0.0000"))
             ' HUGA is written only when the heavy percentage is above zero, even if isHUnitF is
             ' set.
-            If .PnlA.pctHeavys > 0 Then
-                WriteLine(i, "PHVY = " & Format(.PnlA.pctHeavys, "0.00"))
+            If .FirstPanel.pctHeavys > 0 Then
+                WriteLine(i, "PHVY = " & Format(.FirstPanel.pctHeavys, "0.00"))
                 If .isHUnitF Then WriteLine(i, "HUGA = " & Format(.intHUnitGa, "0"))
             End If
             If .isTrayThkF Then WriteLine(i, "THKN = " & Format(.TrayThkM, "0.0000000"))
@@ -122,8 +122,8 @@ Partial Public Class LoadingsMain
             If .isUnitsDensF Then WriteLine(i, "UNID = " & Format(.UnitsDensPM2, "0.0000"))
             ' NETR is always written; NRRF repeats the same value when net rise is flagged,
             ' otherwise NRIN gives the index unless it is 4.
-            WriteLine(i, "NETR = " & Format(.NetRiseM(.PnlA), "0.0000000"))
-            If .isNetRiseF Then WriteLine(i, "NRRF = " & Format(.NetRiseM(.PnlA), "0.0000000")) Else If .intNetRiseIndexNew <> 4 Then WriteLine(i, "NRIN = " & Format(.intNetRiseIndexNew, "0"))
+            WriteLine(i, "NETR = " & Format(.NetRiseM(.FirstPanel), "0.0000000"))
+            If .isNetRiseF Then WriteLine(i, "NRRF = " & Format(.NetRiseM(.FirstPanel), "0.0000000")) Else If .intNetRiseIndexNew <> 4 Then WriteLine(i, "NRIN = " & Format(.intNetRiseIndexNew, "0"))
             If .isLowDPStyle = True Then WriteLine(i, "IDLW = 1")
             ' The side downcomer is always written; off-centre ones only for more than 2 passes,
             ' the centre one for 2 or 4 passes. For example, 3 passes gives side and off-centre,

@@ -64,9 +64,9 @@ Partial Public Class LoadingsMain
 
         'this routine will fill the name, description and tray numbers for loadings, packing and tray design
         For i = 0 To 4
-            txtZoneName(i).Text = mLoading.get_ZoneName(i)
-            txtDescription(i).Text = mLoading.get_Description(i)
-            txtTrayNumber(i).Text = mLoading.get_TrayBedNo(i)
+            txtZoneName(i).Text = mLoading.ZoneName(i)
+            txtDescription(i).Text = mLoading.Description(i)
+            txtTrayNumber(i).Text = mLoading.TrayBedNo(i)
             If isPackingActivated Then
                 txtZoneNamePack(i).Text = txtZoneName(i).Text
                 txtDescriptionPack(i).Text = txtDescription(i).Text
@@ -98,7 +98,7 @@ Partial Public Class LoadingsMain
     Private Sub ModifyZoneName(ByVal Index As Short, ByVal strTxNew As String)
 
         'back to the class
-        mLoading.set_ZoneName(Index, strTxNew)
+        mLoading.ZoneName(Index) = strTxNew
 
         ' The value is stored in the class first, so every form is refreshed from the stored value
         ' rather than from the typed text.
@@ -108,7 +108,7 @@ Partial Public Class LoadingsMain
     Private Sub ModifyDescription(ByVal Index As Short, ByVal strTxNew As String)
 
         'back to the class
-        mLoading.set_Description(Index, strTxNew)
+        mLoading.Description(Index) = strTxNew
 
         RefreshZoneHeaders()
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class LoadingsMain
     Private Sub ModifyTrayBedNo(ByVal Index As Short, ByVal strTxNew As String)
 
         'back to the class
-        mLoading.set_TrayBedNo(Index, strTxNew)
+        mLoading.TrayBedNo(Index) = strTxNew
 
         RefreshZoneHeaders()
     End Sub
@@ -273,8 +273,8 @@ Partial Public Class LoadingsMain
                 ' 5 from the load index.
                 txtTray(CShort(i + 5)).Visible = isThere
                 txtTray(CShort(i + 5)).Text = Format(TraySpacing(i), "0.00")
-                TrayStd.get_LoadByNumber(i).isLoadPresent = isThere
-                TrayHP.get_LoadByNumber(i).isLoadPresent = isThere
+                TrayStd.LoadByNumber(i).isLoadPresent = isThere
+                TrayHP.LoadByNumber(i).isLoadPresent = isThere
                 RefreshTrayResultsFields(i, isThere)
             Next i
         End If
@@ -312,12 +312,12 @@ Partial Public Class LoadingsMain
         '   not, returns the information from the first column "shown" in metric
         '   units
 
-        If mLoading.get_isTraySpacingF(intIndex) Then
-            TraySpacingM = mLoading.get_TraySpacingM(intIndex)
+        If mLoading.isTraySpacingF(intIndex) Then
+            TraySpacingM = mLoading.TraySpacingM(intIndex)
         Else
             ' A zone without its own spacing falls back to zone 0's stored value, even when zone 0
             ' is not flagged itself.
-            TraySpacingM = mLoading.get_TraySpacingM(0)
+            TraySpacingM = mLoading.TraySpacingM(0)
         End If
 
 
@@ -336,9 +336,9 @@ Partial Public Class LoadingsMain
             .isCalculationNeed = False
             For i = 0 To 4
                 'initialize all Zone loads
-                .get_LoadByNumber(i).isLoadPresent = False
+                .LoadByNumber(i).isLoadPresent = False
 
-                If mLoading.isValidLoad(i, "PACK") Then FillTrayLoad(i, .get_LoadByNumber(i))
+                If mLoading.isValidLoad(i, "PACK") Then FillTrayLoad(i, .LoadByNumber(i))
 
             Next
         End With
@@ -348,9 +348,9 @@ Partial Public Class LoadingsMain
             .isCalculationNeed = False
             For i = 0 To 4
                 'initialize all Zone loads
-                .get_LoadByNumber(i).isLoadPresent = False
+                .LoadByNumber(i).isLoadPresent = False
 
-                If mLoading.isValidLoad(i, "PACK") Then FillTrayLoad(i, .get_LoadByNumber(i))
+                If mLoading.isValidLoad(i, "PACK") Then FillTrayLoad(i, .LoadByNumber(i))
 
             Next
         End With
@@ -360,22 +360,22 @@ Partial Public Class LoadingsMain
     Private Sub FillTrayLoad(ByVal intLoadIndex As Short, ByRef DesignLoad As KGTrayCalcDesign.TrDZone)
 
         With DesignLoad
-            .VapRateKgHr = mLoading.get_VapMassRateKgHr(intLoadIndex, "PACK")
-            .VapDensKgM3 = mLoading.get_VapDensKgM3(intLoadIndex, "PACK")
+            .VapRateKgHr = mLoading.VapMassRateKgHr(intLoadIndex, "PACK")
+            .VapDensKgM3 = mLoading.VapDensKgM3(intLoadIndex, "PACK")
             ' Rates and densities come from the PACK set, while viscosities and surface tension
             ' come from the TRAY set.
-            .VapVisc = mLoading.get_VapVisc(intLoadIndex, "TRAY")
-            .LiqRateKgHr = mLoading.get_LiqMassRateKgHr(intLoadIndex, "PACK")
-            .LiqDensKgM3 = mLoading.get_LiqDensKgM3(intLoadIndex, "PACK")
-            .LiqVisc = mLoading.get_LiqVisc(intLoadIndex, "TRAY")
-            .SurfTen = mLoading.get_SurfTension(intLoadIndex, "TRAY")
+            .VapVisc = mLoading.VapVisc(intLoadIndex, "TRAY")
+            .LiqRateKgHr = mLoading.LiqMassRateKgHr(intLoadIndex, "PACK")
+            .LiqDensKgM3 = mLoading.LiqDensKgM3(intLoadIndex, "PACK")
+            .LiqVisc = mLoading.LiqVisc(intLoadIndex, "TRAY")
+            .SurfTen = mLoading.SurfTension(intLoadIndex, "TRAY")
             ' The system factor is always taken from zone 0, whatever intLoadIndex is.
-            .SystemFactor = mLoading.get_SystemFactor(0)
+            .SystemFactor = mLoading.SystemFactor(0)
             .SpacingM = TraySpacingM(intLoadIndex)
-            .PctMinVapRate = mLoading.get_pctMinLoadVap(intLoadIndex)
-            .PctMaxVapRate = mLoading.get_pctMaxLoadVap(intLoadIndex)
-            .PctMinLiqRate = mLoading.get_pctMinLoadLiq(intLoadIndex)
-            .PctMaxLiqRate = mLoading.get_pctMaxLoadLiq(intLoadIndex)
+            .PctMinVapRate = mLoading.pctMinLoadVap(intLoadIndex)
+            .PctMaxVapRate = mLoading.pctMaxLoadVap(intLoadIndex)
+            .PctMinLiqRate = mLoading.pctMinLoadLiq(intLoadIndex)
+            .PctMaxLiqRate = mLoading.pctMaxLoadLiq(intLoadIndex)
             ' A load counts as present only when both vapour and liquid mass rates are above zero;
             ' a zero or negative rate leaves the flag as the caller set it.
             If .VapRateKgHr > 0 And .LiqRateKgHr > 0 Then

@@ -485,7 +485,7 @@ Partial Public Class LoadingsMain
         End If
         If isUnitRefHere Then
             ' The Lt/Hvy title keys on pctHeavys above 0, the same test isHValveHere uses.
-            If TrayStd.PnlA.pctHeavys > 0 Then lblLineName(iUnitRef).Text = "Unit Reference (Lt/Hvy)" _
+            If TrayStd.FirstPanel.pctHeavys > 0 Then lblLineName(iUnitRef).Text = "Unit Reference (Lt/Hvy)" _
                     Else lblLineName(iUnitRef).Text = "Unit Reference"
             iUnitRef += 1
         End If
@@ -773,7 +773,7 @@ Partial Public Class LoadingsMain
         Get
             Dim isHere As Boolean = False
             If isHValveFieldHere Then
-                If TrayStd.PnlA.pctHeavys > 0 Then
+                If TrayStd.FirstPanel.pctHeavys > 0 Then
                     isHere = True
                 End If
             End If

@@ -246,14 +246,14 @@ Partial Public Class LoadingsMain
             ' The VG-0 net rise is clamped to 0.0035 to 0.00762 before the early exit below,
             ' so the limits hold even when the details form is not active.
             If TrayStd.isNetRiseF Then
-                If TrayStd.NetRiseM(TrayStd.PnlA) < 0.0035 Then
-                    TrayStd.NetRiseM(TrayStd.PnlA) = 0.0035
+                If TrayStd.NetRiseM(TrayStd.FirstPanel) < 0.0035 Then
+                    TrayStd.NetRiseM(TrayStd.FirstPanel) = 0.0035
                     Microsoft.VisualBasic.MsgBox(" Net Rise reset to minimum design value for VG-0 valves.")
                 End If
                 ' The upper test uses 0.00762001 so that a stored value equal to the maximum
                 ' does not reset and show the message again.
-                If TrayStd.NetRiseM(TrayStd.PnlA) > 0.00762001 Then
-                    TrayStd.NetRiseM(TrayStd.PnlA) = 0.00762
+                If TrayStd.NetRiseM(TrayStd.FirstPanel) > 0.00762001 Then
+                    TrayStd.NetRiseM(TrayStd.FirstPanel) = 0.00762
                     Microsoft.VisualBasic.MsgBox(" Net Rise reset to maximum design value for VG-0 valves.")
                 End If
             End If
@@ -268,7 +268,7 @@ Partial Public Class LoadingsMain
         With mfrmTrayDetails
 
             'Sets/updates Heavies check-box:
-            If TrayStd.PnlA.pctHeavys > 0 Then
+            If TrayStd.FirstPanel.pctHeavys > 0 Then
                 .chkHeavy.CheckState = CheckState.Checked
             Else
                 .chkHeavy.CheckState = CheckState.Unchecked
@@ -711,12 +711,12 @@ Partial Public Class LoadingsMain
                 .chkHeavy.Text = "Yes"
                 ' Turning heavies on sets 50% on all four panels. The on/off test reads panel
                 ' A only.
-                If TrayStd.PnlA.pctHeavys <> 50 Then
+                If TrayStd.FirstPanel.pctHeavys <> 50 Then
                     TrayStd.isHeaviesSet = True
-                    TrayStd.PnlA.pctHeavysSet = 50
-                    TrayStd.PnlB.pctHeavysSet = 50
-                    TrayStd.PnlC.pctHeavysSet = 50
-                    TrayStd.PnlD.pctHeavysSet = 50
+                    TrayStd.FirstPanel.pctHeavysSet = 50
+                    TrayStd.SecondPanel.pctHeavysSet = 50
+                    TrayStd.ThirdPanel.pctHeavysSet = 50
+                    TrayStd.FourthPanel.pctHeavysSet = 50
                     SetHvyValveField()
                     ' The check-box text and stored percentages change for internal changes
                     ' too, but recalculation happens only for user input.
@@ -728,9 +728,9 @@ Partial Public Class LoadingsMain
                 End If
             Else
                 .chkHeavy.Text = "No"
-                If TrayStd.PnlA.pctHeavys <> 0 Then
+                If TrayStd.FirstPanel.pctHeavys <> 0 Then
                     TrayStd.isHeaviesSet = False
-                    TrayStd.PnlA.pctHeavys = 0
+                    TrayStd.FirstPanel.pctHeavys = 0
                     SetHvyValveField()
                     If isUsersInput Then
                         isTrayDesignChange = True

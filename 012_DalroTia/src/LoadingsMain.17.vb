@@ -217,7 +217,7 @@ Partial Public Class LoadingsMain
 					Case 10	'Net Rise or Diameter, depending of valve type
 						If isVG0TypeValve() Then
 							intDec = "0.00"
-							pValue = .NetRise(.PnlA)
+							pValue = .NetRise(.FirstPanel)
 							blnIsRed = .isNetRiseF
 							lblTrayUnits(4).Visible = False
 							lblTrayUnits(7).Visible = True
@@ -231,7 +231,7 @@ Partial Public Class LoadingsMain
 								' Metres are converted to millimetres for display, for example
 								' 0.0125 m shows as "12.5". Units label 4 is paired with this
 								' value, and label 7 with the VG-0 value.
-								pValue = .NetRiseM(.PnlA) * 1000.0				'Code and object are designed based off of m
+								pValue = .NetRiseM(.FirstPanel) * 1000.0				'Code and object are designed based off of m
 								blnIsRed = .isNetRiseF
 								lblTrayUnits(4).Visible = True
 								lblTrayUnits(7).Visible = False
@@ -636,7 +636,7 @@ Partial Public Class LoadingsMain
 							intDec = Format(.UnitRefLights, "0")
 							' Heavys are appended only when panel A has heavys, for example "120 /
 							' 40".
-							If TrayStd.PnlA.pctHeavys > 0 Then intDec = intDec & " / " & Format(.UnitRefHeavys, "0")
+							If TrayStd.FirstPanel.pctHeavys > 0 Then intDec = intDec & " / " & Format(.UnitRefHeavys, "0")
 						Else
 							intDec = "N/A"
 							blnIsRed = True

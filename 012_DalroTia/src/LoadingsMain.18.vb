@@ -103,17 +103,17 @@ Partial Public Class LoadingsMain
                     Case 22 : If .intType <> 4 Then scr = Format(.ReceiveWdt, "0.00") : SF = .isReceiveWdtF And Not .SmpDepth > 0
                     Case 23, 44 'net
                         Select Case .intType
-                            Case 1 : scr = Format(TrayStd.PnlA.GrossActiveArea, "0.00")
-                            Case 2 : If TrayStd.intPasses = 2 Then scr = Format(TrayStd.PnlB.GrossActiveArea, "0.00") Else scr = Format(TrayStd.PnlD.GrossActiveArea, "0.00")
+                            Case 1 : scr = Format(TrayStd.FirstPanel.GrossActiveArea, "0.00")
+                            Case 2 : If TrayStd.intPasses = 2 Then scr = Format(TrayStd.SecondPanel.GrossActiveArea, "0.00") Else scr = Format(TrayStd.FourthPanel.GrossActiveArea, "0.00")
                             ' For off-center, 23 and 24 show panel B values, and 44 and 45 show
                             ' panel C values.
-                            Case Else : If .intType <> 3 Or i = 44 Then scr = Format(TrayStd.PnlC.GrossActiveArea, "0.00") Else scr = Format(TrayStd.PnlB.GrossActiveArea, "0.00")
+                            Case Else : If .intType <> 3 Or i = 44 Then scr = Format(TrayStd.ThirdPanel.GrossActiveArea, "0.00") Else scr = Format(TrayStd.SecondPanel.GrossActiveArea, "0.00")
                         End Select
                     Case 24, 45 'flow path
                         Select Case .intType
-                            Case 1 : scr = Format(TrayStd.PnlA.FlowPathLgt, "0.00")
-                            Case 2 : If TrayStd.intPasses = 2 Then scr = Format(TrayStd.PnlB.FlowPathLgt, "0.00") Else scr = Format(TrayStd.PnlD.FlowPathLgt, "0.00")
-                            Case Else : If .intType <> 3 Or i = 45 Then scr = Format(TrayStd.PnlC.FlowPathLgt, "0.00") Else scr = Format(TrayStd.PnlB.FlowPathLgt, "0.00")
+                            Case 1 : scr = Format(TrayStd.FirstPanel.FlowPathLgt, "0.00")
+                            Case 2 : If TrayStd.intPasses = 2 Then scr = Format(TrayStd.SecondPanel.FlowPathLgt, "0.00") Else scr = Format(TrayStd.FourthPanel.FlowPathLgt, "0.00")
+                            Case Else : If .intType <> 3 Or i = 45 Then scr = Format(TrayStd.ThirdPanel.FlowPathLgt, "0.00") Else scr = Format(TrayStd.SecondPanel.FlowPathLgt, "0.00")
                         End Select
                 End Select
                 ' "Null" is the skip marker: a textbox whose case produced nothing keeps its
@@ -160,7 +160,7 @@ Partial Public Class LoadingsMain
                 ' isUsersInput is cleared while the index is set from the stored net rise and then
                 ' forced back to True, not restored. The stored value is divided by 1000 before
                 ' lookup, e.g. 8000 selects index 2.
-                .cboNetRise.SelectedIndex = intNetRiseIndex(TrayStd.NetRiseM(TrayStd.PnlA) / 1000)
+                .cboNetRise.SelectedIndex = intNetRiseIndex(TrayStd.NetRiseM(TrayStd.FirstPanel) / 1000)
                 isUsersInput = True
                 .cboNetRise.Visible = True : .cboNetRise.BringToFront() : .cboNetRise.Focus()
             End With
@@ -168,7 +168,7 @@ Partial Public Class LoadingsMain
             With mfrmTrayDesign
                 .cmdNetRise.Visible = False
                 isUsersInput = False
-                .cboNetRise.SelectedIndex = intNetRiseIndex(TrayStd.NetRiseM(TrayStd.PnlA) / 1000)
+                .cboNetRise.SelectedIndex = intNetRiseIndex(TrayStd.NetRiseM(TrayStd.FirstPanel) / 1000)
                 isUsersInput = True
                 .cboNetRise.Visible = True : .cboNetRise.BringToFront() : .cboNetRise.Focus()
             End With
@@ -336,7 +336,7 @@ Partial Public Class LoadingsMain
 
     Private Sub ShowEstimationFrame()
         ' With fixed valves, estimation cannot run on a zero net rise on panel A.
-        If TrayStd.isFixedValves And TrayStd.NetRise(TrayStd.PnlA) = 0 Then
+        If TrayStd.isFixedValves And TrayStd.NetRise(TrayStd.FirstPanel) = 0 Then
             MsgBox("Please specify Net rise.") : Exit Sub
         End If
         If Not isOptimizationDefined Then mfrmOpt = New EvviVio.frmOpt : isOptimizationDefined = True

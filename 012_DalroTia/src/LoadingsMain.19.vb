@@ -382,7 +382,7 @@ Partial Public Class LoadingsMain
                     ' entry units. The 7.62001 test lets an entry of exactly 7.62 mm through
                     ' despite rounding in the conversion.
                     If isVG0TypeValve() Then
-                        If .NetRise(.PnlA) <> entry Then
+                        If .NetRise(.FirstPanel) <> entry Then
                             If (ValueMM < 3.5) Then
                                 entry = 0.0035 / mUConv.SmallDimConversionFactor
                                 MsgBox(" Net Rise reset to minimum design value for VG-0 valves.")
@@ -391,15 +391,15 @@ Partial Public Class LoadingsMain
                                 entry = 0.00762 / mUConv.SmallDimConversionFactor
                                 MsgBox(" Net Rise reset to maximum design value for VG-0 valves.")
                             End If
-                            .NetRise(.PnlA) = entry
-                            TrayHP.NetRise(TrayHP.PnlA) = entry
+                            .NetRise(.FirstPanel) = entry
+                            TrayHP.NetRise(TrayHP.FirstPanel) = entry
                             isTrayDesignChange = True
                         End If
                     Else
                         ' Other valves compare and store in metric units.
-                        If .NetRiseM(.PnlA) * 1000 <> ValueMM Then
-                            .NetRiseM(.PnlA) = ValueMM / 1000
-                            TrayHP.NetRiseM(TrayHP.PnlA) = ValueMM / 1000
+                        If .NetRiseM(.FirstPanel) * 1000 <> ValueMM Then
+                            .NetRiseM(.FirstPanel) = ValueMM / 1000
+                            TrayHP.NetRiseM(TrayHP.FirstPanel) = ValueMM / 1000
                             isTrayDesignChange = True
                         End If
                     End If

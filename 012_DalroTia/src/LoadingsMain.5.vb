@@ -327,10 +327,10 @@ Partial Public Class LoadingsMain
 
                         Case "PHVY"
                             .isHeaviesSet = True
-                            .PnlA.pctHeavysSet = 50.0
-                            .PnlB.pctHeavysSet = 50.0
-                            .PnlC.pctHeavysSet = 50.0
-                            .PnlD.pctHeavysSet = 50.0
+                            .FirstPanel.pctHeavysSet = 50.0
+                            .SecondPanel.pctHeavysSet = 50.0
+                            .ThirdPanel.pctHeavysSet = 50.0
+                            .FourthPanel.pctHeavysSet = 50.0
                         Case "HUGA"
                             .intHUnitGaSet = intEndIndex
                         Case "THKN"
@@ -367,25 +367,25 @@ Partial Public Class LoadingsMain
                             sngCalcPNetRise = sngData
 
                         Case "NRRF"
-                            .NetRiseM(.PnlA) = sngData
-                            TrayHP.NetRiseM(.PnlA) = sngData
+                            .NetRiseM(.FirstPanel) = sngData
+                            TrayHP.NetRiseM(.FirstPanel) = sngData
 
                         Case "NETI"
                             ' Index 0 to 4 gives a net rise of 7, 9, 11, 13 or 15. Any other index
                             ' keeps the current value, which is still copied to TrayHP.
                             Select Case intEndIndex
                                 Case 0
-                                    .NetRiseM(.PnlA) = 7
+                                    .NetRiseM(.FirstPanel) = 7
                                 Case 1
-                                    .NetRiseM(.PnlA) = 9
+                                    .NetRiseM(.FirstPanel) = 9
                                 Case 2
-                                    .NetRiseM(.PnlA) = 11
+                                    .NetRiseM(.FirstPanel) = 11
                                 Case 3
-                                    .NetRiseM(.PnlA) = 13
+                                    .NetRiseM(.FirstPanel) = 13
                                 Case 4
-                                    .NetRiseM(.PnlA) = 15
+                                    .NetRiseM(.FirstPanel) = 15
                             End Select
-                            TrayHP.NetRiseM(.PnlA) = .NetRiseM(.PnlA)
+                            TrayHP.NetRiseM(.FirstPanel) = .NetRiseM(.FirstPanel)
 
                         Case "IDLW"
                             ' The low-DP style is set only on TrayStd; TrayHP is cleared.
@@ -619,10 +619,10 @@ Partial Public Class LoadingsMain
             ' The NETR value, or 0.01 if none was read, is applied only for valve type 9. It also
             ' needs either a header ending in "(1.0)" or no net rise read, and isNetRiseF must be
             ' False.
-            If (isStandTower Or (.NetRiseM(.PnlA) = 0)) And .intValveTypeNum = 9 Then
+            If (isStandTower Or (.NetRiseM(.FirstPanel) = 0)) And .intValveTypeNum = 9 Then
                 If .isNetRiseF = False Then
-                    .NetRiseM(.PnlA) = sngCalcPNetRise
-                    TrayHP.NetRiseM(.PnlA) = sngCalcPNetRise
+                    .NetRiseM(.FirstPanel) = sngCalcPNetRise
+                    TrayHP.NetRiseM(.FirstPanel) = sngCalcPNetRise
                 End If
             End If
 

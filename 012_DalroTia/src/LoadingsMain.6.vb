@@ -182,9 +182,9 @@ Partial Public Class LoadingsMain
             ' update liquid %max load'
             FormatField(txtLiqMax(intLIndex), .pctMaxLoadLiq(intLIndex), .isPctMaxLoadLiqF(intLIndex), 2, True, False)
             'System factor
-            txtSystemFactor.Text = Format(.SystemFactor, "0.00")
+            txtSystemFactor.Text = Format(.SystemFactor(0), "0.00")
             ' A system factor below 1 is shown in red.
-            If .SystemFactor < 1 Then
+            If .SystemFactor(0) < 1 Then
                 txtSystemFactor.ForeColor = Drawing.Color.Red
             Else
                 txtSystemFactor.ForeColor = Drawing.Color.Black

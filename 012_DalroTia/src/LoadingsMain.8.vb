@@ -257,7 +257,7 @@ Partial Public Class LoadingsMain
                         End If
                     Case 21  'Vapor Density
                         If isChange Then
-                            mLoading.VapDens(intLoadIndex) = Val(txtVaporDensity(intIndex).Text)
+                            mLoading.VapDens(intLoadIndex, "PACK") = Val(txtVaporDensity(intIndex).Text)
                             isChange = False
                         End If
                     Case 20  'Vapor Mass Rate
@@ -266,7 +266,7 @@ Partial Public Class LoadingsMain
                             ' box does not overwrite the stored mass rate.
                             If Not Val(txtVaporMassRate(intIndex).Text) = 0 Then
                                 mLoading.intVapMassRateUnitcode(intLoadIndex) = mUConv.intCurrentMassRateUnitID
-                                mLoading.VapMassRate(intLoadIndex) = Val(txtVaporMassRate(intIndex).Text)
+                                mLoading.VapMassRate(intLoadIndex, "PACK") = Val(txtVaporMassRate(intIndex).Text)
                                 isChange = False
                             End If
                         End If
@@ -281,44 +281,44 @@ Partial Public Class LoadingsMain
                                     mLoading.VapStdRate(intLoadIndex) = Val(txtVaporVolumeRate(intIndex).Text)
                                 Else
                                     mLoading.intVapVolRateUnitcode(intLoadIndex) = mUConv.intCurrentVapVolRateUnitID
-                                    mLoading.VapVolRate(intLoadIndex) = Val(txtVaporVolumeRate(intIndex).Text)
+                                    mLoading.VapVolRate(intLoadIndex, "PACK") = Val(txtVaporVolumeRate(intIndex).Text)
                                 End If
                                 isChange = False
                             End If
                         End If
                     Case 23  'Vapor Viscosity
                         If isChange Then
-                            mLoading.VapVisc(intLoadIndex) = Val(txtVaporViscosity(intIndex).Text)
+                            mLoading.VapVisc(intLoadIndex, "TRAY") = Val(txtVaporViscosity(intIndex).Text)
                             isChange = False
                         End If
                     Case 30  'Liquid Mass Rate
                         If isChange Then
                             If Not Val(txtLiquidMassRate(intIndex).Text) = 0 Then
                                 mLoading.intLiqMassRateUnitcode(intLoadIndex) = mUConv.intCurrentMassRateUnitID
-                                mLoading.LiqMassRate(intLoadIndex) = Val(txtLiquidMassRate(intIndex).Text)
+                                mLoading.LiqMassRate(intLoadIndex, "PACK") = Val(txtLiquidMassRate(intIndex).Text)
                                 isChange = False
                             End If
                         End If
                     Case 31  'Liquid Density
                         If isChange Then
-                            mLoading.LiqDens(intLoadIndex) = Val(txtLiquidDensity(intIndex).Text)
+                            mLoading.LiqDens(intLoadIndex, "PACK") = Val(txtLiquidDensity(intIndex).Text)
                             mLoading.intLiqDensUnitcode(intLoadIndex) = mUConv.intCurrentLiqDensityUnitID
                             isChange = False
                         End If
                     Case 32  'Liquid Vol. Rate
                         If isChange Then
                             mLoading.intLiqVolRateUnitcode(intLoadIndex) = mUConv.intCurrentLiqVolRateUnitID
-                            mLoading.LiqVolRate(intLoadIndex) = Val(txtLiquidVolumeRate(intIndex).Text)
+                            mLoading.LiqVolRate(intLoadIndex, "PACK") = Val(txtLiquidVolumeRate(intIndex).Text)
                             isChange = False
                         End If
                     Case 34  'Surface Tension
                         If isChange Then
-                            mLoading.SurfTension(intLoadIndex) = Val(txtSurfaceTension(intIndex).Text)
+                            mLoading.SurfTension(intLoadIndex, "TRAY") = Val(txtSurfaceTension(intIndex).Text)
                             isChange = False
                         End If
                     Case 33  'Liquid Viscosity
                         If isChange Then
-                            mLoading.LiqVisc(intLoadIndex) = Val(txtLiquidViscosity(intIndex).Text)
+                            mLoading.LiqVisc(intLoadIndex, "TRAY") = Val(txtLiquidViscosity(intIndex).Text)
                             isChange = False
                         End If
                     Case 16  'Load System Factor
@@ -586,7 +586,7 @@ Partial Public Class LoadingsMain
                         End If
                     Case 13  'Diameter Input 
                         If isChange Then
-                            mLoading.TwrDia(intLoadIndex) = Val(txtDiameterPack(intIndex).Text)
+                            mLoading.TwrDia(intLoadIndex, "PACK") = Val(txtDiameterPack(intIndex).Text)
                             isChange = False
                         End If
                     Case 93  'Headers

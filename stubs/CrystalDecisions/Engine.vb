@@ -70,11 +70,14 @@ Namespace CrystalReports.Engine
         ''' <summary>File PrintToPrinter writes to (no printer here).</summary>
         Public Shared Property PrintFile As String = Path.Combine(Path.GetTempPath(), "PrintToPrinter.txt")
 
-        ''' <summary>The report's formula fields as plain text, one "name: text" a line.</summary>
+        ''' <summary>The report's formula fields as plain text, one "name: value" a line; a formula
+        ''' that is one string literal ('text', quote doubled inside) shows the text it gives.</summary>
         Public Overrides Function ToString() As String
             Dim sb As New System.Text.StringBuilder
             For Each f As FormulaFieldDefinition In DataDefinition.FormulaFields
-                sb.AppendLine(f.Name & ": " & f.Text)
+                Dim value As String = f.Text
+                If value.Length >= 2 AndAlso value.StartsWith("'") AndAlso value.EndsWith("'") Then value = value.Substring(1, value.Length - 2).Replace("''", "'")
+                sb.AppendLine(f.Name & ": " & value)
             Next
             Return sb.ToString()
         End Function

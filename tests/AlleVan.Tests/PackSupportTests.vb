@@ -34,15 +34,24 @@ Public Class PackSupportTests
         Assert.Equal(0S, p.intPackIDFromOldFile(10, 0))
     End Sub
 
-    ' A packing bed without a tower diameter gets error 2 and no flood or pressure drop.
+    ' A packing bed without a tower diameter gets error 2 before any model runs (no model flag,
+    ' no flood, no pressure drop). With a diameter the packing models need constants that are not
+    ' in this source, so they answer with the same error 2 ("pressure drop cannot be reliably
+    ' determined") and 0 % flood.
     <Fact>
-    Public Sub NoDiameterGivesError2()
+    Public Sub NoDiameterOrNoModelDataGiveError2()
         Dim l As New clsLoadings()
+        Dim p As New PackSupport()
         l.intPackingIDSet(0) = 24
         l.SetTwrDiaM(0) = 0
-        Dim p As New PackSupport()
         p.CalculatePackResults(0, l, False, False, False)
         Assert.Equal(2S, l.intErrorID(0))
+        Assert.False(l.isBilinearModel(0))
+
+        l.SetTwrDiaM(0) = 2.0
+        p.CalculatePackResults(0, l, False, False, False)
+        Assert.Equal(2S, l.intErrorID(0))
+        Assert.True(l.isBilinearModel(0))
         Assert.Equal(0.0, l.PctFloodBilinConstLV(0))
         Assert.Equal(0.0, l.DPBilinInWFt(0))
     End Sub

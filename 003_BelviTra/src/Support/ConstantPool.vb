@@ -1,5 +1,3 @@
-Imports System.IO
-
 Namespace Support
     ''' <summary>
     ''' The pool of packing constants and the tables of its decoder. Their data is not part of this
@@ -33,7 +31,7 @@ Namespace Support
     End Class
 
     Friend NotInheritable Class Helpers
-        Public Shared Sub cr(ByVal input As Stream, ByVal output As Stream)
+        Public Shared Sub cr(ByVal input As System.IO.Stream, ByVal output As System.IO.Stream)
         End Sub
     End Class
 

@@ -71,7 +71,6 @@ Partial Public Class TrDTray
     Private Const vtFSG As Short = -3
     'F-factor unit ID 0 of UConv: ft/s (lb/ft3)^0.5
     Private Const ufFt3_s_sq_rtFt As Short = 0
-    Private Const DefaultSievePctOpenArea As Double = 12
 
 #End Region
 
@@ -88,6 +87,12 @@ Partial Public Class TrDTray
         End Get
     End Property
 
+    'sieve trays: the percent open area RunHydraulicsCalc sets from the vapour load (5 to 20)
+    Private ReadOnly Property DefaultSievePctOpenArea() As Double
+        Get
+            Return _activeAreaSetMax
+        End Get
+    End Property
     Private ReadOnly Property AreaConversionFactor() As Double
         Get
             Return _unitConverter.AreaConversionFactor
