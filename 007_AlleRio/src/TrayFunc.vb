@@ -162,6 +162,8 @@ Public Class TrayFunc
         If IFlag <= 1 Then
             IFlag = 1
             XNew = X + DX
+            ' a start at a bound steps back into the range
+            If XNew > XMax Or XNew < XMin Then XNew = X - DX
         ElseIf F = F1 Then
             ' no slope: keep stepping the same way
             XNew = X + Math.Sign(X - X1 + 0.0#) * Math.Abs(DX)

@@ -172,23 +172,22 @@ Public Class UtType
     End Function
 
     ''' <summary>
-    ''' Titles the active chart and puts quote, customer, tower, case, zone and date in the
-    ''' chart's page header, on A4 or letter paper as set.
+    ''' Titles the active chart with the graph title, the quote and customer, tower and case, zone,
+    ''' description and date, and sets A4 or letter paper as the settings say. The last argument is
+    ''' false in every call and selects nothing here.
     ''' </summary>
     Public Shared Sub MakeChartHeader(ByVal wrkBk As Object, ByVal strTitle As String, ByVal strSheetName As String,
                                       ByVal pGlobalInfo As GlobalInfo, ByVal pQuote As Quote, ByVal strZoneName As String,
-                                      ByVal strDescription As String, ByVal isLandscape As Boolean)
+                                      ByVal strDescription As String, ByVal isOption As Boolean)
         Dim objChart As Object = wrkBk.Application.ActiveChart
 
         objChart.HasTitle = True
-        objChart.ChartTitle.Text = strTitle
-        With objChart.PageSetup
-            .LeftHeader = pQuote.strQuoteOutputText & vbLf & pQuote.Customer
-            .CenterHeader = pQuote.TwrPrintName & vbLf & pQuote.CaseName
-            .RightHeader = strZoneName & vbLf & strDescription & vbLf & strOutputDateFormat(Now)
-            If pGlobalInfo.isA4Paper Then .PaperSize = 9 Else .PaperSize = 1
-            If isLandscape Then .Orientation = 2 Else .Orientation = 1
-        End With
+        objChart.ChartTitle.Text = strTitle & vbLf &
+            pQuote.strQuoteOutputText & "  " & pQuote.Customer & vbLf &
+            pQuote.TwrPrintName & "  " & pQuote.CaseName & vbLf &
+            strZoneName & "  " & strDescription & "  " & strOutputDateFormat(Now)
+        ' xlPaperA4 = 9, xlPaperLetter = 1
+        If pGlobalInfo.isA4Paper Then objChart.PageSetup.PaperSize = 9 Else objChart.PageSetup.PaperSize = 1
     End Sub
 
     ''' <summary>

@@ -388,7 +388,7 @@ Partial Public Class LoadingsMain
     Private Sub PrintReport(ByVal intModuleID As Short, ByVal isPreview As Boolean) Handles mfrmLoadings.PrintReport,
         mfrmLoadingsXL.PrintReport, mfrmTrayDesign.PrintReport, mfrmTrayDesignXL.PrintReport, mfrmTrayResults.PrintReport, mfrmTrayHPTResults.PrintReport,
          mfrmTrayResultsXL.PrintReport, mfrmTrayHPTResultsXL.PrintReport, mfrmPacking.PrintReport, mfrmPackingXL.PrintReport, mfrmMesh.PrintReport, mfrmMeshXL.PrintReport
-
+        ActivateReportModules(intModuleID, isPreview, KGCrystalReport.rptDocumentClass.reportdoc)
     End Sub
 
     Private Sub ActivateReportModules(ByVal intModuleID As Short, ByVal isPreview As Boolean, ByVal report As ReportDocument) Handles mfrmLoadings.ActivateReport,

@@ -323,7 +323,12 @@ Partial Public Class LoadingsMain
             SetReportField(report, "MeshStyle" & strZ, .strStyleName(.intDeviceIDx(i + 1)))
             SetReportField(report, "CFactor" & strZ, Format(.DesignCFactor(i), "0.0000"))
             SetReportField(report, "FFactor" & strZ, Format(mLoading.FFactor(i, sngGas, 0.0, "MPAD"), "0.00"))
-            SetReportField(report, "KMax" & strZ, Format(.LimitKValue(i + 1), "0.0000"))
+            ' The limit is held in ft/s; the mesh screen's unit label tells when it is shown in m/s.
+            If isMeshActivated AndAlso lblMeshUnits(4).Text = "m/s" Then
+                SetReportField(report, "KMax" & strZ, Format(.LimitKValue(i + 1) * mUConv.MtoFtCFac, "0.0000"))
+            Else
+                SetReportField(report, "KMax" & strZ, Format(.LimitKValue(i + 1), "0.0000"))
+            End If
             SetReportField(report, "PressureDrop" & strZ, Format(.PressureDrop(i), "0.0000"))
             SetReportField(report, "Velocity" & strZ, Format(.DesignVelocity(i), "0.000"))
             SetReportField(report, "Capacity" & strZ, Format(mLoading.PctFlood401ConstLV(i), "0.00"))

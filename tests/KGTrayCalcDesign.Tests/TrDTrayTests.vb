@@ -58,9 +58,22 @@ Public Class TrDTrayTests
         Assert.True(t.isGeometryOK)
         Dim z As TrDZone = t.LoadByNumber(0)
         Assert.True(z.isHydraulicsOK)
-        Assert.Equal(0.2006, z.CFactor, 4)
-        Assert.Equal(42.87, z.WeirLoad, 2)
+        Assert.Equal(0.2006, z.PanelA.CFactorFtS, 4)
+        Assert.Equal(42.87, z.WeirLoadGPMFtWithoutBypass, 2)
         Assert.Equal(44.68, z.PctTNFFlood, 2)
+    End Sub
+
+    ' A sieve tray (valve type 11) with no open area, units or density given takes its percent
+    ' open area from the vapour load at the maximum rate: 65.398 x 1.10 / sqrt(7 x 700 / 3) =
+    ' 1.7800, over the 21.389 ft2 active area = 8.32 % (kept within 5 to 20), and is then rated.
+    <Fact>
+    Public Sub SieveTrayOpenAreaFollowsVapourLoad()
+        Dim t As TrDTray = NewTray(1.8, 1, 0.3, 20000, 30000)
+        t.intValveTypeNum = 11
+        Rate(t)
+
+        Assert.Equal(8.32, t.FirstPanel.pctOpenArea, 2)
+        Assert.True(t.LoadByNumber(0).isHydraulicsOK)
     End Sub
 
     ' Downcomer design of a 1.8 m two-pass tray, as the tray design form runs it. The centre

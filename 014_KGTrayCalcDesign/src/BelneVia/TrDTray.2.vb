@@ -72,9 +72,9 @@ Partial Public Class TrDTray
                             End If
                         End With
                     Next idx
-                    _hasConverged = False
+                    isCalculationNeed = False
                     TrayGeomCalc(1, False, False)
-                    _hasConverged = True
+                    isCalculationNeed = True
                 End If
             End If
 
