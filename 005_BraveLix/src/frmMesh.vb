@@ -16,20 +16,20 @@ Partial Public Class frmMesh
 	''' new control detaches the Handles methods from the old control and attaches them to the new
 	''' one. Setting it to Nothing leaves the methods unbound.
 	''' </summary>
-	Friend WithEvents txtTitleBar As System.Windows.Forms.TextBox
+	Public WithEvents txtTitleBar As System.Windows.Forms.TextBox
 	Friend WithEvents cmdWClose As System.Windows.Forms.Button
-	Friend WithEvents lblWarning4 As System.Windows.Forms.Label
-	Friend WithEvents lblWarning1 As System.Windows.Forms.Label
-	Friend WithEvents lblWarning2 As System.Windows.Forms.Label
+	Public WithEvents lblWarning4 As System.Windows.Forms.Label
+	Public WithEvents lblWarning1 As System.Windows.Forms.Label
+	Public WithEvents lblWarning2 As System.Windows.Forms.Label
 	''' <summary>
 	''' There are eight warning labels, indexed 0 to 7. That count is independent of the five zones,
 	''' so a warning index is not a zone index.
 	''' </summary>
-	Friend WithEvents lblWarning0 As System.Windows.Forms.Label
-	Friend WithEvents lblWarning3 As System.Windows.Forms.Label
-	Friend WithEvents txtHeader0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtHeader1 As System.Windows.Forms.TextBox
-	Friend WithEvents txtHeader2 As System.Windows.Forms.TextBox
+	Public WithEvents lblWarning0 As System.Windows.Forms.Label
+	Public WithEvents lblWarning3 As System.Windows.Forms.Label
+	Public WithEvents txtHeader0 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader1 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader2 As System.Windows.Forms.TextBox
 	Friend WithEvents lblHeader0 As System.Windows.Forms.Label
 	Friend WithEvents lblHeader1 As System.Windows.Forms.Label
 	Friend WithEvents lblHeader2 As System.Windows.Forms.Label
@@ -43,38 +43,38 @@ Partial Public Class frmMesh
 	''' button, result labels and load panel. A new per-zone control needs all five copies with
 	''' matching suffixes, or loops over the zone index will miss one.
 	''' </summary>
-	Friend WithEvents txtZoneName0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtEntrainment0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtPctEntrainment0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDiameter0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDescription0 As System.Windows.Forms.TextBox
-	Friend WithEvents btnWarning0 As System.Windows.Forms.Button
-	Friend WithEvents lblDropletSize0 As System.Windows.Forms.Label
-	Friend WithEvents lblKMax0 As System.Windows.Forms.Label
-	Friend WithEvents lblCFactor0 As System.Windows.Forms.Label
-	Friend WithEvents lblFFactor0 As System.Windows.Forms.Label
-	Friend WithEvents lblColumnID0 As System.Windows.Forms.Label
-	Friend WithEvents lblCategory0 As System.Windows.Forms.Label
-	Friend WithEvents pnlLoad0 As System.Windows.Forms.Panel
+	Public WithEvents txtZoneName0 As System.Windows.Forms.TextBox
+	Public WithEvents txtEntrainment0 As System.Windows.Forms.TextBox
+	Public WithEvents txtPctEntrainment0 As System.Windows.Forms.TextBox
+	Public WithEvents txtDiameter0 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription0 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning0 As System.Windows.Forms.Button
+	Public WithEvents lblDropletSize0 As System.Windows.Forms.Label
+	Public WithEvents lblKMax0 As System.Windows.Forms.Label
+	Public WithEvents lblCFactor0 As System.Windows.Forms.Label
+	Public WithEvents lblFFactor0 As System.Windows.Forms.Label
+	Public WithEvents lblColumnID0 As System.Windows.Forms.Label
+	Public WithEvents lblCategory0 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad0 As System.Windows.Forms.Panel
 	Friend WithEvents cmdPrint As System.Windows.Forms.Button
 	''' <summary>
 	''' The zone sets are declared in the order 0, 4, 3, 2, 1. Only the suffix ties a control to its
 	''' zone.
 	''' </summary>
-	Friend WithEvents txtEntrainment4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtPctEntrainment4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDiameter4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDescription4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtZoneName4 As System.Windows.Forms.TextBox
-	Friend WithEvents btnWarning4 As System.Windows.Forms.Button
-	Friend WithEvents lblDropletSize4 As System.Windows.Forms.Label
-	Friend WithEvents lblKMax4 As System.Windows.Forms.Label
-	Friend WithEvents lblCFactor4 As System.Windows.Forms.Label
-	Friend WithEvents lblFFactor4 As System.Windows.Forms.Label
-	Friend WithEvents lblCategory4 As System.Windows.Forms.Label
-	Friend WithEvents lblColumnID4 As System.Windows.Forms.Label
-	Friend WithEvents pnlLoad4 As System.Windows.Forms.Panel
-	Friend WithEvents txtEntrainment3 As System.Windows.Forms.TextBox
+	Public WithEvents txtEntrainment4 As System.Windows.Forms.TextBox
+	Public WithEvents txtPctEntrainment4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDiameter4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription4 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName4 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning4 As System.Windows.Forms.Button
+	Public WithEvents lblDropletSize4 As System.Windows.Forms.Label
+	Public WithEvents lblKMax4 As System.Windows.Forms.Label
+	Public WithEvents lblCFactor4 As System.Windows.Forms.Label
+	Public WithEvents lblFFactor4 As System.Windows.Forms.Label
+	Public WithEvents lblCategory4 As System.Windows.Forms.Label
+	Public WithEvents lblColumnID4 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad4 As System.Windows.Forms.Panel
+	Public WithEvents txtEntrainment3 As System.Windows.Forms.TextBox
 	Public MainMenu1 As System.Windows.Forms.MainMenu
 	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
 	Friend WithEvents mnuLicense As System.Windows.Forms.MenuItem

@@ -15,20 +15,20 @@ Partial Public Class frmMeshXL
     ''' one of these fields moves those handlers to the new object, and assigning Nothing unhooks
     ''' them.
     ''' </summary>
-    Friend WithEvents txtTitleBar As System.Windows.Forms.TextBox
+    Public WithEvents txtTitleBar As System.Windows.Forms.TextBox
     Friend WithEvents cmdWClose As System.Windows.Forms.Button
     ''' <summary>
     ''' Eight warning labels, lblWarning0 to lblWarning7, are declared across this list. Their count
     ''' is not tied to the five zones.
     ''' </summary>
-    Friend WithEvents lblWarning4 As System.Windows.Forms.Label
-    Friend WithEvents lblWarning1 As System.Windows.Forms.Label
-    Friend WithEvents lblWarning2 As System.Windows.Forms.Label
-    Friend WithEvents lblWarning0 As System.Windows.Forms.Label
-	Friend WithEvents lblWarning3 As System.Windows.Forms.Label
-	Friend WithEvents txtHeader0 As System.Windows.Forms.TextBox
-	Friend WithEvents txtHeader1 As System.Windows.Forms.TextBox
-	Friend WithEvents txtHeader2 As System.Windows.Forms.TextBox
+    Public WithEvents lblWarning4 As System.Windows.Forms.Label
+    Public WithEvents lblWarning1 As System.Windows.Forms.Label
+    Public WithEvents lblWarning2 As System.Windows.Forms.Label
+    Public WithEvents lblWarning0 As System.Windows.Forms.Label
+	Public WithEvents lblWarning3 As System.Windows.Forms.Label
+	Public WithEvents txtHeader0 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader1 As System.Windows.Forms.TextBox
+	Public WithEvents txtHeader2 As System.Windows.Forms.TextBox
 	''' <summary>
 	''' There are six header labels, lblHeader0 to lblHeader5, but only five header boxes,
 	''' txtHeader0 to txtHeader4. Pairing labels and boxes by index leaves lblHeader5 without a box.
@@ -48,34 +48,34 @@ Partial Public Class frmMeshXL
     ''' btnAreaCalc and pnlLoad. Adding a zone means declaring every member of that set with the new
     ''' suffix.
     ''' </summary>
-    Friend WithEvents txtZoneName0 As System.Windows.Forms.TextBox
-    Friend WithEvents txtEntrainment0 As System.Windows.Forms.TextBox
-    Friend WithEvents txtPctEntrainment0 As System.Windows.Forms.TextBox
-    Friend WithEvents txtDiameter0 As System.Windows.Forms.TextBox
-    Friend WithEvents txtDescription0 As System.Windows.Forms.TextBox
-    Friend WithEvents btnWarning0 As System.Windows.Forms.Button
-	Friend WithEvents lblPressureDrop0 As System.Windows.Forms.Label
-    Friend WithEvents lblKMax0 As System.Windows.Forms.Label
-    Friend WithEvents lblCFactor0 As System.Windows.Forms.Label
-    Friend WithEvents lblFFactor0 As System.Windows.Forms.Label
-    Friend WithEvents lblColumnID0 As System.Windows.Forms.Label
-    Friend WithEvents lblCategory0 As System.Windows.Forms.Label
-    Friend WithEvents pnlLoad0 As System.Windows.Forms.Panel
+    Public WithEvents txtZoneName0 As System.Windows.Forms.TextBox
+    Public WithEvents txtEntrainment0 As System.Windows.Forms.TextBox
+    Public WithEvents txtPctEntrainment0 As System.Windows.Forms.TextBox
+    Public WithEvents txtDiameter0 As System.Windows.Forms.TextBox
+    Public WithEvents txtDescription0 As System.Windows.Forms.TextBox
+    Public WithEvents btnWarning0 As System.Windows.Forms.Button
+	Public WithEvents lblPressureDrop0 As System.Windows.Forms.Label
+    Public WithEvents lblKMax0 As System.Windows.Forms.Label
+    Public WithEvents lblCFactor0 As System.Windows.Forms.Label
+    Public WithEvents lblFFactor0 As System.Windows.Forms.Label
+    Public WithEvents lblColumnID0 As System.Windows.Forms.Label
+    Public WithEvents lblCategory0 As System.Windows.Forms.Label
+    Public WithEvents pnlLoad0 As System.Windows.Forms.Panel
     Friend WithEvents cmdPrint As System.Windows.Forms.Button
-	Friend WithEvents txtEntrainment4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtPctEntrainment4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDiameter4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtDescription4 As System.Windows.Forms.TextBox
-	Friend WithEvents txtZoneName4 As System.Windows.Forms.TextBox
-	Friend WithEvents btnWarning4 As System.Windows.Forms.Button
-	Friend WithEvents lblPressureDrop4 As System.Windows.Forms.Label
-	Friend WithEvents lblKMax4 As System.Windows.Forms.Label
-	Friend WithEvents lblCFactor4 As System.Windows.Forms.Label
-	Friend WithEvents lblFFactor4 As System.Windows.Forms.Label
-	Friend WithEvents lblCategory4 As System.Windows.Forms.Label
-	Friend WithEvents lblColumnID4 As System.Windows.Forms.Label
-	Friend WithEvents pnlLoad4 As System.Windows.Forms.Panel
-	Friend WithEvents txtEntrainment3 As System.Windows.Forms.TextBox
+	Public WithEvents txtEntrainment4 As System.Windows.Forms.TextBox
+	Public WithEvents txtPctEntrainment4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDiameter4 As System.Windows.Forms.TextBox
+	Public WithEvents txtDescription4 As System.Windows.Forms.TextBox
+	Public WithEvents txtZoneName4 As System.Windows.Forms.TextBox
+	Public WithEvents btnWarning4 As System.Windows.Forms.Button
+	Public WithEvents lblPressureDrop4 As System.Windows.Forms.Label
+	Public WithEvents lblKMax4 As System.Windows.Forms.Label
+	Public WithEvents lblCFactor4 As System.Windows.Forms.Label
+	Public WithEvents lblFFactor4 As System.Windows.Forms.Label
+	Public WithEvents lblCategory4 As System.Windows.Forms.Label
+	Public WithEvents lblColumnID4 As System.Windows.Forms.Label
+	Public WithEvents pnlLoad4 As System.Windows.Forms.Panel
+	Public WithEvents txtEntrainment3 As System.Windows.Forms.TextBox
 	''' <summary>
 	''' MainMenu1 is declared without WithEvents, so its own events need AddHandler. The menu items
 	''' below are WithEvents and can use Handles.

@@ -20,40 +20,58 @@ Partial Public Class clsQinfo
         End Get
     End Property
 
-    Public ReadOnly Property DayCreated(ByVal intQIndex As Short) As Short
+    Public Property DayCreated(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).DayCreated
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).DayCreated = Value
+        End Set
     End Property
 
-    Public ReadOnly Property MonthCreated(ByVal intQIndex As Short) As Short
+    Public Property MonthCreated(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).MonthCreated
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).MonthCreated = Value
+        End Set
     End Property
 
-    Public ReadOnly Property YearCreated(ByVal intQIndex As Short) As Short
+    Public Property YearCreated(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).YearCreated
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).YearCreated = Value
+        End Set
     End Property
 
-    Public ReadOnly Property DayModified(ByVal intQIndex As Short) As Short
+    Public Property DayModified(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).DayModified
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).DayModified = Value
+        End Set
     End Property
 
-    Public ReadOnly Property MonthModified(ByVal intQIndex As Short) As Short
+    Public Property MonthModified(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).MonthModified
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).MonthModified = Value
+        End Set
     End Property
 
-    Public ReadOnly Property YearModified(ByVal intQIndex As Short) As Short
+    Public Property YearModified(ByVal intQIndex As Short) As Short
         Get
             Return QLine(intQIndex).YearModified
         End Get
+        Set(ByVal Value As Short)
+            QLine(intQIndex).YearModified = Value
+        End Set
     End Property
 
     Public ReadOnly Property Customer(ByVal intQIndex As Short) As String

@@ -89,4 +89,17 @@ Public Class LoadingsTests
         Assert.True(CType(Member(lm, form), Form).Visible)
     End Sub
 
+    ' A tray design value makes the round trip: two passes picked on the tray design form reach
+    ' the host's tray and come back as the centre downcomer frame shown.
+    <Fact>
+    Public Sub TrayPassesGoToTheHostAndBack()
+        Dim lm As LoadingsMain = NewCase()
+        CType(Member(Member(lm, "mfrmLoadings"), "mnuWindowTrayDesign"), MenuItem).PerformClick()
+        Dim f As EvviVio.frmTrayDesign = CType(Member(lm, "mfrmTrayDesign"), EvviVio.frmTrayDesign)
+        Assert.False(f.fraCntr.Visible)
+        f.cboPasses.SelectedIndex = 1
+        Assert.Equal(2, CInt(Member(lm, "TrayStd").intPasses))
+        Assert.True(f.fraCntr.Visible)
+    End Sub
+
 End Class
