@@ -171,7 +171,8 @@ Partial Public Class LoadingsMain
         strName20 = "" : strName21 = "" : strName22 = ""
         strValue20 = "" : strValue21 = "" : strValue22 = ""
         With pLoad
-            SetReportField(report, "TraySpacing" & strZ, Format(TraySpacing(i), "0.00"))
+            ' The spacing the zone was rated with (FillTrayLoad gives it TraySpacingM).
+            SetReportField(report, "TraySpacing" & strZ, Format(.SpacingM / mUConv.HeightConversionFactor, "0.00"))
             If .isJetFldOK Then
                 SetReportField(report, "JetFlood" & strZ, Format(.pctJetFldFinal, "0.00"))
                 If Not .isPctJetFldOK Then AddReportWarning(intWarning, intWarnings, 5)
@@ -220,7 +221,7 @@ Partial Public Class LoadingsMain
             SetReportField(report, "SystemLimit" & strZ, Format(.SystemLimit, "0"))
             SetReportField(report, "DcmVelocity" & strZ, Format(.DcmVelocity, "0.00"))
             If isUnitRefHere And Not .isUnitRefLightsOK Then AddReportWarning(intWarning, intWarnings, 13)
-            If TraySpacingM(i) < 0.3 Then AddReportWarning(intWarning, intWarnings, 14)
+            If .SpacingM < 0.3 Then AddReportWarning(intWarning, intWarnings, 14)
         End With
         ' The last rows (turndown, unit reference, equation 13) close up when one is absent.
         mTrayMain.LastResultsTexts(isTurndownHere, isUnitRefHere, isHValveHere, strName20, strName21, strName22)
@@ -241,7 +242,7 @@ Partial Public Class LoadingsMain
         Dim dblFMaxTmp As Double
         Dim pLoad As TrDZone = TrayHP.LoadByNumber(i)
 
-        SetReportField(report, "TraySpacing" & strZ, Format(TraySpacing(i), "0.00"))
+        SetReportField(report, "TraySpacing" & strZ, Format(pLoad.SpacingM / mUConv.HeightConversionFactor, "0.00"))
         SetReportField(report, "Capacity" & strZ, strFloodRange(pLoad, dblFTmp, dblFMaxTmp))
         If dblFTmp / dblFMaxTmp > 85 Then AddReportWarning(intWarning, intWarnings, 5)
         SetReportField(report, "PressureDrop" & strZ, strHPTPDrop(pLoad))

@@ -436,7 +436,7 @@ Partial Public Class LoadingsMain
         isLoadChange = True
     End Sub
 
-    Private Sub ActivateLoadings() Handles mfrmTrayDesign.ActivateLoadings, mfrmTrayDesignXL.ActivateLoadings, mfrmPacking.ActivateLoadings, mfrmPackingXL.ActivateLoadings, mfrmMesh.ActivateLoadings, mfrmMeshXL.ActivateLoadings
+    Private Sub ActivateLoadings() Handles mfrmTrayDesign.ActivateLoadings, mfrmTrayDesignXL.ActivateLoadings, mfrmPacking.ActivateLoadings, mfrmPackingXL.ActivateLoadings, mfrmMesh.ActivateLoadings, mfrmMeshXL.ActivateLoadings, mfrmTrayResults.ActivateLoadings, mfrmTrayResultsXL.ActivateLoadings, mfrmTrayHPTResults.ActivateLoadings, mfrmTrayHPTResultsXL.ActivateLoadings
         '**************************************************************************************************
         'This private subroutine activates the loadings screen.
         '**************************************************************************************************
@@ -587,7 +587,7 @@ Partial Public Class LoadingsMain
         SetCursorToDefault()
     End Sub
 
-    Private Sub ActivatePackings() Handles mfrmLoadings.ActivatePackings, mfrmTrayDesign.ActivatePackings, mfrmLoadingsXL.ActivatePackings, mfrmTrayDesignXL.ActivatePackings, mfrmMesh.ActivatePackings, mfrmMeshXL.ActivatePackings
+    Private Sub ActivatePackings() Handles mfrmLoadings.ActivatePackings, mfrmTrayDesign.ActivatePackings, mfrmLoadingsXL.ActivatePackings, mfrmTrayDesignXL.ActivatePackings, mfrmMesh.ActivatePackings, mfrmMeshXL.ActivatePackings, mfrmTrayResults.ActivatePackings, mfrmTrayResultsXL.ActivatePackings, mfrmTrayHPTResults.ActivatePackings, mfrmTrayHPTResultsXL.ActivatePackings
         '**************************************************************************************************
         'This subroutine instantiates packing design form and activates form with data
         'from current load set and current type.
@@ -701,7 +701,7 @@ Partial Public Class LoadingsMain
         ResetUnits()
     End Sub
 
-    Private Sub SetCursorIndex(ByVal id As Short) Handles mfrmLoadings.SetCursor, mfrmLoadingsXL.SetCursor, mfrmPacking.SetCursor, mfrmPackingXL.SetCursor, mfrmMesh.SetCursor, mfrmMeshXL.SetCursor
+    Private Sub SetCursorIndex(ByVal id As Short) Handles mfrmLoadings.SetCursor, mfrmLoadingsXL.SetCursor, mfrmPacking.SetCursor, mfrmPackingXL.SetCursor, mfrmMesh.SetCursor, mfrmMeshXL.SetCursor, mfrmTrayResults.SetCursor, mfrmTrayResultsXL.SetCursor, mfrmTrayHPTResults.SetCursor, mfrmTrayHPTResultsXL.SetCursor
         '**************************************************************************************************************************************************
         'This subroutine highlights the current load name change the color when we
         'move to a different array. It also is used by other subroutines to call the correct

@@ -168,7 +168,9 @@ Partial Public Class LoadingsMain
                        mfrmPacking.CloseApplication, _
                        mfrmPackingXL.CloseApplication, _
                        mfrmMesh.CloseApplication, _
-                       mfrmMeshXL.CloseApplication
+                       mfrmMeshXL.CloseApplication, _
+                       mfrmTrayResults.CloseApplication, mfrmTrayResultsXL.CloseApplication, _
+                       mfrmTrayHPTResults.CloseApplication, mfrmTrayHPTResultsXL.CloseApplication
 
         Dim isHeaderChange As Boolean
         SavePrompt(True, isHeaderChange)

@@ -28,6 +28,7 @@ Public Class ReportTests
         Dim lm As New LoadingsMain()
         lm.InitializeMain(IO.Path.GetTempPath())
         lm.mGlobalInfo.strActiveFileName = IO.Path.Combine(IO.Path.GetTempPath(), "ReportTest.kgt")
+        Run(lm, "UpdateCaseUnits", CShort(7), "PACK") ' English units, as worked by hand
         Run(lm, "ActivateTrays", True)
         Dim t As TrDTray = CType(Member(lm, "TrayStd"), TrDTray)
         With t.LoadByNumber(0)
@@ -52,7 +53,11 @@ Public Class ReportTests
                                           intModule = id
                                           isPreview = preview
                                       End Sub
-        Run(lm, "ActivateReportModules", CShort(26), True, Nothing)
+        Try
+            Run(lm, "ActivateReportModules", CShort(26), True, Nothing)
+        Finally
+            Run(lm, "UpdateCaseUnits", CShort(10), "PACK") ' back to the default units
+        End Try
 
         Assert.Equal(26S, intModule)
         Assert.True(isPreview)

@@ -1,0 +1,143 @@
+Imports System.Reflection
+Imports Xunit
+
+' The program's start as it runs behind the licence gate: the gate's own rules, then
+' InitializeOBDEFEN and the case list it opens.
+Public Class StartTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Static Or BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Private Shared ReadOnly App As Assembly = Assembly.Load("OBDEFEN54")
+    Private Shared ReadOnly Main As Type = App.GetType("OBDEFEN54.ObdeFenMain")
+
+    Private Shared Function Run(o As Object, t As Type, name As String, ParamArray args() As Object) As Object
+        Return t.GetMethod(name, Flags).Invoke(o, args)
+    End Function
+
+    Private Shared Function Member(o As Object, t As Type, name As String) As Object
+        Dim p As PropertyInfo = t.GetProperty(name, Flags)
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return t.GetField(name, Flags).GetValue(o)
+    End Function
+
+    ' Answers the next modal window (message box or file dialog) once it is up.
+    Private Shared Sub Answer(action As Action(Of Form))
+        Dim before As New List(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If Not before.Contains(f) AndAlso f.Modal Then
+                                       t.Stop()
+                                       action(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Sub ClickButton(f As Form, text As String)
+        For Each c As Control In AllControls(f)
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then CType(c, Button).PerformClick() : Exit Sub
+        Next
+    End Sub
+
+    Private Shared Iterator Function AllControls(c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each g As Control In AllControls(child)
+                Yield g
+            Next
+        Next
+    End Function
+
+    ' Two cases saved by the loadings window's own case writer.
+    Private Shared Function CaseFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "obdefen-cases")
+        If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
+        IO.Directory.CreateDirectory(folder)
+        For Each name As String In {"Alpha", "Beta"}
+            Dim lm As New DalroTia.LoadingsMain()
+            lm.InitializeMain(folder)
+            Dim t As Type = lm.GetType()
+            For Each f In {New With {.Code = 93S, .Zone = 0S, .Text = "Project " & name}, New With {.Code = 93S, .Zone = 1S, .Text = "T-" & name}}
+                Run(lm, t, "LoadingFieldAction", 72S, f.Code, f.Zone, CShort(Asc(f.Text(0))))
+                CType(Run(lm, t, "txtMyBox", f.Code, f.Zone), TextBox).Text = f.Text
+                Run(lm, t, "LoadingFieldAction", 71S, f.Code, f.Zone, 0S)
+            Next
+            Run(lm, t, "WriteCaseFile", IO.Path.Combine(folder, name & ".kgt"))
+        Next
+        Return folder
+    End Function
+
+    Private Shared Function StartBehindTheGate() As String
+        Dim folder As String = CaseFolder()
+        SaveSetting("KGHPCV", "Param", "UserName", "Tester")
+        SaveSetting("KGHPCV", "Param", "Fonts", "1")
+        SaveSetting("KGHPCV", "Param", "DefDir", IO.Path.GetDirectoryName(App.Location))
+        SaveSetting("KGHPCV", "Param", "CurDir", folder)
+        ' The runner's own command line reads as a case to open: the loadings window reports it
+        ' missing, and Window > Main (ModuleReturn 6) brings up the case list.
+        Answer(Sub(f) ClickButton(f, "OK"))
+        Run(Nothing, Main, "InitializeOBDEFEN", 0S)
+        Run(Nothing, Main, "ModuleReturn", 0S, 6S, "")
+        Return folder
+    End Function
+
+    Private Shared Function ListedFiles() As List(Of String)
+        Dim names As New List(Of String)
+        Dim quotes As Object = Member(Nothing, Main, "mQuotes")
+        For i As Short = 0 To CShort(Member(Nothing, Main, "intMaxCases")) - 1S
+            names.Add(quotes.TxFileName(i))
+        Next
+        names.Sort()
+        Return names
+    End Function
+
+    <Fact>
+    Public Sub GateRulesAsTheyStand()
+        Dim gate As Object = Activator.CreateInstance(App.GetType("OBDEFEN54.frmDisclaimer"), True)
+        Dim t As Type = gate.GetType()
+        ' "3" & "00" gives 300: (300 - 137) / 13 is day 12, remainder month 7; "X" and "Q" give
+        ' 04, so the year is (4 + 7 - 13) / 2 + 1997 = 1996, then + 45 as it is before 2001.
+        Dim args() As Object = {"3Q00000000X000", 0S, 0S, 0S}
+        Run(gate, t, "GetExpDate", args)
+        Assert.Equal({7S, 12S, 2041S}, {args(1), args(2), args(3)})
+        ' Equal dates count as older; a later year does not.
+        Assert.True(CBool(Run(gate, t, "isDateOlder", 2024S, 5S, 3S, 2024S, 5S, 3S)))
+        Assert.False(CBool(Run(gate, t, "isDateOlder", 2025S, 1S, 1S, 2024S, 12S, 31S)))
+        ' A key that matches no level gives level 0.
+        Assert.Equal(0S, Run(gate, t, "intPwLevel", 1S, "12345678", "AB0000000000000000"))
+        gate.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub CaseListShowsTheCasesOfTheFolder()
+        StartBehindTheGate()
+        Assert.Equal({"Alpha.kgt", "Beta.kgt"}, ListedFiles())
+        Dim list As Form = CType(Member(Nothing, Main, "mfrmQuotes"), Form)
+        Assert.True(list.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub CaseDeletedAndFileImported()
+        Dim folder As String = StartBehindTheGate()
+        Dim source As String = IO.Path.Combine(IO.Path.GetTempPath(), "Gamma.kgt")
+        IO.File.Copy(IO.Path.Combine(folder, "Beta.kgt"), source, True)
+        ' Delete the first row's case after saying Yes.
+        Run(Nothing, Main, "SelectLine", 10S, 0S)
+        Answer(Sub(f) ClickButton(f, "Yes"))
+        Run(Nothing, Main, "DeleteItem")
+        Assert.Equal(1, ListedFiles().Count)
+        ' Import a case file picked in the open dialog.
+        Answer(Sub(f)
+                   For Each c As Control In AllControls(f)
+                       If TypeOf c Is ComboBox AndAlso c.Visible Then c.Text = source
+                   Next
+                   ClickButton(f, "Open")
+               End Sub)
+        Run(Nothing, Main, "ImportFile")
+        Assert.Contains("Gamma.kgt", ListedFiles())
+        Assert.Equal(2, ListedFiles().Count)
+    End Sub
+
+End Class
