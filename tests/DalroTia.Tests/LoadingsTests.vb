@@ -2,6 +2,8 @@ Imports System.Reflection
 Imports DalroTia
 Imports Xunit
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class LoadingsTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic

@@ -1,6 +1,8 @@
 Imports EvviVio
 Imports Xunit
 
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 Public Class TrayFormsTests
 
     ' Controls declared Friend are reached by name.
