@@ -14,7 +14,7 @@ Public Class GasDensityMain
     Public Event ChangeUnits()
 
     Private WithEvents mfrm As frmGasDensity
-    Private mUConv As VelteRio.UConv
+    Private WithEvents mUConv As VelteRio.UConv
     Private mGasCalc As clsGasCalc
     Private mQuote As AlleRio.Quote
     Private misA4Paper As Boolean
@@ -83,6 +83,7 @@ Public Class GasDensityMain
             Next g
         End With
         OpenForm()
+        mfrm.cboCalcModel.SelectedIndex = mintModel
         Calculate()
         mfrm.Show()
         mfrm.Activate()
@@ -163,6 +164,9 @@ Public Class GasDensityMain
                 If TempK > 0 And mPressPsia > 0 And TotalMolWt() > 0 And mZ > 0 Then
                     mGasDensityKgM3 = mPressPsia * cdPaPerPsi * TotalMolWt() / (mZ * cdRGas * TempK)
                 End If
+            Case 2
+                'steam (water vapour) density from clsGasCalc's steam equation, in C and Pa
+                If TempK > 0 And mPressPsia > 0 Then mGasDensityKgM3 = mGasCalc.GasDensKgM3(mTempC, mPressPsia * cdPaPerPsi)
             Case 3
                 mGasDensityKgM3 = mGasCalc.NaturalGasDensityKgM3(TempK, mPressPsia * cdPaPerPsi / 100000, mintError)
                 If mintError <> 0 Then mGasDensityKgM3 = 0
@@ -195,14 +199,14 @@ Public Class GasDensityMain
         End Set
     End Property
 
-    'same absolute/gauge rule as clsLoadings.Pressure
+    'same absolute/gauge rule as clsLoadings.Pressure; the factor is psi per shown unit
     Private Property PressureDisplay() As Double
         Get
             Select Case mUConv.intCurrentPressureUnitID
                 Case 0, 1, 4, 6, 8, 10, 12, 14, 16, 18, 20
-                    Return mPressPsia * mUConv.PressureConversionFactor
+                    Return mPressPsia / mUConv.PressureConversionFactor
                 Case Else
-                    Return mPressPsia * mUConv.PressureConversionFactor - 14.7
+                    Return (mPressPsia - 14.7) / mUConv.PressureConversionFactor
             End Select
         End Get
         Set(ByVal Value As Double)
@@ -296,6 +300,7 @@ Public Class GasDensityMain
                     mMolWt(mintGasRow) = 0
                 End If
                 mfrm.lstGasNames.Visible = False
+                mfrm.fraUGas.Visible = False
                 Calculate()
         End Select
     End Sub
@@ -309,6 +314,9 @@ Public Class GasDensityMain
             mfrm.mskUserGasMW.Text = If(mMolWt(intIndex) > 0, CStr(mMolWt(intIndex)), "")
             mfrm.fraUGas.Visible = True
             mfrm.lstGasNames.Visible = True
+            ' The frame is last in the form's control order, behind the composition grid.
+            mfrm.fraUGas.BringToFront()
+            mfrm.lstGasNames.BringToFront()
         End If
     End Sub
 
@@ -317,6 +325,7 @@ Public Class GasDensityMain
             mstrGasName(mintGasRow) = Trim(mfrm.txtUserGasName.Text)
             mMolWt(mintGasRow) = Val(mfrm.mskUserGasMW.Text)
             mfrm.fraUGas.Visible = False
+            mfrm.lstGasNames.Visible = False
             Calculate()
         End If
     End Sub
@@ -342,7 +351,16 @@ Public Class GasDensityMain
     End Sub
 
     Private Sub mfrm_UpdateUnits(ByVal intCode As Short) Handles mfrm.UpdateUnits
+        ' Custom (9) opens the units form; its Set-Up raises ChangeUnits below.
+        If intCode = 9 Then
+            mUConv.ActivateCustomUnitsForm("PACK")
+            Exit Sub
+        End If
         mUConv.UpdateUnitsForCase(intCode, "PACK")
+        mUConv_ChangeUnits()
+    End Sub
+
+    Private Sub mUConv_ChangeUnits() Handles mUConv.ChangeUnits
         ShowValues()
         RaiseEvent ChangeUnits()
     End Sub

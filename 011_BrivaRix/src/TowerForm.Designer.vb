@@ -326,7 +326,7 @@ Partial Class frmTwr
         PlaceControl(Me.btnMainSelection21, Me, 12, 628, 200, 24, Nothing, 21)
         PlaceControl(Me.btnMainSelection22, Me, 12, 656, 200, 24, Nothing, 22)
         PlaceControl(Me.btnMainSelection23, Me, 12, 684, 200, 24, Nothing, 23)
-        PlaceControl(Me.fraTwr, Me, 230, 28, 540, 680, "Tower")
+        PlaceControl(Me.fraTwr, Me, 230, 28, 430, 680, "Tower")
         ' The sketch: DisplayTower in the program places and shows these.
         PlaceControl(Me.lblTower0, Me.fraTwr, 120, 24, 60, 26, Nothing, 0)
         Me.lblTower0.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -574,20 +574,20 @@ Partial Class frmTwr
         Me.lbl48.Visible = False
         PlaceControl(Me.lblStrip, Me.fraTwr, 0, 16, 40, 13)
         Me.lblStrip.Visible = False
-        PlaceControl(Me.cmdOK, Me.fraTwr, 440, 24, 80, 24, "OK")
-        PlaceControl(Me.cmdExport, Me.fraTwr, 440, 52, 80, 24, "Export")
+        PlaceControl(Me.cmdOK, Me.fraTwr, 330, 24, 80, 24, "OK")
+        PlaceControl(Me.cmdExport, Me.fraTwr, 330, 52, 80, 24, "Export")
         Me.cmdExport.Visible = False
-        PlaceControl(Me.cmdCuts, Me.fraTwr, 440, 80, 80, 24, "Cuts")
+        PlaceControl(Me.cmdCuts, Me.fraTwr, 330, 80, 80, 24, "Cuts")
         Me.cmdCuts.Visible = False
-        PlaceControl(Me.cboCutNames, Me.fraTwr, 420, 108, 100, 21)
+        PlaceControl(Me.cboCutNames, Me.fraTwr, 310, 108, 100, 21)
         Me.cboCutNames.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboCutNames.Visible = False
-        PlaceControl(Me.fraSave, Me.fraTwr, 300, 560, 220, 70)
+        PlaceControl(Me.fraSave, Me.fraTwr, 300, 560, 110, 70)
         Me.fraSave.Visible = False
-        PlaceControl(Me.lblSaveTower, Me.fraSave, 4, 4, 200, 16, "Save the tower with:")
-        PlaceControl(Me.optTray, Me.fraSave, 4, 24, 100, 20, "Trays")
-        PlaceControl(Me.optPack, Me.fraSave, 4, 44, 100, 20, "Packing")
-        PlaceControl(Me.fraNewSection, Me.fraTwr, 260, 200, 260, 110)
+        PlaceControl(Me.lblSaveTower, Me.fraTwr, 290, 20, 130, 16, "Save the tower with:")
+        PlaceControl(Me.optTray, Me.fraTwr, 290, 38, 100, 20, "Trays")
+        PlaceControl(Me.optPack, Me.fraTwr, 290, 58, 100, 20, "Packing")
+        PlaceControl(Me.fraNewSection, Me.fraTwr, 160, 20, 260, 110)
         Me.fraNewSection.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.fraNewSection.Visible = False
         PlaceControl(Me.lblNewSection, Me.fraNewSection, 4, 4, 250, 16, "")

@@ -1,5 +1,6 @@
 Imports GasDensity54
 Imports QuanoTro
+Imports System.Linq
 Imports Xunit
 
 Public Class GasDensityMainTests
@@ -77,6 +78,85 @@ Public Class GasDensityMainTests
         G.CalculateGasDensity(0, L)
         Try
             Assert.Equal(0, G.GasDensityKgM3)
+        Finally
+            G.Form.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Sub Click(ByVal G As GasDensityMain, ByVal strMenu As String)
+        CType(G.Form.GetType().GetField("_" & strMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G.Form), System.Windows.Forms.MenuItem).PerformClick()
+    End Sub
+
+    ' Units > Metric shows the load's 14.6959 psia as 101.325 kPa (1 kPa = 0.1450377 psi), and a
+    ' typed 202.65 kPa doubles the density.
+    <Fact>
+    Public Sub PressureShownAndTakenInMetricUnits()
+        Dim G As New GasDensityMain
+        G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
+        G.CalculateGasDensity(0, AirLoad())
+        Try
+            Click(G, "mnuUnitsMetric")
+            Assert.Equal("101.325", G.Form.txtPressure.Text)
+            Dim dBefore As Double = G.GasDensityKgM3
+            G.Form.txtPressure.Text = "202.65"
+            Leave(G.Form.txtPressure)
+            Assert.Equal(2 * dBefore, G.GasDensityKgM3, 3)
+        Finally
+            G.Form.Dispose()
+        End Try
+    End Sub
+
+    ' Units > Custom opens the custom units form.
+    <Fact>
+    Public Sub CustomUnitsMenuOpensTheUnitsForm()
+        Dim G As New GasDensityMain
+        G.ActivateGasDensity(New AlleRio.Quote, False, "", True)
+        Try
+            Click(G, "mnuUnitsCustom")
+            Dim f As VelteRio.frmUnits = Enumerable.OfType(Of VelteRio.frmUnits)(System.Windows.Forms.Application.OpenForms).FirstOrDefault(Function(u) u.Visible)
+            Assert.NotNull(f)
+            f.Hide()
+        Finally
+            G.Form.Dispose()
+        End Try
+    End Sub
+
+    ' A click on a gas row brings the user gas frame in front of the grid; a gas entered there with
+    ' its molecular weight goes into the row and the list is put away.
+    <Fact>
+    Public Sub UserGasEnteredInItsFrame()
+        Dim G As New GasDensityMain
+        G.ActivateGasDensity(New AlleRio.Quote, False, "", True)
+        G.CalculateGasDensity(0, AirLoad())
+        Try
+            With G.Form
+                GetType(System.Windows.Forms.Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(.lblGasName1, New Object() {New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0)})
+                Assert.True(.Controls.GetChildIndex(.fraUGas) < .Controls.GetChildIndex(.txtMoleFrac1))
+                .txtUserGasName.Text = "N2"
+                .mskUserGasMW.Text = "28.013"
+                .btnUserGasOK.PerformClick()
+                Assert.Equal("28.013", .lblMolWeight1.Text)
+                Assert.False(.lstGasNames.Visible)
+            End With
+        Finally
+            G.Form.Dispose()
+        End Try
+    End Sub
+
+    ' The load's model choice 2, the steam table: steam at 200 C and 10 bar (145.0377 psia) is
+    ' 4.856 kg/m3 (steam tables: 1 / 0.2060 m3/kg = 4.854), and the window shows that model.
+    <Fact>
+    Public Sub SteamTableModelOfTheLoad()
+        Dim L As clsLoadings = AirLoad()
+        L.VapTemperatureC(0) = 200
+        L.PressurePsia(0) = 145.0377
+        L.intGasDensMethod = 2
+        Dim G As New GasDensityMain
+        G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
+        G.CalculateGasDensity(0, L)
+        Try
+            Assert.Equal(2, G.Form.cboCalcModel.SelectedIndex)
+            Assert.Equal(4.856, G.GasDensityKgM3, 3)
         Finally
             G.Form.Dispose()
         End Try

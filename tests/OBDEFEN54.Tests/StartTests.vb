@@ -1,6 +1,9 @@
 Imports System.Reflection
 Imports Xunit
 
+' Windows Forms on Mono must not be driven from parallel test threads.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The program's start as it runs behind the licence gate: the gate's own rules, then
 ' InitializeOBDEFEN and the case list it opens.
 Public Class StartTests
@@ -138,6 +141,58 @@ Public Class StartTests
         Run(Nothing, Main, "ImportFile")
         Assert.Contains("Gamma.kgt", ListedFiles())
         Assert.Equal(2, ListedFiles().Count)
+    End Sub
+
+    Private Shared Sub PickFile(f As Form, name As String, button As String)
+        For Each c As Control In AllControls(f)
+            If TypeOf c Is ComboBox AndAlso c.Visible Then c.Text = name
+        Next
+        ClickButton(f, button)
+    End Sub
+
+    ' Preferences close through their own Close button; the case list can be used again.
+    <Fact>
+    Public Sub PreferencesSavedAndListUsableAgain()
+        StartBehindTheGate()
+        Answer(Sub(f)
+                   CType(Member(f, f.GetType(), "txtCompany"), TextBox).Text = "Acme"
+                   ClickButton(f, "Close")
+               End Sub)
+        Run(Nothing, Main, "GetPreferences")
+        Assert.Equal("Acme", GetSetting("KGHPCV", "Param", "CompanyName"))
+        Assert.True(CType(Member(Nothing, Main, "mfrmQuotes"), Form).Enabled)
+    End Sub
+
+    ' File > Import Simulation Output: the tower sketch offers trays or packing inside its window;
+    ' packing is picked and the tower saved as a case of the list.
+    <Fact>
+    Public Sub SimulationImportSavedAsPackedCase()
+        Dim folder As String = StartBehindTheGate()
+        Dim sim As String = IO.Path.Combine(IO.Path.GetTempPath(), "obdefen-sim.out")
+        IO.File.WriteAllLines(sim, {"Rigorous Data", "", "T1;4",
+            "Feed Data By Phase;1;212;2.0", "Feed Data By Phase;2;230;2.1",
+            "LIQUID RATES;1;100;1000;700;0.3;18", "VAPOR RATES;1;;40;900;3.0;0.01",
+            "LIQUID RATES;2;100;1600;710;0.3;18", "VAPOR RATES;2;;40;1200;3.1;0.01",
+            "VAPOR RATES;3;;40;1150;3.2;0.01", "LIQUID ASSAY;FEED1;LIQUID;2;500;750;0.4;20;2.1",
+            "VAPOR ASSAY;OVHD;VAPOR;1;300", "VAPOR ASSAY;BTMS;LIQUID;4;200"})
+        Dim saved As String = IO.Path.Combine(folder, "SimT1.kgt")
+        Dim isOffered As Boolean
+        Answer(Sub(f)
+                   Answer(Sub(twr)
+                              ClickButton(twr, "Main tower: T1")
+                              Dim pack As RadioButton = CType(Member(twr, twr.GetType(), "optPack"), RadioButton)
+                              isOffered = pack.Visible AndAlso twr.ClientRectangle.Contains(twr.RectangleToClient(pack.RectangleToScreen(pack.ClientRectangle)))
+                              pack.Checked = True
+                              Answer(Sub(d) PickFile(d, saved, "Save"))
+                              ClickButton(twr, "Save")
+                          End Sub)
+                   PickFile(f, sim, "Open")
+               End Sub)
+        Run(Nothing, Main, "ImportSimFile", True)
+        Assert.True(isOffered)
+        Assert.Contains("NTQX = PK", IO.File.ReadAllText(saved))
+        Assert.Contains("SimT1.kgt", ListedFiles())
+        Assert.True(CType(Member(Nothing, Main, "mfrmQuotes"), Form).Enabled)
     End Sub
 
 End Class

@@ -654,7 +654,7 @@ Partial Module ObdeFenMain
             If intSketchIndex = intSaveButtonNumber Then
                 SaveSimData()
             End If
-            mfrmTwr.Hide()
+            mfrmTwr.Close()
             LoadAndRefreshQuotes(True, "")
 
         End If

@@ -420,7 +420,7 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
             ' the sub returns.
             intMainTowerIndex = intTowerIndex(intSketchIndex, True, intStripperIndex)
             If intMainTowerIndex = 0 Then
-                mfrmTwr.Hide()
+                mfrmTwr.Close()
                 Exit Sub
             End If
 
@@ -590,7 +590,7 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
 
                 mLoadings.InitializeMain(mTextFilesPath)
                 mfrmTwr.Cursor = Cursors.Default
-                mfrmTwr.Hide()
+                mfrmTwr.Close()
             End With
         End Sub
 

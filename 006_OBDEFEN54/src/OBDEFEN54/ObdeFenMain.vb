@@ -312,7 +312,7 @@ Partial Friend Module ObdeFenMain
                 End If
                 SaveSetting("KGHPCV", "Param", "Fonts", "2")
             End If
-            .Hide()
+            .Close()
         End With
     End Sub
 	

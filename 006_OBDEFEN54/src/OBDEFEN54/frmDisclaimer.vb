@@ -402,11 +402,11 @@ Partial Friend Class frmDisclaimer
     End Sub
 
     ''' <summary>
-    ''' This hides rather than closes, so DefInstance keeps the same instance. The button is
+    ''' A window shown modally is not disposed when it closes, so DefInstance keeps the same instance. The button is
     ''' invisible by default.
     ''' </summary>
     Private Sub btnHelpOK_Click(sender As Object, e As EventArgs) Handles btnHelpOK.Click
-        Me.Hide()
+        Me.Close()
     End Sub
 
     ''' <summary>

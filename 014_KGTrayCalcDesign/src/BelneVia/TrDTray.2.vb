@@ -172,7 +172,9 @@ Partial Public Class TrDTray
             HeadLossMFinalMax = 0.0
             DcmEscVelocMaxMPS = 0.0
             _hasConverged = False
+            isCalculationNeed = False
             TrayGeomCalc(1, False, False)
+            isCalculationNeed = True
             _hasConverged = True
             ' Rates type is set to 2 again after the geometry pass and before the zones are
             ' calculated.

@@ -361,7 +361,7 @@ Partial Public Class TrDTray
     Public ReadOnly Property intDesTrayIndex() As Short
         Get
             Dim index As Short
-            Select Case _desTrayType
+            Select Case _trayTypeN
                 Case 0
                     index = 0
                 Case 1

@@ -44,7 +44,7 @@ Partial Public Class TrDTray
     Private Lambda As Double
 
     Private _matDensIndex, _ratesType, _selectedDesignRate, _selectedDesignZone, _trayTypeN As Short
-    Private _unitCodeOverride, _zoneId, _defaultValveTypeNum, _desTrayType, _trayThkGaComp, _compUnits As Short
+    Private _unitCodeOverride, _zoneId, _defaultValveTypeNum, _trayThkGaComp, _compUnits As Short
     Private intAUnitCodeF, intBubblePromoter, intCompValveTypeNumF, intMV1UnitCodeF, intOCRuleValue As Short
     Private intRiv7WeirType, intTUnitCodeF, intTrayThkGaF, intValveTypeNumF As Short
 
