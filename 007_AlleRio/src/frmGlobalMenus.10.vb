@@ -158,10 +158,10 @@ Partial Public Class frmGlobalMenus
 
     ''' <summary>
     ''' Washing option for the FG/FGD product picked before (category and style stored by its click).
-    ''' Options are 1-based for the caller; 0 means none, as the vane items send.
+    ''' The index is 0-based, as the vane items send 0 for option 1; the device's SetDeviceID stores it plus 1.
     ''' </summary>
     Private Sub cmnuW_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmnuW0.Click, cmnuW1.Click, cmnuW2.Click, cmnuW3.Click, cmnuW4.Click
-        RaiseEvent SetChevronDevice(intChevDeviceID(mChevronCategory, mStyleFGD), CShort(DirectCast(sender, MenuItem).Tag) + 1S)
+        RaiseEvent SetChevronDevice(intChevDeviceID(mChevronCategory, mStyleFGD), CShort(DirectCast(sender, MenuItem).Tag))
     End Sub
 
     ' Wire gauze items in list order, as SetWireGauzePacking and cmnuWireGauzeBXHC_Click number them.
@@ -219,7 +219,7 @@ Partial Public Class frmGlobalMenus
     ''' <summary>
     ''' Fills the size menu (cmnuPSize) for a packing type: item n shows the size whose Tag is n in
     ''' that type's list of the type menu, so a size click raises the same packing as the type menu.
-    ''' A list split by material (Metal, Plastic, Ceramic) shows only the strMaterial part when one
+    ''' Items hidden in the type menu are left out. A list split by material (Metal, Plastic, Ceramic) shows only the strMaterial part when one
     ''' matches. The last three arguments are taken as given; nothing in the program tells what
     ''' they select, so they change nothing here.
     ''' </summary>
@@ -269,16 +269,29 @@ Partial Public Class frmGlobalMenus
     End Sub
 
     Private Sub AddPackSizes(ByVal mnuList As MenuItem)
-        Dim intIndex As Short = 0
+        Dim intIndex, intPos As Short
 
         For Each mnuItem As MenuItem In mnuList.MenuItems
-            If mnuItem.MenuItems.Count > 0 Then
+            If Not mnuItem.Visible Then
+                ' Hidden in the type menu (obsolete or not offered): no size either, but an item
+                ' without a Tag keeps its place in the list order.
+                If Not IsNumeric(mnuItem.Tag) Then intIndex = intIndex + 1S
+            ElseIf mnuItem.MenuItems.Count > 0 Then
                 AddPackSizes(mnuItem)
             Else
                 ' Lists without Tags (wire gauze, grids, INTALOX ULTRA) count in list order.
                 If IsNumeric(mnuItem.Tag) Then intIndex = CShort(mnuItem.Tag)
-                If intIndex >= 0 And intIndex <= 19 Then
-                    With cmnuPackSize(intIndex)
+                ' A Tag past the 20 size items (FLEXIPAC plastic, 20 to 23) takes the first free
+                ' item; the click reads the Tag, not the position.
+                intPos = intIndex
+                If intPos > 19 Then
+                    intPos = 0
+                    Do While intPos <= 19 AndAlso cmnuPackSize(intPos).Available
+                        intPos = intPos + 1S
+                    Loop
+                End If
+                If intPos >= 0 And intPos <= 19 Then
+                    With cmnuPackSize(intPos)
                         .Text = mnuItem.Text
                         .Tag = CStr(intIndex)
                         .Visible = True

@@ -23,4 +23,18 @@ Public Class ClsQinfoTests
         Assert.Null(q.TowerName(4))
     End Sub
 
+    ' After a sort the readers follow the list positions: by file name "a.kgt" comes first.
+    <Fact>
+    Public Sub ReadersFollowTheSortedList()
+        Dim q As New clsQinfo
+        Dim n As Short
+        For Each i As Short In {0S, 1S}
+            q.SetQuoteNumber(i, If(i = 0, "b.kgt", "a.kgt"))
+            q.SetTxFileName(i, If(i = 0, "b.kgt", "a.kgt"))
+        Next
+        q.SortQuotes(10, n)
+        Assert.Equal("a.kgt", q.TxFileName(0))
+        Assert.Equal("b.kgt", q.TxFileName(1))
+    End Sub
+
 End Class

@@ -27,4 +27,24 @@ Public Class FrmGlobalMenusTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PackingPicks_TakeThePackSupportIDs()
+        Using frm As New frmGlobalMenus
+            Dim picked As New List(Of Short)
+            AddHandler frm.SetPackingStyle, Sub(id As Short) picked.Add(id)
+
+            ' Wire gauze BX HC and BETA RING plastic 1: PackSupport's BXHC (62) and plastic 1 (905).
+            frm.cmnuWireGauzeBXHC.PerformClick()
+            frm.cmnuBetaRings4.PerformClick()
+            ' FLEXIPAC HC metal sizes leave out the hidden 252Y (Tag 18).
+            frm.SetPackSizes(1, "METAL", False, False, True)
+            Assert.False(frm.cmnuPSize18.Available)
+            ' FLEXIPAC plastic sizes (Tags 20 to 23) fill free items: the first is 1Y (42).
+            frm.SetPackSizes(2, "PLASTIC", False, False, True)
+            frm.cmnuPSize0.PerformClick()
+
+            Assert.Equal(New Short() {62, 905, 42}, picked.ToArray())
+        End Using
+    End Sub
+
 End Class

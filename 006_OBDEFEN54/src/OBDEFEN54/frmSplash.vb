@@ -25,6 +25,10 @@ Friend Class frmSplash
         MyBase.New()
         Me.Text = "License Renewal"
         Me.StartPosition = FormStartPosition.CenterScreen
+        ' Without a window manager (a bare X display) the window has no title bar to close it by.
+        Dim cmdClose As New Button With {.Text = "Close", .Dock = System.Windows.Forms.DockStyle.Bottom}
+        AddHandler cmdClose.Click, Sub() Me.Close()
+        Me.Controls.Add(cmdClose)
     End Sub
 
     Public Sub ActivateRenewal()
