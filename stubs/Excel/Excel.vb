@@ -386,11 +386,15 @@ Public Class Chart
     Public Property PlotBy As XlRowCol
     Public ReadOnly Property Legend As ChartElement
     Public ReadOnly Property ChartArea As ChartElement
+    Public Property HasTitle As Boolean
+    Public ReadOnly Property ChartTitle As ChartElement
+    Public ReadOnly Property PageSetup As New PageSetup
 
     Friend Sub New(ByVal ws As Worksheet)
         mSheet = ws
         Legend = New ChartElement(ws)
         ChartArea = New ChartElement(ws)
+        ChartTitle = New ChartElement(ws)
     End Sub
     Public Sub SetSourceData(ByVal Source As Range, Optional ByVal PlotBy As Object = Nothing)
         SourceData = Source
@@ -406,6 +410,10 @@ Public Class Chart
         If Not mSeries.ContainsKey(key) Then mSeries(key) = New Series(mSheet)
         Return mSeries(key)
     End Function
+End Class
+
+Public Class PageSetup
+    Public Property PaperSize As Integer
 End Class
 
 ''' <summary>A selectable chart part (legend, chart area, axis title, series...).</summary>
