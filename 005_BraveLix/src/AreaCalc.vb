@@ -1,8 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports QuanoTro
-Imports VelteRio
 
 ''' <summary>
 ''' Mesh area estimate for one loading zone: a small window shows the zone's area type, diameter

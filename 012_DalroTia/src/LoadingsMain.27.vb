@@ -1,9 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports KGTrayCalcDesign
-Imports KGCrystalReport
-Imports CrystalDecisions.CrystalReports.Engine
 
 Partial Public Class LoadingsMain
 

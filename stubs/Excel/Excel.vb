@@ -1,8 +1,6 @@
 ' Stand-in for Microsoft Excel (Microsoft.Office.Interop.Excel), which cannot be had here.
 ' Only the members the program calls. What the code writes stays in memory; Save, SaveAs,
 ' Close(True) and PrintOut write each sheet's cells as plain text ("Sheet", then "A1<tab>value").
-Imports System.IO
-Imports System.Runtime.InteropServices
 
 Public Enum XlChartType
     xlXYScatterSmooth = 72

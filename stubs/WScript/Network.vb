@@ -1,7 +1,6 @@
 ' Stand-in for WScript.Network, which is a Windows Script Host COM object and can't be had here.
 ' CreateObject("WScript.Network") finds this class through its ProgId. Only the member the
 ' program calls is here: SetDefaultPrinter records the printer as the default of this process.
-Imports System.Runtime.InteropServices
 
 <ProgId("WScript.Network")>
 Public Class Network

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports Excel = Microsoft.Office.Interop.Excel
 
 Namespace QualaNex
 Partial Public Class clsEffCalc

@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports KGTrayObjects
 
 Namespace KGTrayCalcDesign
 Partial Public Class TrDTray

@@ -1,5 +1,3 @@
-Imports KGTrayObjects
-
 Namespace KGTrayCalcWeepage
 
     ''' <summary>
