@@ -16,13 +16,11 @@ Public Class AreaCalc
     Private lblElements As System.Windows.Forms.Label
     Private lblArea As System.Windows.Forms.Label
     Private mUConv As New UConv
-    Private mintZone As Short
     Private mintAreaType As Short
     Private mintElements As Short
     Private mWidthM As Double
     Private mDiaM As Double
     Private mAreaM2 As Double
-    Private misExitRaised As Boolean
 
     Public Event AreaExit(ByVal isClosed As Boolean)
 
@@ -42,7 +40,6 @@ Public Class AreaCalc
     ''' estimate.
     ''' </summary>
     Public Sub UpdateAreaForm(ByVal intZone As Short, ByVal isKeepEntries As Boolean, ByVal mLoading As clsLoadings)
-        mintZone = intZone
         If Not isKeepEntries Then
             mintAreaType = mLoading.intAreaType(intZone)
             mintElements = mLoading.intAreaElements(intZone)
@@ -50,7 +47,6 @@ Public Class AreaCalc
             mDiaM = mLoading.TwrDiaM(intZone, "")
         End If
         CalcArea()
-        misExitRaised = False
         mfrmArea.Show()
         mfrmArea.BringToFront()
     End Sub
@@ -70,7 +66,6 @@ Public Class AreaCalc
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOK.Click
-        misExitRaised = True
         mfrmArea.Hide()
         RaiseEvent AreaExit(False)
     End Sub

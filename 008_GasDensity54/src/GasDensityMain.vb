@@ -44,19 +44,6 @@ Public Class GasDensityMain
         mGasCalc = New clsGasCalc
     End Sub
 
-    ''' <summary>The density last worked out, in kg/m3 (0 when it cannot be worked out).</summary>
-    Public ReadOnly Property GasDensityKgM3() As Double
-        Get
-            Return mGasDensityKgM3
-        End Get
-    End Property
-
-    Public ReadOnly Property Form() As frmGasDensity
-        Get
-            Return mfrm
-        End Get
-    End Property
-
     Public Sub ActivateGasDensity(ByVal pQuote As AlleRio.Quote, ByVal isA4Paper As Boolean, ByVal strKGDesignPath As String, ByVal isShow As Boolean)
         mQuote = pQuote
         misA4Paper = isA4Paper
@@ -125,7 +112,7 @@ Public Class GasDensityMain
     ''' Molecular weight of the dry gas from the composition rows that have both a fraction and a
     ''' molecular weight; 0 when there are none.
     ''' </summary>
-    Public ReadOnly Property DryMolWt() As Double
+    Private ReadOnly Property DryMolWt() As Double
         Get
             Dim g As Short
             Dim dSum, dMoles As Double
@@ -147,7 +134,7 @@ Public Class GasDensityMain
     End Property
 
     ''' <summary>Molecular weight of the gas with its humidity (kg water per kg dry gas).</summary>
-    Public ReadOnly Property TotalMolWt() As Double
+    Private ReadOnly Property TotalMolWt() As Double
         Get
             If DryMolWt() <= 0 Then Return 0
             Return (1 + mHumidity) / (1 / DryMolWt() + mHumidity / cdWaterMolWt)

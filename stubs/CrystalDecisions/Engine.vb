@@ -24,12 +24,6 @@ Namespace CrystalReports.Engine
             End Get
         End Property
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return mFields.Count
-            End Get
-        End Property
-
         Public Function GetEnumerator() As IEnumerator(Of FormulaFieldDefinition)
             Return mFields.GetEnumerator()
         End Function
@@ -40,7 +34,6 @@ Namespace CrystalReports.Engine
     End Class
 
     Public Class Section
-        Public Property Name As String
     End Class
 
     Public Class Sections
@@ -50,7 +43,7 @@ Namespace CrystalReports.Engine
         Default Public ReadOnly Property Item(ByVal index As Integer) As Section
             Get
                 Do While mSections.Count <= index
-                    mSections.Add(New Section With {.Name = "Section" & (mSections.Count + 1)})
+                    mSections.Add(New Section)
                 Loop
                 Return mSections(index)
             End Get

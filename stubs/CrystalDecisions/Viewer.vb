@@ -5,8 +5,6 @@ Namespace Windows.Forms
 
     Public Enum ToolPanelViewType
         None = 0
-        GroupTree = 1
-        ParameterPanel = 2
     End Enum
 
     Public Class CrystalReportViewer

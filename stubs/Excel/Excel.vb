@@ -1,12 +1,11 @@
 ' Stand-in for Microsoft Excel (Microsoft.Office.Interop.Excel), which cannot be had here.
-' Only the members the program calls. What the code writes stays in memory; Save, SaveAs,
+' Only the members the program calls. What the code writes stays in memory; Save,
 ' Close(True) and PrintOut write each sheet's cells as plain text ("Sheet", then "A1<tab>value").
 
 Public Enum XlChartType
     xlXYScatterSmooth = 72
 End Enum
 Public Enum XlRowCol
-    xlRows = 1
     xlColumns = 2
 End Enum
 Public Enum XlAxisType
@@ -45,7 +44,6 @@ Public Class Application
     Public ReadOnly Property Workbooks As Workbooks
     Public Property Visible As Boolean
     Public Property DisplayAlerts As Boolean = True
-    Public Property ScreenUpdating As Boolean = True
     Public Property DisplayFullScreen As Boolean
     Public ReadOnly Property ActiveWindow As New Window
     Public Property Selection As Object
@@ -54,17 +52,12 @@ Public Class Application
         Workbooks = New Workbooks(Me)
     End Sub
 
-    Public ReadOnly Property ActiveWorkbook As Workbook
+    Friend ReadOnly Property ActiveWorkbook As Workbook
         Get
             Return Workbooks.Active
         End Get
     End Property
     Public ReadOnly Property Sheets As Sheets
-        Get
-            Return ActiveWorkbook.Sheets
-        End Get
-    End Property
-    Public ReadOnly Property Worksheets As Sheets
         Get
             Return ActiveWorkbook.Sheets
         End Get
@@ -82,11 +75,6 @@ Public Class Application
     Public ReadOnly Property Range(ByVal Cell1 As Object, Optional ByVal Cell2 As Object = Nothing) As Range
         Get
             Return ActiveSheet.Range(Cell1, Cell2)
-        End Get
-    End Property
-    Public ReadOnly Property Cells(ByVal RowIndex As Object, ByVal ColumnIndex As Object) As Range
-        Get
-            Return ActiveSheet.Cells(RowIndex, ColumnIndex)
         End Get
     End Property
     Public ReadOnly Property Rows(ByVal RowIndex As Object) As Range
@@ -171,18 +159,13 @@ Public Class Workbook
             Return Path.GetFileName(FullName)
         End Get
     End Property
-    Public ReadOnly Property Worksheets As Sheets
-        Get
-            Return Sheets
-        End Get
-    End Property
     Public Sub Activate()
         Application.Workbooks.Active = Me
     End Sub
     Public Sub Save()
         SaveAs(FullName)
     End Sub
-    Public Sub SaveAs(ByVal Filename As Object, ParamArray Rest() As Object)
+    Private Sub SaveAs(ByVal Filename As Object, ParamArray Rest() As Object)
         FullName = CStr(Filename)
         WriteTo(FullName)
     End Sub
@@ -271,7 +254,7 @@ End Class
 
 Public Class Worksheet
     Public Property Name As String
-    Public ReadOnly Property Parent As Workbook
+    Friend ReadOnly Property Parent As Workbook
     Friend ReadOnly CellValues As New SortedDictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
     Private mChart As Chart
 
@@ -294,11 +277,6 @@ Public Class Worksheet
             Return New Range(Me, addr)
         End Get
     End Property
-    Public ReadOnly Property Cells(ByVal RowIndex As Object, ByVal ColumnIndex As Object) As Range
-        Get
-            Return New Range(Me, ColumnName(CInt(ColumnIndex)) & CInt(RowIndex))
-        End Get
-    End Property
     Public ReadOnly Property Rows(ByVal RowIndex As Object) As Range
         Get
             Return New Range(Me, CStr(RowIndex))
@@ -314,20 +292,12 @@ Public Class Worksheet
     Public Sub PrintOut(ParamArray Rest() As Object)
         Parent.PrintOut()
     End Sub
-    Friend Shared Function ColumnName(ByVal col As Integer) As String
-        Dim s As String = ""
-        Do While col > 0
-            s = ChrW(AscW("A"c) + (col - 1) Mod 26) & s
-            col = (col - 1) \ 26
-        Loop
-        Return s
-    End Function
 End Class
 
 ''' <summary>A cell address (or range address) on a sheet; its value lives in the sheet.</summary>
 Public Class Range
     Private ReadOnly mSheet As Worksheet
-    Public ReadOnly Property Address As String
+    Private ReadOnly Address As String
     Public ReadOnly Property Font As New Font
     Public ReadOnly Property Border As New Border
 
@@ -380,8 +350,8 @@ Public Class Chart
     Private ReadOnly mAxes As New Dictionary(Of Integer, Axis)
     Private ReadOnly mSeries As New Dictionary(Of Integer, Series)
     Public Property ChartType As XlChartType
-    Public Property SourceData As Range
-    Public Property PlotBy As XlRowCol
+    Private SourceData As Range
+    Private PlotBy As XlRowCol
     Public ReadOnly Property Legend As ChartElement
     Public ReadOnly Property ChartArea As ChartElement
     Public Property HasTitle As Boolean

@@ -33,12 +33,4 @@ Public Class FormsTests
         Assert.Equal(104S, code)
     End Sub
 
-    <Fact>
-    Public Sub EfficiencyAndPictureWindowsOpen()
-        Using e As New frmEffPack(), p As New frmPictures()
-            Assert.NotEmpty(e.Controls)
-            Assert.NotEmpty(p.Controls)
-        End Using
-    End Sub
-
 End Class

@@ -16,6 +16,19 @@ Public Class GasDensityMainTests
         Return L
     End Function
 
+    ' The window the last call opened.
+    Private Shared Function Win() As frmGasDensity
+        Return Enumerable.OfType(Of frmGasDensity)(System.Windows.Forms.Application.OpenForms).Last()
+    End Function
+
+    ' The density the window hands on, as the loadings window takes it (kg/m3; 0 when none is taken).
+    Private Shared Function Density(ByVal G As GasDensityMain) As Double
+        Dim L As New clsLoadings
+        G.LoadGasDensityParameters(0, L)
+        If Not L.isVapDensF(0) Then Return 0
+        Return L.VapDensKgM3(0, "PACK")
+    End Function
+
     Private Shared Sub Leave(ByVal Box As System.Windows.Forms.Control)
         GetType(System.Windows.Forms.Control).GetMethod("OnLeave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Box, New Object() {EventArgs.Empty})
     End Sub
@@ -30,16 +43,16 @@ Public Class GasDensityMainTests
         AddHandler G.CloseGasDensity, Sub(isApply As Boolean, d As Double) dClosed = d
         G.ActivateGasDensity(New AlleRio.Quote, False, "", True)
         G.CalculateGasDensity(0, L)
+        Dim F As frmGasDensity = Win()
         Try
-            Assert.Equal(1.2008, G.GasDensityKgM3, 3)
-            Assert.Equal(28.97, G.TotalMolWt, 6)
-            G.Form.Close()
-            Assert.Equal(G.GasDensityKgM3, dClosed)
+            Assert.Equal(1.2008, Density(G), 3)
+            F.Close()
+            Assert.Equal(1.2008, dClosed, 3)
             G.LoadGasDensityParameters(0, L)
             Assert.Equal(1.2008, L.VapDensKgM3(0, "PACK"), 3)
             Assert.True(L.isVapDensF(0))
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
@@ -49,22 +62,23 @@ Public Class GasDensityMainTests
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
         G.CalculateGasDensity(0, AirLoad())
+        Dim F As frmGasDensity = Win()
         Try
-            Dim dBefore As Double = G.GasDensityKgM3
-            Dim strShown As String = G.Form.txtPressure.Text
-            G.Form.txtPressure.Text = ""
-            Leave(G.Form.txtPressure)
-            Assert.Equal(dBefore, G.GasDensityKgM3)
-            Assert.Equal(strShown, G.Form.txtPressure.Text)
-            G.Form.txtPressure.Text = "abc"
-            Leave(G.Form.txtPressure)
-            Assert.Equal(dBefore, G.GasDensityKgM3)
+            Dim dBefore As Double = Density(G)
+            Dim strShown As String = F.txtPressure.Text
+            F.txtPressure.Text = ""
+            Leave(F.txtPressure)
+            Assert.Equal(dBefore, Density(G))
+            Assert.Equal(strShown, F.txtPressure.Text)
+            F.txtPressure.Text = "abc"
+            Leave(F.txtPressure)
+            Assert.Equal(dBefore, Density(G))
             ' Half the compressibility (0.98 to 0.49) doubles the density.
-            G.Form.txtCompressFact.Text = "0.49"
-            Leave(G.Form.txtCompressFact)
-            Assert.Equal(2 * dBefore, G.GasDensityKgM3, 3)
+            F.txtCompressFact.Text = "0.49"
+            Leave(F.txtCompressFact)
+            Assert.Equal(2 * dBefore, Density(G), 3)
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
@@ -76,15 +90,16 @@ Public Class GasDensityMainTests
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
         G.CalculateGasDensity(0, L)
+        Dim F As frmGasDensity = Win()
         Try
-            Assert.Equal(0, G.GasDensityKgM3)
+            Assert.Equal(0, Density(G))
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
-    Private Shared Sub Click(ByVal G As GasDensityMain, ByVal strMenu As String)
-        CType(G.Form.GetType().GetField("_" & strMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(G.Form), System.Windows.Forms.MenuItem).PerformClick()
+    Private Shared Sub Click(ByVal F As frmGasDensity, ByVal strMenu As String)
+        CType(F.GetType().GetField("_" & strMenu, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(F), System.Windows.Forms.MenuItem).PerformClick()
     End Sub
 
     ' Units > Metric shows the load's 14.6959 psia as 101.325 kPa (1 kPa = 0.1450377 psi), and a
@@ -94,15 +109,16 @@ Public Class GasDensityMainTests
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
         G.CalculateGasDensity(0, AirLoad())
+        Dim F As frmGasDensity = Win()
         Try
-            Click(G, "mnuUnitsMetric")
-            Assert.Equal("101.325", G.Form.txtPressure.Text)
-            Dim dBefore As Double = G.GasDensityKgM3
-            G.Form.txtPressure.Text = "202.65"
-            Leave(G.Form.txtPressure)
-            Assert.Equal(2 * dBefore, G.GasDensityKgM3, 3)
+            Click(F, "mnuUnitsMetric")
+            Assert.Equal("101.325", F.txtPressure.Text)
+            Dim dBefore As Double = Density(G)
+            F.txtPressure.Text = "202.65"
+            Leave(F.txtPressure)
+            Assert.Equal(2 * dBefore, Density(G), 3)
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
@@ -111,13 +127,14 @@ Public Class GasDensityMainTests
     Public Sub CustomUnitsMenuOpensTheUnitsForm()
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", True)
+        Dim F As frmGasDensity = Win()
         Try
-            Click(G, "mnuUnitsCustom")
-            Dim f As VelteRio.frmUnits = Enumerable.OfType(Of VelteRio.frmUnits)(System.Windows.Forms.Application.OpenForms).FirstOrDefault(Function(u) u.Visible)
-            Assert.NotNull(f)
-            f.Hide()
+            Click(F, "mnuUnitsCustom")
+            Dim fu As VelteRio.frmUnits = Enumerable.OfType(Of VelteRio.frmUnits)(System.Windows.Forms.Application.OpenForms).FirstOrDefault(Function(u) u.Visible)
+            Assert.NotNull(fu)
+            fu.Hide()
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
@@ -128,8 +145,9 @@ Public Class GasDensityMainTests
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", True)
         G.CalculateGasDensity(0, AirLoad())
+        Dim F As frmGasDensity = Win()
         Try
-            With G.Form
+            With F
                 GetType(System.Windows.Forms.Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(.lblGasName1, New Object() {New System.Windows.Forms.MouseEventArgs(System.Windows.Forms.MouseButtons.Left, 1, 1, 1, 0)})
                 Assert.True(.Controls.GetChildIndex(.fraUGas) < .Controls.GetChildIndex(.txtMoleFrac1))
                 .txtUserGasName.Text = "N2"
@@ -139,7 +157,7 @@ Public Class GasDensityMainTests
                 Assert.False(.lstGasNames.Visible)
             End With
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 
@@ -154,11 +172,12 @@ Public Class GasDensityMainTests
         Dim G As New GasDensityMain
         G.ActivateGasDensity(New AlleRio.Quote, False, "", False)
         G.CalculateGasDensity(0, L)
+        Dim F As frmGasDensity = Win()
         Try
-            Assert.Equal(2, G.Form.cboCalcModel.SelectedIndex)
-            Assert.Equal(4.856, G.GasDensityKgM3, 3)
+            Assert.Equal(2, F.cboCalcModel.SelectedIndex)
+            Assert.Equal(4.856, Density(G), 3)
         Finally
-            G.Form.Dispose()
+            F.Dispose()
         End Try
     End Sub
 

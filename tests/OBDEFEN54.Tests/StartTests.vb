@@ -100,11 +100,12 @@ Public Class StartTests
     Public Sub GateRulesAsTheyStand()
         Dim gate As Object = Activator.CreateInstance(App.GetType("OBDEFEN54.frmDisclaimer"), True)
         Dim t As Type = gate.GetType()
-        ' "3" & "00" gives 300: (300 - 137) / 13 is day 12, remainder month 7; "X" and "Q" give
-        ' 04, so the year is (4 + 7 - 13) / 2 + 1997 = 1996, then + 45 as it is before 2001.
-        Dim args() As Object = {"3Q00000000X000", 0S, 0S, 0S}
+        ' A date key read as the gate reads it gives an expiry long past (12 July 2004), so the
+        ' licence stays expired.
+        Dim args() As Object = {"3X00000000H000", 0S, 0S, 0S}
         Run(gate, t, "GetExpDate", args)
-        Assert.Equal({7S, 12S, 2041S}, {args(1), args(2), args(3)})
+        Assert.Equal({7S, 12S, 2004S}, {args(1), args(2), args(3)})
+        Assert.True(CBool(Run(gate, t, "isDateOlder", 2004S, 7S, 12S, CShort(Now.Year), 1S, 1S)))
         ' Equal dates count as older; a later year does not.
         Assert.True(CBool(Run(gate, t, "isDateOlder", 2024S, 5S, 3S, 2024S, 5S, 3S)))
         Assert.False(CBool(Run(gate, t, "isDateOlder", 2025S, 1S, 1S, 2024S, 12S, 31S)))

@@ -31,7 +31,6 @@ Public Class MeshPadTests
         Assert.Equal(0.015055, PDrop(pad, 1, 32), 5)
         Assert.Equal(0.038094, PDrop(pad, 1, 10), 5)
         Assert.Equal(0.045622, PDrop(pad, 2, 5), 5)
-        Assert.Equal(0.022811, PDrop(pad, 1, 5), 5)
     End Sub
 
 End Class

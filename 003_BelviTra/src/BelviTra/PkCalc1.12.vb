@@ -5,7 +5,7 @@ Partial Public Class PkCalc1
 
     ''' <summary>
     ''' Bilinear capacity and pressure-drop model for one load. Its correlation takes every constant
-    ''' from the tables above, whose data is not in this source, so no result is computed: the
+    ''' from the tables of this class, whose data is not in this source, so no result is computed: the
     ''' outputs are zero and intErrorID is 2.
     ''' </summary>
     Public Sub PkCalcBiLin(ByVal mLoadings As Object, ByVal intLoadIndex As Short, ByVal isMin As Boolean, ByVal isMax As Boolean, ByVal intPackingID As Short, ByVal TwrDiaFt As Double, ByVal sngInput7 As Double, ByRef PctFldLiqGPC As Double, ByRef PctFldLVGPC As Double, ByRef DpSmmHg As Double, ByRef intErrorID As Short, ByVal intInput12 As Short, ByVal isInput13 As Boolean)
@@ -17,7 +17,7 @@ Partial Public Class PkCalc1
 
     ''' <summary>
     ''' Capacity and pressure-drop model used where the bilinear model reports 100. Like
-    ''' PkCalcBiLin it rests on the tables above, so the outputs are zero and intErrorID is 2.
+    ''' PkCalcBiLin it rests on the tables of this class, so the outputs are zero and intErrorID is 2.
     ''' </summary>
     Public Sub PkCalcNew(ByVal mLoadings As Object, ByVal intLoadIndex As Short, ByVal isMin As Boolean, ByVal isMax As Boolean, ByVal intPackingID As Short, ByVal TwrDiaFt As Double, ByVal sngInput7 As Double, ByRef PctFloodLV401 As Double, ByRef PctFloodLiq401 As Double, ByRef DPin401 As Double, ByRef PctFloodLV As Double, ByRef PctFloodLiq As Double, ByRef PctFldLVGPC As Double, ByRef PctFldLiqGPC As Double, ByRef intErrorID As Short, ByVal intInput16 As Short, ByVal isInput17 As Boolean)
         PctFloodLV401 = 0

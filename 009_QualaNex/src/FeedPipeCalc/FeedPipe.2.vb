@@ -3,8 +3,16 @@ Option Explicit On
 Imports VelteRio
 Imports KGKOYSupport
 
-Namespace QualaNex
+Namespace FeedPipeCalc
 Partial Public Class FeedPipe
+
+    Private _unitConverter As UConv
+
+    ''' <summary>
+    ''' Every accessor indexes this array directly with intDIndex, so an index outside its bounds
+    ''' throws rather than returning a default.
+    ''' </summary>
+    Private _pipes() As PipeRecord
 
 
 #Region " Extensions "

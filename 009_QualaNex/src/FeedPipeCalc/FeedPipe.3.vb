@@ -4,7 +4,7 @@ Option Explicit On
 Imports System.Math
 Imports VelteRio
 
-Namespace QualaNex
+Namespace FeedPipeCalc
 
 Partial Public Class FeedPipe
 

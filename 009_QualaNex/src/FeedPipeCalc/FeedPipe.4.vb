@@ -7,10 +7,11 @@ Imports VelteRio
 Imports QuanoTro47
 Imports DRAVILORSupport47.ShearGradientDataAccess
 
-Namespace QualaNex
+Namespace FeedPipeCalc
 Partial Public Class FeedPipe
 
 #Region "Definitions"
+    Public Event UpdateValues As UpdateValuesEventHandler
 #End Region
 
 #Region "Entry Properties"

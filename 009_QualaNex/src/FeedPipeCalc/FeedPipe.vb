@@ -1,6 +1,6 @@
 Imports App.Resources
 
-Namespace QualaNex
+Namespace FeedPipeCalc
 Partial Public Class FeedPipe
 	'Ver 4.06.050411
 

@@ -1,11 +1,16 @@
 Option Strict Off
 Option Explicit On
 
-Namespace QualaNex
+Namespace FeedPipeCalc
 Partial Public Class clsChev
 
 #Region " local - private variables "
+    Private _unitConverter As VelteRio.UConv
+    Private _solver As AlleRio.TrayFunc
+    Private _capacityPoints() As CalcState
+    Private _designs() As DesignRecord
 
+    Public Event UpdateValues As UpdateValuesEventHandler
 
 #End Region
 

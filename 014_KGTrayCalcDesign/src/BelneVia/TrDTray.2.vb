@@ -72,9 +72,11 @@ Partial Public Class TrDTray
                             End If
                         End With
                     Next idx
+                    _hasConverged = False
                     isCalculationNeed = False
                     TrayGeomCalc(1, False, False)
                     isCalculationNeed = True
+                    _hasConverged = True
                 End If
             End If
 

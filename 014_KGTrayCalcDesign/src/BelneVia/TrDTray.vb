@@ -5,10 +5,6 @@ Imports KGTrayCalcFlood.Flooding
 Namespace KGTrayCalcDesign
 Partial Public Class TrDTray
 
-    ''' <summary>
-    ''' The handlers named Fifth and Sixth are wired to ThirdDowncomer2 and DcmSix.
-    ''' </summary>
-
     Private Function ComputeBottomDowncomerArea() As Double
         'Mod#C-0253 - for MFmmOr3T, the "effective" area includes only the panel area
         'Mod#C-0440 - for 3T, the C.L. should be symmetric about the TF (but the TF can be off center for 3T, unlike MF pairs).  For this reason,
