@@ -19,9 +19,9 @@ Partial Public Class UConv
             ' Stores value + 1 as text. A value of -1 is saved as "0", which reads back as "no
             ' choice", so the default is used again. Short.MaxValue overflows on the + 1.
             _cachedSystemNumber = value + 1
-            ' Every unit kind uses the same application and section names that intSystemNumber reads and differs
+            ' Every unit kind uses the same application and section names (7610, 7629) and differs
             ' only in the key. Two kinds given the same key would share one saved choice.
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8034), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8034), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property FFactorConversionFactor() As Double
@@ -49,7 +49,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8053), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8053), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentCFactorUnitID As Short
@@ -62,7 +62,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8066), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8066), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property CFactorConversionFactor() As Double
@@ -95,7 +95,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8085), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8085), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentPDropPackUnitID As Short
@@ -106,7 +106,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8098), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8098), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property PackingPDropConversionFactor() As Double
@@ -133,7 +133,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8117), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8117), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentHeightUnitID As Short
@@ -144,7 +144,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8134), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8134), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property HeightConversionFactor() As Double
@@ -171,7 +171,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8157), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8157), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -183,7 +183,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8174), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8174), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -222,7 +222,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8197), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8197), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -234,7 +234,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8218), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8218), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -301,7 +301,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8245), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8245), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentLengthUnitID As Short
@@ -312,7 +312,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8268), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8268), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property LengthConversionFactor() As Double
@@ -338,7 +338,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8297), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8297), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentSmallDimUnitID As Short
@@ -349,7 +349,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8322), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8322), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property SmallDimConversionFactor() As Double
@@ -375,7 +375,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8353), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8353), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentPDropTrayUnitID As Short
@@ -386,7 +386,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8372), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8372), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -413,7 +413,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8397), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8397), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentPDropAbsUnitID As Short
@@ -424,7 +424,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8422), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8422), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public ReadOnly Property AbsPDropConversionFactor() As Double
@@ -449,7 +449,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8453), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8453), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentPDropIntUnitID As Short
@@ -460,7 +460,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8478), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8478), CStr(_cachedSystemNumber))
         End Set
     End Property
 
@@ -483,7 +483,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8509), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8509), CStr(_cachedSystemNumber))
         End Set
     End Property
     Public Property intCurrentPDropIntPerLgtUnitID As Short
@@ -496,7 +496,7 @@ Partial Public Class UConv
         End Get
         Set(value As Short)
             _cachedSystemNumber = value + 1
-            SaveSetting(strAPPLICATION_NAME, strINFO_SECTION, StringTable.GetString(8546), CStr(_cachedSystemNumber))
+            SaveSetting(StringTable.GetString(7610), StringTable.GetString(7629), StringTable.GetString(8546), CStr(_cachedSystemNumber))
         End Set
     End Property
 

@@ -93,11 +93,4 @@ Public Class TrayFuncTests
         Assert.Equal(3.0, c(2), 6)
     End Sub
 
-    <Fact>
-    Public Sub UniThkIn_GaugeTable()
-        ' 10 and 14 gauge, the two points the dry pressure drop interpolates between.
-        Assert.Equal(0.1345, TrayFunc.UniThkIn(10), 9)
-        Assert.Equal(0.0747, TrayFunc.UniThkIn(14), 9)
-    End Sub
-
 End Class

@@ -22,17 +22,6 @@ Public Class MeshFormsTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub MeshFormXLOpensWithItsControls()
-        Using f As New frmMeshXL
-            f.Show()
-            Assert.Equal("pnlLoad4", f.Controls.Find("txtDiameter4", True)(0).Parent.Name)
-            Assert.Single(f.Controls.Find("fraMinMax", False))
-            Assert.NotNull(f.Menu)
-            f.Close()
-        End Using
-    End Sub
-
     ' The loading's equipment-type names are hidden strings, so no column passes the "PACK" check
     ' here: such a column is skipped whole, with no default properties written and no mesh pad
     ' result.

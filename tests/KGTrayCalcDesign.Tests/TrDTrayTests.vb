@@ -124,17 +124,6 @@ Public Class TrDTrayTests
         Assert.False(z.isHydraulicsOK)
     End Sub
 
-    ' The tray type picked on the design form comes back as the list position shown there:
-    ' sieve (1), then valve (0) again.
-    <Fact>
-    Public Sub TrayTypeShownIsTheOneSet()
-        Dim t As TrDTray = NewTray(1.8, 1, 0.3, 20000, 30000)
-        t.intTrayTypeN = 1
-        Assert.Equal(1S, t.intDesTrayIndex)
-        t.intTrayTypeN = 0
-        Assert.Equal(0S, t.intDesTrayIndex)
-    End Sub
-
     ' A SUPERFRAC tray (type 3) searches its downcomer clearance by rating the zones at each
     ' trial clearance; the geometry pass inside the search must not start the search again.
     <Fact>

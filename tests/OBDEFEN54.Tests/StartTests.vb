@@ -142,6 +142,19 @@ Public Class StartTests
         Run(Nothing, Main, "ImportFile")
         Assert.Contains("Gamma.kgt", ListedFiles())
         Assert.Equal(2, ListedFiles().Count)
+        ' The same case picked in the case folder itself is refused (OK only, no overwrite
+        ' question) and stays there.
+        Dim isQuestion As Boolean = True
+        Answer(Sub(f)
+                   Answer(Sub(m)
+                              isQuestion = AllControls(m).Any(Function(c) c.Text.Replace("&", "") = "Yes")
+                              ClickButton(m, "OK") : ClickButton(m, "Yes")
+                          End Sub)
+                   PickFile(f, IO.Path.Combine(folder, "Gamma.kgt"), "Open")
+               End Sub)
+        Run(Nothing, Main, "ImportFile")
+        Assert.False(isQuestion)
+        Assert.True(IO.File.Exists(IO.Path.Combine(folder, "Gamma.kgt")))
     End Sub
 
     Private Shared Sub PickFile(f As Form, name As String, button As String)

@@ -17,17 +17,12 @@ Public Class MeshPadTests
         Return pad.PDropCalc(62.4, 0.075, 72, 1.0, 1.0, 0.09652, 0.09652, 0, 0.990597, 0.990597, 0, 6, 6, 6, intZones, intDevID)
     End Function
 
+    ' Device multipliers on SigAct * pad factor: 0.33 for 32 and 33, 0.835 for 10/12/13/30, 0.5
+    ' otherwise. A second zone counts only when the zone count reaches it (pad factor 2).
     <Fact>
     Public Sub PressureDropOfOneZonePad()
         Dim pad As New MeshPad
         Assert.Equal(0.022811, PDrop(pad, 1, 5), 5)
-    End Sub
-
-    ' Device multipliers on SigAct * pad factor: 0.33 for 32 and 33, 0.835 for 10/12/13/30, 0.5
-    ' otherwise. A second zone counts only when the zone count reaches it (pad factor 2).
-    <Fact>
-    Public Sub PressureDropByDeviceTypeAndNumberOfZones()
-        Dim pad As New MeshPad
         Assert.Equal(0.015055, PDrop(pad, 1, 32), 5)
         Assert.Equal(0.038094, PDrop(pad, 1, 10), 5)
         Assert.Equal(0.045622, PDrop(pad, 2, 5), 5)

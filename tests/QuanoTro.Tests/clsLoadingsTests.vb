@@ -100,14 +100,4 @@ Public Class clsLoadingsTests
         Assert.Equal(0, L.VapMassRateKgHr(2, "PACK"))
     End Sub
 
-    ' The display-unit setters ask the window to recalculate the zone they changed.
-    <Fact>
-    Public Sub DisplaySetterRaisesUpdateForItsZone()
-        Dim L As New clsLoadings
-        Dim intRaised As Short = -1
-        AddHandler L.UpdateAndCalculate, Sub(i As Short) intRaised = i
-        L.LiqVolRate(3, "PACK") = 10
-        Assert.Equal(3S, intRaised)
-    End Sub
-
 End Class

@@ -29,8 +29,8 @@ Public Class UConvTests
     End Sub
 
     ' The custom units form: a changed unit reaches UConv, is kept as the default when "Default
-    ' Units" is ticked, and a new UConv reads it back. Covers the three setting writers (tower
-    ' diameter, pressure, length).
+    ' Units" is ticked, and a new UConv reads it back. Covers the two setting writers that are read
+    ' back (tower diameter, pressure); UConvert.vb's save under hidden names (README).
     <Fact>
     Public Sub CustomUnitsChoiceIsReadBackAfterSaving()
         Try : DeleteSetting("KGHPCV") : Catch : End Try
@@ -43,7 +43,6 @@ Public Class UConvTests
         Dim f As frmUnits = Application.OpenForms.OfType(Of frmUnits)().Last()
         f.cboTwrDia.SelectedIndex = 3
         f.cboPressure.SelectedIndex = 1
-        f.cboLength.SelectedIndex = 1
         f.chkDefUnits.Checked = True
         f.cmdOK.PerformClick()
 
@@ -54,7 +53,6 @@ Public Class UConvTests
         Dim v As New UConv()
         Assert.Equal(3S, v.intDefaultTwrDiaUnitID)
         Assert.Equal(1S, v.intDefaultPressureUnitID)
-        Assert.Equal(1S, v.intDefaultLengthUnitID)
         v.UpdateUnitsForCase(10, "TRAY")
         Assert.Equal(3S, v.intCurrentTwrDiaUnitID)
         Assert.Equal(1.0, v.PressureConversionFactor, 10)

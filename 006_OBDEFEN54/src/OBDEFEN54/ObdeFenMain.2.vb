@@ -95,7 +95,7 @@ Partial Module ObdeFenMain
         End If
 
         GetName(strSourceFileName, strTargetFileName, strPureFileName)
-        strTargetFileName = mTextFilesPath & "\" & strPureFileName
+        strTargetFileName = IO.Path.Combine(mTextFilesPath, strPureFileName)
 
         ' Copying a file onto itself would require the Kill below, which would delete the only
         ' copy.

@@ -103,8 +103,7 @@ Partial Friend Class frmQuotes
     ''' Trap the forms closing event and inform the ObdeFen main form of the close down event
     ''' </summary>
     Private Sub frmQuotes_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        ' The handler gets no CancelEventArgs and Cancel is never set here, so this cannot stop
-        ' the form from closing.
+        ' Cancel is never set here, so this does not stop the form from closing.
         RaiseEvent ExitObdeFen()
     End Sub
 
