@@ -22,7 +22,9 @@ Public Class ReportTests
     ' is the one worked by hand in KGTrayCalcDesign.Tests: 1.8 m one-pass tray, 0.3 m side
     ' downcomers, 24 in spacing, 20000 kg/h vapour at 3 kg/m3 and 30000 kg/h liquid at 700 kg/m3
     ' in zone 1: C-factor 0.2006 ft/s, weir load 42.87 gpm/ft, no warning. The report holds
-    ' those results, is titled as results, stays unprinted, and LoadingsMain hands it on.
+    ' those results, is titled as results, stays unprinted, and LoadingsMain hands it on. The
+    ' C-factor shows in its default unit, m/s (0.0611): its English unit, set through
+    ' UConvert.vb, is not read back (README).
     <Fact>
     Public Sub TrayResultsReportHoldsTheCaseResults()
         Dim lm As New LoadingsMain()
@@ -62,7 +64,7 @@ Public Class ReportTests
         Assert.Equal(26S, intModule)
         Assert.True(isPreview)
         Dim fields = rptDocumentClass.reportdoc.DataDefinition.FormulaFields
-        Assert.Equal("'0.2006'", fields("CFactor1").Text)
+        Assert.Equal("'0.0611'", fields("CFactor1").Text)
         Assert.Equal("'42.87'", fields("WeirLoad1").Text)
         Assert.Equal("", fields("Warning1").Text)
         Assert.Equal("TRAY DESIGN RESULTS", rptDocumentClass.pageTitle)
