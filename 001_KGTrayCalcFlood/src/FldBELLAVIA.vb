@@ -38,7 +38,11 @@ Public Class FldBELLAVIA
             ' small towers: reduce the bubbling area along the flow path
             If .TwrDiaFt < 3.5 Then
                 DLhalf = uPnl.CorrectedActiveAreaSqFt - 0.275 * uPnl.FlowPathLgtFullFt
-                FSLA1 = uPnlOut.VapLoadCFS / DLhalf
+                If isPnlVapQPnlOnly Then
+                    FSLA1 = uPnlOut.VapLoadPnlOnlyCFS / DLhalf
+                Else
+                    FSLA1 = uPnlOut.VapLoadCFS / DLhalf
+                End If
             End If
             GSLA1 = uPnlOut.LiqRateWithoutMSDGPM / uPnl.WeirPrjLgtFt
             ' The vapour-to-liquid load ratio picks the correlation; above 0.0102 the liquid load
