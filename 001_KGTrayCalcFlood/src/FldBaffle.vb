@@ -441,7 +441,7 @@ Public Class FldBaffle
         PnlRes.VaporContactTime = 0.0
         If K_pt >= 1.0 And Pnl.pctOpenArea <= 30.0 Then
             DensFactSqrt = Math.Sqrt(Tray.VapDensLbFt3 / (Tray.LiqDensLbFt3 - Tray.VapDensLbFt3))
-            HoleVelm = W_ow_Ah / DensFactSqrt / PnlAreaSqFt
+            HoleVelm = W_ow_Ah / DensFactSqrt / Pnl.OpenAreaSqFt
             PnlRes.HoleVelocityFtS = HoleVelm
             h_or = W_ow_Ah * W_ow_Ah * (Tray.LiqDensLbFt3 - Tray.VapDensLbFt3) / (Pnl.OpenAreaSqFt ^ 2 * Tray.LiqDensLbFt3)
             u_o = FlowRatio ^ 0.666
