@@ -55,8 +55,8 @@ Public Class FldBlow
             A = Pnl.UnitsDenspSqFt
             B = PnlRes.VapRateCFS * 60 / Pnl.Units 'velocity in fpm
         End If
-        ' The cap test reads the unscaled unit density.
-        If Pnl.UnitsDenspSqFt >= 15.71 Then A = 15.71
+        ' The cap test reads the scaled unit density.
+        If A >= 15.71 Then A = 15.71
         '---------------------------------------------
         If PnlRes.LoadInWeirWithoutBypass * 12.0 >= 30 Then
             PnlRes.pctBlowRate = -1 ' -1 signals print of *
