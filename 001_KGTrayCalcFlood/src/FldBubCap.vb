@@ -47,6 +47,7 @@ Public Class FldBubCap
       Dim RangeMaxTR As Double = 100.0#
       Dim i As Short = 0
       Dim montq As Double
+      Dim notConverged As Boolean = False
 
       Do
          ' Range scales the weir load as a trial throughput multiplier.
@@ -80,6 +81,7 @@ Public Class FldBubCap
             End If
             If i = 50 Then
                CalculateBubbleCapPercent = 0.0#
+               notConverged = True
                Exit Do
             End If
 
@@ -88,7 +90,9 @@ Public Class FldBubCap
       Loop Until i > 50
 
       'percent flooding
-      CalculateBubbleCapPercent = 100.0# / Range / tray.SystemFactor
+      If Not notConverged Then
+         CalculateBubbleCapPercent = 100.0# / Range / tray.SystemFactor
+      End If
       ' Percent flood above is 100 / Range, so Range 1.25 gives 80 percent. The two blocks below
       ' invert the same correlations at the actual C-factor to get entrainment, and slope keeps
       ' its value from the final pass.
@@ -180,7 +184,7 @@ Public Class FldBubCap
             If Count = 50 Then
                pnlRes.pctFldBCapTR150 = 0.0#
                LimEntr = False
-               Exit Do
+               Exit Function
             End If
          End If
          Count = Count + 1
