@@ -61,9 +61,13 @@ NovateccntinueNorPro01:
             FreeAreaSqFt = iPnl.FreeAreaSqFt
             PctDefault = 0.0
             tmpCF = iPnlRes.VapLoadCFS / FreeAreaSqFt / 0.9
-            FF = 0.132 / (1 / System.Math.Sqrt(iPnl.SpacingAboveIn - 6) + 0.0000216 * ACGpm / tmpCF)
-            UsgTC = tmpCF / FF
-            UsgTC = UsgTC / .SystemFactor
+            If tmpCF = 0 Then
+                UsgTC = 0
+            Else
+                FF = 0.132 / (1 / System.Math.Sqrt(iPnl.SpacingAboveIn - 6) + 0.0000216 * ACGpm / tmpCF)
+                UsgTC = tmpCF / FF
+                UsgTC = UsgTC / .SystemFactor
+            End If
         End With
 NovateccontinueNorPro:
         CalcProValveFlood = UsgTC * 100
