@@ -227,11 +227,10 @@ Public Class TrayEntrainmentCalculator
 
         With twTray
 
-            If sng138_RhoEq > 0.85 Then sng138_RhoEq = 0.85
-
             ' With sngFraction at 0, Fr is 0.9 and the open-area term below is not reduced.
             sng138_Fr = 0.9 * (1.0 - sngFraction)
             sng138_RhoEq = .VapDensFact ^ 0.04
+            If sng138_RhoEq > 0.85 Then sng138_RhoEq = 0.85
             ' At 24 in spacing, exp(-11/24) gives Fs of about 0.632.
             sng138_Fs = Math.Exp(-11.0 / twPnl.SpacingAboveIn)
             sng138_R2 = Math.Sqrt((twPnl.FreeAreaSqFt + 0.5 * twPnl.ShiftedAreaSqFt) / twPnl.CorrectedActiveAreaSqFt)
@@ -372,10 +371,9 @@ Public Class TrayEntrainmentCalculator
 
         With twTray
 
-            If sng138_RhoEq > 0.85 Then sng138_RhoEq = 0.85
-
             sng138_Fr = 0.9 * (1.0 - sngFraction)
             sng138_RhoEq = .VapDensFact ^ 0.04
+            If sng138_RhoEq > 0.85 Then sng138_RhoEq = 0.85
             sng138_Fs = Math.Exp(-11.0 / twPnl.SpacingAboveIn)
             sng138_R2 = Math.Sqrt((twPnl.FreeAreaSqFt + 0.5 * twPnl.ShiftedAreaSqFt) / twPnl.CorrectedActiveAreaSqFt)
 
