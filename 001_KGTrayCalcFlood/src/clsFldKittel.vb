@@ -284,7 +284,7 @@ Public Class clsFldKittel
                     CT14 = ConstA / (1.0# + ConstB * LiqLoadAACTGpmFt2 + ConstC / LiqLoadAACTGpmFt2)
                     CTexp = (Math.Log(CT14) - Math.Log(CT18)) / (Math.Log(14 / 18))                'Logarithmic Scale
                     CTexp = (CT14 - CT18) / (14 - 18)                'Linear Scale
-                    CTexp = CT + (TSInCT - 18) * CTexp / 4 - 4 * CTexp
+                    CTexp = CT + (TSInCT - 18) * CTexp
                 End If
                 ' A C-factor equal to the spacing-corrected capacity reads as 85. For example, a
                 ' C-factor of 0.34 ft/s against a capacity of 0.40 gives 85 × 0.34 / 0.40 = 72.25.
