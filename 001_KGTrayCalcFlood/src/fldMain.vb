@@ -27,7 +27,7 @@ Public Class fldMain
     Public Sub FloodsCalc(ByVal Tray As wTray, ByVal Pnl As Panel, ByRef PnlRes As wPnlRes)
         Dim Jflood, FDummy1, FDummy2, FDummy3, FDummy4, Fdummy95, kerjetfld, kerNyeJetFld As Double
         Dim PctJetFld10, D, LiqRateTemp, TempFldFanValue As Double
-        Dim UseCurr, FanBool As Boolean
+        Dim UseCurr, FanBool, isSFNewCalc As Boolean
 
         Dim frijetfld As Double
 
@@ -61,6 +61,7 @@ Public Class fldMain
                 PnlRes.PctFloodSFNew95Ent = Fdummy95 / .SystemFactor
                 PnlRes.CbAt10SFNewFtS = FDummy3 * .SystemFactor
                 PnlRes.CbAt50SFNewFtS = FDummy4 * .SystemFactor
+                isSFNewCalc = True
                 PnlSFNew = Nothing
             End If
 
@@ -249,7 +250,7 @@ Public Class fldMain
             PnlRes.pctJetFldFinalCurr = Jflood
 
             '1-18-2016
-            If .isNewRDResult Then
+            If .isNewRDResult And isSFNewCalc Then
                 ' PctFloodSFNew10Ent is only computed above for the listed valve types. isJetFldOK
                 ' still takes UseCurr.
                 Jflood = PnlRes.PctFloodSFNew10Ent
@@ -346,8 +347,8 @@ l_exit:
                         Jflood = PnlRes.pctFldBELLAVIA
                     End If
 
-                    ' Only SF type 3 or 4 is scaled here. FloodsCalc also scales SF type 6.
-                    If .isSFrType3or4Trays = True And .isProValve = False Then 'Jflood would incorrectly be 105% jet, want to change to min.
+                    ' SF type 3, 4 or 6 is scaled here, as in FloodsCalc.
+                    If (.isSFrType3or4Trays = True Or .intSFType = 6) And .isProValve = False Then 'Jflood would incorrectly be 105% jet, want to change to min.
                         Jflood = Jflood / 1.05
                     End If
                 End If

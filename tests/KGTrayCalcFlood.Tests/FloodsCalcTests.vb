@@ -46,15 +46,25 @@ Public Class FloodsCalcTests
         Dim vg As wPnlRes = Run(ValveTypeNum.VG, 10, 10)
         Assert.Equal(Run(0, 10, 10, 0.125).pctFldFan, vg.pctFldFan, 9)
         Assert.Equal(Run(0, 10, 10, 0.0625).pctFldGFC, vg.pctFldGFC, 9)
-        ' With the RD result on, the jet flood is the RD figure, which only the RD valve types get.
+        ' With the RD result on, the jet flood is the RD figure, which only the RD valve types get;
+        ' the others keep their selected correlation.
         vg = Run(ValveTypeNum.VG, 10, 10, 0.25, True)
         Assert.True(vg.PctFloodSFNew10Ent > 0)
         Assert.Equal(vg.PctFloodSFNew10Ent, vg.pctJetFldFinal, 9)
-        Assert.Equal(0.0, Run(0, 10, 10, 0.25, True).pctJetFldFinal, 9)
+        Dim std As wPnlRes = Run(0, 10, 10, 0.25, True)
+        Assert.Equal(std.pctFldBELLAVIA, std.pctJetFldFinal, 9)
+    End Sub
+
+    <Fact>
+    Public Sub JetFloodCalc_SFType6_RemovesTheAllowanceAsFloodsCalcDoes()
+        Dim res As wPnlRes = Run(0, 10, 10, intSFType:=6)
+        Assert.Equal(res.pctFldBELLAVIA / 1.05, res.pctJetFldFinal, 9)
+        Assert.Equal(res.pctJetFldFinal, Run(0, 10, 10, intSFType:=6, isJetOnly:=True).pctJetFldFinal, 9)
     End Sub
 
     Private Function Run(ByVal intValveType As Short, ByVal WeirLgtFt As Double, ByVal PctOpen As Double, _
-                         Optional ByVal HoleDiaIn As Double = 0.25, Optional ByVal isRD As Boolean = False) As wPnlRes
+                         Optional ByVal HoleDiaIn As Double = 0.25, Optional ByVal isRD As Boolean = False, _
+                         Optional ByVal intSFType As Short = 0, Optional ByVal isJetOnly As Boolean = False) As wPnlRes
         Dim tray As New wTray
         tray.intValveTypeNum = intValveType
         tray.LiqDensLbFt3 = 40
@@ -69,6 +79,7 @@ Public Class FloodsCalcTests
         tray.TrayThkIn = 0.1
         tray.NetRiseIn = 0.3
         tray.isNewRDResult = isRD
+        tray.intSFType = intSFType
         Dim pnl As New Panel
         pnl.intType = enumPanels.PnA
         pnl.TwrDia = 2.0
@@ -86,7 +97,12 @@ Public Class FloodsCalcTests
         res.LiqRateGPM = 600
         res.CFactorFtS = 0.2 * Math.Sqrt(0.2 / 39.8)
         res.LoadInWeirWithoutBypass = 60 * 0.012419 / 0.1490275
-        Call New fldMain().FloodsCalc(tray, pnl, res)
+        ' JetFloodCalc only returns its figure, so it is kept where FloodsCalc puts its own.
+        If isJetOnly Then
+            res.pctJetFldFinal = New fldMain().JetFloodCalc(tray, pnl, res)
+        Else
+            Call New fldMain().FloodsCalc(tray, pnl, res)
+        End If
         Return res
     End Function
 
