@@ -13,6 +13,12 @@ Partial Class frmTrayDetails
 		InitializeComponent()
 	End Sub
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Overrides Sub Dispose(ByVal Disposing As Boolean)
+		If Disposing Then
+			If Not components Is Nothing Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(Disposing)
 		
 	End Sub
 	'Required by the Windows Form Designer

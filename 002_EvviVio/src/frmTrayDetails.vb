@@ -40,7 +40,9 @@ Partial Public Class frmTrayDetails
         RaiseEvent ChangeMaterial(CShort(cboMaterial.SelectedIndex))
     End Sub
     Private Sub frmTrayDetails_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        ' The host shows the same form again, so closing only hides it.
         Me.Hide()
+        e.Cancel = True
     End Sub
     Private Sub cboLValve_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboLValve.SelectedIndexChanged
         ' The raw item text is sent, and "14/16" is not a single number.
