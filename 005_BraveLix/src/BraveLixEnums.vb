@@ -22,8 +22,6 @@ Public Module BraveLixEnums
         MeshPadThk = 89
         HeaderText = 93
         PctEntrain = 154
-        ' frmMesh's percent-entrainment KeyDown sends 154 as its siblings do.
-        Entrainment = 154
         EntrainLoad = 155
     End Enum
 

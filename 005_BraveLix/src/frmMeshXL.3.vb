@@ -197,7 +197,7 @@ Partial Public Class frmMeshXL
 		
 		Dim KeyCode As Short
 		KeyCode = eventArgs.KeyCode
-		RaiseEvent LoadFieldAction(E_LoadFieldAction.KeyDown, E_txtLoad.Entrainment, CType(eventSender, System.Windows.Forms.TextBox).Tag, KeyCode)
+		RaiseEvent LoadFieldAction(E_LoadFieldAction.KeyDown, E_txtLoad.PctEntrain, CType(eventSender, System.Windows.Forms.TextBox).Tag, KeyCode)
 	End Sub
 	Private Sub PctEntrainment_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtPctEntrainment3.KeyPress, txtPctEntrainment2.KeyPress, txtPctEntrainment1.KeyPress
 		
