@@ -134,7 +134,7 @@ Partial Friend Class frmQuotes
 	
 	Private Sub lblCustomer_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblCustomer0.MouseDown, lblCustomer1.MouseDown, lblCustomer10.MouseDown, lblCustomer11.MouseDown, lblCustomer12.MouseDown, lblCustomer13.MouseDown, lblCustomer14.MouseDown, lblCustomer15.MouseDown, lblCustomer16.MouseDown, lblCustomer17.MouseDown, lblCustomer18.MouseDown, lblCustomer19.MouseDown, lblCustomer2.MouseDown, lblCustomer20.MouseDown, lblCustomer21.MouseDown, lblCustomer22.MouseDown, lblCustomer23.MouseDown, lblCustomer24.MouseDown, lblCustomer25.MouseDown, lblCustomer26.MouseDown, lblCustomer3.MouseDown, lblCustomer4.MouseDown, lblCustomer5.MouseDown, lblCustomer6.MouseDown, lblCustomer7.MouseDown, lblCustomer8.MouseDown, lblCustomer9.MouseDown
 		RaiseEvent SelectLine(0, CShort(CType(eventSender, Label).Tag))
-		RaiseEvent DisplaySelectionOptions(1)
+		RaiseEvent DisplaySelectionOptions(0)
 		If eventArgs.Button = Windows.Forms.MouseButtons.Left Then
 			mnuOptionMain.Visible = True
 		Else
