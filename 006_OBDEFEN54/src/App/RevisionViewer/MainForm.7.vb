@@ -85,7 +85,7 @@ Namespace App.RevisionViewer
             lblCase10.MouseDown, lblCase11.MouseDown, lblCase12.MouseDown, lblCase13.MouseDown, lblCase14.MouseDown, _
             lblCase15.MouseDown, lblCase16.MouseDown, lblCase17.MouseDown, lblCase18.MouseDown, lblCase19.MouseDown, _
             lblCase20.MouseDown, lblCase21.MouseDown, lblCase22.MouseDown, lblCase23.MouseDown, lblCase24.MouseDown, _
-            lblCase25.MouseDown, lblCase26.MouseDown, lblCase3.Click
+            lblCase25.MouseDown, lblCase26.MouseDown, lblCase3.MouseDown
             ' CellSelected and CallRequested are raised before any menu is shown, so the host has
             ' the selection in place before the user can pick a menu entry.
             RaiseEvent CellSelected(3, CShort(CType(o, Label).Tag))
@@ -126,7 +126,7 @@ Namespace App.RevisionViewer
             lblFile10.MouseDown, lblFile11.MouseDown, lblFile12.MouseDown, lblFile13.MouseDown, lblFile14.MouseDown, _
             lblFile15.MouseDown, lblFile16.MouseDown, lblFile17.MouseDown, lblFile18.MouseDown, lblFile19.MouseDown, _
             lblFile20.MouseDown, lblFile21.MouseDown, lblFile22.MouseDown, lblFile23.MouseDown, lblFile24.MouseDown, _
-            lblFile25.MouseDown, lblFile26.MouseDown, lblFile1.MouseDown, lblFile3.Click
+            lblFile25.MouseDown, lblFile26.MouseDown, lblFile1.MouseDown, lblFile3.MouseDown
             RaiseEvent CellSelected(10, CShort(CType(o, Label).Tag))
             RaiseEvent CallRequested(10)
             If s.Button = MouseButtons.Left Then
@@ -162,7 +162,7 @@ Namespace App.RevisionViewer
             lblRevision10.MouseDown, lblRevision11.MouseDown, lblRevision12.MouseDown, lblRevision13.MouseDown, lblRevision14.MouseDown, _
             lblRevision15.MouseDown, lblRevision16.MouseDown, lblRevision17.MouseDown, lblRevision18.MouseDown, lblRevision19.MouseDown, _
             lblRevision20.MouseDown, lblRevision21.MouseDown, lblRevision22.MouseDown, lblRevision23.MouseDown, lblRevision24.MouseDown, _
-            lblRevision25.MouseDown, lblRevision26.MouseDown, lblRevision3.Click
+            lblRevision25.MouseDown, lblRevision26.MouseDown, lblRevision3.MouseDown
             RaiseEvent CellSelected(1, CShort(CType(o, Label).Tag))
             RaiseEvent CallRequested(1)
             If s.Button = MouseButtons.Left Then
@@ -198,7 +198,7 @@ Namespace App.RevisionViewer
             lblTower10.MouseDown, lblTower11.MouseDown, lblTower12.MouseDown, lblTower13.MouseDown, lblTower14.MouseDown, _
             lblTower15.MouseDown, lblTower16.MouseDown, lblTower17.MouseDown, lblTower18.MouseDown, lblTower19.MouseDown, _
             lblTower20.MouseDown, lblTower21.MouseDown, lblTower22.MouseDown, lblTower23.MouseDown, lblTower24.MouseDown, _
-            lblTower25.MouseDown, lblTower26.MouseDown, lblTower3.Click
+            lblTower25.MouseDown, lblTower26.MouseDown, lblTower3.MouseDown
             RaiseEvent CellSelected(2, CShort(CType(o, Label).Tag))
             RaiseEvent CallRequested(2)
             If s.Button = MouseButtons.Left Then
@@ -234,9 +234,9 @@ Namespace App.RevisionViewer
             lblCustomer10.MouseDown, lblCustomer11.MouseDown, lblCustomer12.MouseDown, lblCustomer13.MouseDown, lblCustomer14.MouseDown, _
             lblCustomer15.MouseDown, lblCustomer16.MouseDown, lblCustomer17.MouseDown, lblCustomer18.MouseDown, lblCustomer19.MouseDown, _
             lblCustomer20.MouseDown, lblCustomer21.MouseDown, lblCustomer22.MouseDown, lblCustomer23.MouseDown, lblCustomer24.MouseDown, _
-            lblCustomer25.MouseDown, lblCustomer26.MouseDown, lblCustomer3.Click
+            lblCustomer25.MouseDown, lblCustomer26.MouseDown, lblCustomer3.MouseDown
             RaiseEvent CellSelected(0, CShort(CType(o, Label).Tag))
-            RaiseEvent CallRequested(1)
+            RaiseEvent CallRequested(0)
             If s.Button = MouseButtons.Left Then
                 GetClickMenuItem().Visible = True
             Else
