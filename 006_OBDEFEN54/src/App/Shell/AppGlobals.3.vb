@@ -47,6 +47,7 @@ Partial Module AppGlobals
             Else
                 _quoteInfo.SortQuotes(column, _fourthColumn)
             End If
+            If column = 5 And xlView.btnProject.Tag = "d" Then _gridWidth = -5 Else _gridWidth = column
             ' Sorting moves rows, so the selection is cleared before the redraw.
             _selectedRow = -1
             RefreshRows()
@@ -64,6 +65,7 @@ Partial Module AppGlobals
             Else
                 _quoteInfo.SortQuotes(column, _fourthColumn)
             End If
+            If column = 5 And view.btnProject.Tag = "d" Then _gridWidth = -5 Else _gridWidth = column
             _selectedRow = -1
             RefreshRows()
             view = Nothing
@@ -199,6 +201,8 @@ Partial Module AppGlobals
     Private Sub LoadQuoteFile(ByVal refresh As Boolean, Optional ByVal fileName As String = "")
         Dim folder As String = ""
         Dim shortName As String = ""
+        Dim retried As Boolean = False
+        Dim configuredPath As String = _defaultPath
         ShowWaitCursor()
         _quoteInfo = New AlleRio.clsQinfo
         ' On a read error the user is warned, the default path falls back to the current
@@ -256,6 +260,7 @@ TryAgain:
         _isLoading = True
         _isLoading = False
         If refresh = True Then
+            If VB.Len(fileName) > 0 Then _selectedRow = -1
             RefreshRows()
             If _itemCount < _fileTotal Then
                 GetScrollBar().Visible = True
@@ -270,6 +275,12 @@ TryAgain:
         ShowDefaultCursor()
         Exit Sub
 TryAgain2:
+        If retried = True Then
+            _defaultPath = configuredPath
+            ShowDefaultCursor()
+            Exit Sub
+        End If
+        retried = True
         MsgBox("Incorrect path,  Please update in the setup option of the Utilities menu.")
         _defaultPath = CurDir()
         Resume TryAgain
@@ -415,6 +426,7 @@ TryAgain2:
             fileName = .FileName
         End With
         If fileName = Nothing Or VB.Left(fileName, 1) = "A" Then
+            ShowDefaultCursor()
             Exit Sub
         End If
         Call SplitFileName(fileName, folder, _importFileName)
@@ -437,13 +449,14 @@ TryAgain2:
             ' strippers are indented to Label1's left edge. With two fixed buttons added after
             ' them, at most 22 tower and stripper buttons fit in the 24 slots.
             For towerIndex = 1 To _simCase.intNumberOfTowers
-                If _simCase.TowerP(towerIndex).intTrayNum > 0 Then
+                If _simCase.TowerP(towerIndex).intTrayNum > 0 And buttonIndex < 21 Then
                     buttonIndex = buttonIndex + 1
                     .btnMainSelection(buttonIndex).Visible = True
                     .btnMainSelection(buttonIndex).Left = .btnMainSelection(0).Left
                     .btnMainSelection(buttonIndex).Text = "Tower: " + _simCase.TowerP(towerIndex).TwrName
                     If _simCase.TowerP(towerIndex).NumberOfStrippers > 0 Then
                         For stripperIndex = 1 To _simCase.TowerP(towerIndex).NumberOfStrippers
+                            If buttonIndex >= 21 Then Exit For
                             buttonIndex = buttonIndex + 1
                             .btnMainSelection(buttonIndex).Visible = True
                             .btnMainSelection(buttonIndex).Left = .Label1.Left
