@@ -218,7 +218,7 @@ next_oo:
                     y = lebPB - (8 * f.lblH1.Height)
                 Case 7, 8, 25, 26 'pump with tray or feed pump
                     PumpFeedProdCount = PumpFeedProdCount + 1 'pump to liquid product counter
-                    If (PumpCount < 7) Then
+                    If (PumpFeedProdCount < 7) Then
                         f.picPumpLProduct(PumpFeedProdCount).Visible = True
                         f.picPumpLProduct(PumpFeedProdCount).Top = lebPB - (29 * f.lblH1.Height)
                     End If
@@ -324,8 +324,10 @@ next_oo:
             Select Case intFType
                 Case 6, 8, 16, 20, 22, 24, 26, 28, 30, 32 'reflux line positions; looks up
                     refArrowCnt = refArrowCnt + 1 'reflux arrow counter
-                    f.picRefluxArrow(PumpCount).Visible = True
-                    f.picRefluxArrow(PumpCount).Top = lebPB
+                    If (refArrowCnt < 13) Then
+                        f.picRefluxArrow(refArrowCnt).Visible = True
+                        f.picRefluxArrow(refArrowCnt).Top = lebPB
+                    End If
             End Select
             lebPB = lebPB + (11 * f.lblH1.Height)
             ' Types 33 to 39 close the column. The bottom piece is drawn at the running top, later
@@ -357,7 +359,7 @@ next_oo:
             End Select
             If o.SectD(i + 1).isVapFeed Then
                 VapFeedCount = VapFeedCount + 1       'inc vapor feed
-                If (VapFeedCount < 10) Then
+                If (VapFeedCount < 6) Then
                     f.lblVapFeed(VapFeedCount).Visible = True
                     ' Stripper sections 29 to 32 label their feed with the stripper stream names.
                     If intFType > 28 And intFType < 33 Then
@@ -381,10 +383,10 @@ next_oo:
                 End If
             End If
             ' A second feed shares the lblVapFeed counter and cap with vapor feeds, so together
-            ' they are limited to ten.
+            ' they are limited to six.
             If o.SectD(i + 1).isSecondFeed Then
                 VapFeedCount = VapFeedCount + 1       'inc vapor feed
-                If (VapFeedCount < 10) Then
+                If (VapFeedCount < 6) Then
                     f.lblVapFeed(VapFeedCount).Visible = True
                     f.lblVapFeed(VapFeedCount).Text = o.SectD(i + 1).Feed2Name
                     f.lblVapFeed(VapFeedCount).Top = lebPB
