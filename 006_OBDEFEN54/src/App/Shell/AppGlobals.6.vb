@@ -76,8 +76,8 @@ Partial Module AppGlobals
         ElseIf target < _gridTop Then
             stepSize = _gridTop - target
             If _gridTop - stepSize < 0 Then
-                stepSize = _gridTop
                 _gridTop = 0
+                stepSize = _gridTop
             ElseIf stepSize > _itemCount Then
                 stepSize = _itemCount
             End If
@@ -207,6 +207,7 @@ Partial Module AppGlobals
 
         Dim fileNumber As Short = CShort(VB.FileSystem.FreeFile())
         VB.FileSystem.FileOpen(fileNumber, simFileName, OpenMode.Input)
+        Try
 
         ' Skips at most 10 leading blank lines. The first non-empty line is read here and never
         ' reaches the parser below, so it is always discarded.
@@ -306,7 +307,9 @@ Partial Module AppGlobals
             If lineCount > 10000 Then Exit Do
         Loop
 
-        VB.FileSystem.FileClose(fileNumber)
+        Finally
+            VB.FileSystem.FileClose(fileNumber)
+        End Try
 
         _simCase.intNumberOfTowers = towerIndex
         Dim view As TowerView = GetTowerView()
