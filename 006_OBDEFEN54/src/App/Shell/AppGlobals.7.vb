@@ -66,6 +66,7 @@ Namespace App.Shell
 
                 typ1 = FreeFile()
                 Call FileOpen(typ1, twrName, OpenMode.Output)
+                Try
                 ' WriteLine puts double quotes around each string it writes, so every line of the
                 ' new file is quoted.
                 Call WriteLine(typ1, StringTable.ResourceStrings.GetString(33354) & GetVersionText() & StringTable.ResourceStrings.GetString(33398))
@@ -177,6 +178,12 @@ Namespace App.Shell
                 Call WriteLine(typ1, "[END_OF_DATAFILE]")
                 Call FileClose(spoolunit)
                 Call FileClose(typ1)
+                Catch
+                    Call FileClose(typ1)
+                    If spoolunit <> 0 Then Call FileClose(spoolunit)
+                    System.IO.File.Delete(twrName)
+                    Throw
+                End Try
             End If
 
             Call SetActiveFileName(twrName)
@@ -244,6 +251,10 @@ Namespace App.Shell
                     Call FileOpen(filei, filePath, OpenMode.Input)
 
                     indx2 = indx2 + 1
+                    y_year1 = 0
+                    m_month1 = 0
+                    d_day1 = 0
+                    oldDate = ""
                     With vt
                         .SetTxFileName(indx2, ff(i).Name)
                         ' Default type. A tag-33952 line later in the file changes it to "SPOOL".
