@@ -387,7 +387,6 @@ Partial Module ObdeFenMain
 		mfrmReportViewer.isPreview = isPreview
 
 		Dim cReportDocument As CrystalDecisions.CrystalReports.Engine.ReportDocument
-		cReportDocument = New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
 		' The document is taken from KGCrystalReport.rptDocumentClass.reportdoc, so that shared
 		' document must already be set up before the event is raised.

@@ -663,7 +663,6 @@ Partial Module AppGlobals
         ' runs during its first Show. What they select is up to the form.
         mfrmReportViewer.intModuleID = moduleId
         mfrmReportViewer.isPreview = preview
-        Dim myRD As New ReportDocument
         ' The title is read once here. A later change to pageTitle does not retitle a window that
         ' is already open.
         mfrmReportViewer.Text = rptDocumentClass.pageTitle
