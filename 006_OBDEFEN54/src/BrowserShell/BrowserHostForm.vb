@@ -38,8 +38,6 @@ Friend Class BrowserHostForm
 
     Private Sub BrowserHostForm_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
 
-        WebBrowser1 = New System.Windows.Forms.WebBrowser
-
         ' A 1920x1080 screen gives a 1920x1056 form.
         Me.Height = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height - 24
         Me.Width = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
