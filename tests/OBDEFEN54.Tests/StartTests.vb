@@ -209,4 +209,37 @@ Public Class StartTests
         Assert.True(CType(Member(Nothing, Main, "mfrmQuotes"), Form).Enabled)
     End Sub
 
+    ' A reload that selects a case lying below the shown rows selects no row, so Delete cannot
+    ' take the case of another row.
+    <Fact>
+    Public Sub ReloadSelectsNoOtherRow()
+        Dim folder As String = StartBehindTheGate()
+        For i As Integer = 1 To 30
+            IO.File.WriteAllText(IO.Path.Combine(folder, "Z" & i.ToString("00") & ".kgt"), "NMPX = Z" & i & vbCrLf)
+        Next
+        Run(Nothing, Main, "LoadAndRefreshQuotes", True, "")
+        For Each name As String In ListedFiles()
+            Run(Nothing, Main, "RefreshQuotes", IO.Path.Combine(folder, name))
+            Dim row As Short = CShort(Member(Nothing, Main, "mintRowIndex"))
+            If row >= 0 Then Assert.Equal(name, CType(Run(Nothing, Main, "lblFile", row), Label).Text)
+        Next
+    End Sub
+
+    ' Each case file gets only its own created date: a file missing a tag does not take it from
+    ' the file read before it.
+    <Fact>
+    Public Sub CreatedDateIsEachFilesOwn()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "obdefen-dates")
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "A.kgt"), {"NMPX = A", "NCDY = 2001", "NCDM = 5"})
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "B.kgt"), {"NMPX = B", "NCDY = 2003", "NCDD = 7"})
+        Dim args() As Object = {folder, New AlleRio.clsQinfo, 0S}
+        Run(Nothing, Main, "LoadAllQuotes", args)
+        Dim quotes As AlleRio.clsQinfo = CType(args(1), AlleRio.clsQinfo)
+        For i As Short = 0 To 1S
+            If quotes.TxFileName(i) = "A.kgt" Then Assert.NotEqual(7S, quotes.DayCreated(i)) Else Assert.NotEqual(5S, quotes.MonthCreated(i))
+        Next
+        IO.Directory.Delete(folder, True)
+    End Sub
+
 End Class

@@ -250,6 +250,7 @@ Partial Module ObdeFenMain
                     mQuotes.SortQuotes(5, intQuotes)
                     .btnProject.Tag = "1"
                 End If
+                If intSortRuleID = 5 And .btnProject.Tag = "0" Then mintSortRuleID = -5 Else mintSortRuleID = intSortRuleID
                 ' The selection index is cleared here. DisplayQuotes sets it again if the active
                 ' file is visible.
                 mintRowIndex = -1
@@ -267,6 +268,7 @@ Partial Module ObdeFenMain
                     mQuotes.SortQuotes(5, intQuotes)
                     .btnProject.Tag = "1"
                 End If
+                If intSortRuleID = 5 And .btnProject.Tag = "0" Then mintSortRuleID = -5 Else mintSortRuleID = intSortRuleID
 
                 mintRowIndex = -1
                 DisplayQuotes()
@@ -463,8 +465,8 @@ WorkingDirectory:
         mQuotes.SortQuotes(mintSortRuleID, intQuotes)
         If Len(strFileName) > 0 Then
             GetName(strFileName, strFullPath, strPureName)
-            ' This is an index into the case list. DisplayQuotes replaces it with the grid row
-            ' when that file is visible.
+            ' This is an index into the case list. When the list is displayed it is cleared first,
+            ' and DisplayQuotes sets the grid row when that file is visible.
             mintRowIndex = mQuotes.GetIndex(True, strPureName, "", "", "")
             mintColIndex = 0
             If isLargeFonts Then
@@ -485,6 +487,7 @@ WorkingDirectory:
         misAutomaticScrollAction = False
 
         If isDisplay Then
+            If Len(strFileName) > 0 Then mintRowIndex = -1
             DisplayQuotes()
             ' The scroll bar is shown only when some cases do not fit in the grid.
             If intDisplayedCases < intMaxCases Then
@@ -651,12 +654,14 @@ WorkingDirectory:
             For j = 1 To mSimCase.intNumberOfTowers
                 ' Towers with no trays get no button.
                 If mSimCase.TowerP(j).intTrayNum > 0 Then
+                    If k >= 21 Then Exit For
                     k = k + 1
                     .btnMainSelection(k).Visible = True
                     .btnMainSelection(k).Left = .btnMainSelection(0).Left
                     .btnMainSelection(k).Text = "Main tower: " & mSimCase.TowerP(j).TwrName
                     If mSimCase.TowerP(j).NumberOfStrippers > 0 Then
                         For i = 1 To mSimCase.TowerP(j).NumberOfStrippers
+                            If k >= 21 Then Exit For
                             k = k + 1
                             .btnMainSelection(k).Visible = True
                             ' Stripper buttons are indented to the label position, below their
