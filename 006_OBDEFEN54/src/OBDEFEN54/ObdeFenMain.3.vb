@@ -68,7 +68,7 @@ Partial Module ObdeFenMain
 							' Drops the last four characters and deletes the section files that
 							' share the base name, so col1.kgt removes col1Twr*.kgs.
 							filename = VB.Left(savename, Len(savename) - 4)
-							Kill(filename & "Twr*.kgs")
+							If Dir(filename & "Twr*.kgs") <> "" Then Kill(filename & "Twr*.kgs")
 						End If
 					Else
 						savename = ""
@@ -202,6 +202,7 @@ Partial Module ObdeFenMain
 											PrintLine(kfile, "PRSX = " & Format(.TrayD(ktray).Pressure, "0.00000"))
 											If divratetray > 0.0# Then
 												kstream = 0
+												divdensstream = 0.0#
 												If .SectD(ksect).isVapFeed Then
 													kstream = mSimCase.intFindStream(.SectD(ksect).VapFeedName, False)
 												ElseIf .SectD(ksect).isSecondFeed Then
@@ -355,6 +356,7 @@ Partial Module ObdeFenMain
 												PrintLine(kfile, "PRSX = " & Format(.TrayD(ktray).Pressure, "0.00000"))
 												If divratetray > 0.0# Then
 													kstream = 0
+													divdensstream = 0.0#
 													' For strippers the bottom feed lookup checks only
 													' the vapor and liquid feeds, never a second feed.
 													If .SectD.isVapFeed Then

@@ -220,6 +220,7 @@ Partial Module AppGlobals
 								WriteLine(myFile, StringTable.ResourceStrings.GetString(31688) & Format(myMainTwr.TrayD(n).Pressure, StringTable.ResourceStrings.GetString(31586)))
 								If parVapLoad > 0 Then
 									Strm = 0
+									FeedVapDens = 0
 									' The feed stream is chosen in order: vapor feed, then second
 									' feed, then liquid feed. Strm stays 0 when the section has
 									' none of them.
@@ -389,6 +390,7 @@ Partial Module AppGlobals
 									WriteLine(myFile, StringTable.ResourceStrings.GetString(31688) & Format(myStripper.TrayD(n).Pressure, StringTable.ResourceStrings.GetString(31586)))
 									If parVapLoad > 0 Then
 										Strm = 0
+										FeedVapDens = 0
 										' Stripper sections check only the vapor and liquid feeds,
 										' not a second feed.
 										If myStripper.SectD.isVapFeed Then
