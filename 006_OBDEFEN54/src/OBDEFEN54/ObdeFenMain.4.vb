@@ -195,7 +195,7 @@ Partial Module ObdeFenMain
                 Select Case intSectType
                 Case 7, 8, 25, 26 'Liquid pump arrows
                     intPumpNum = intPumpNum + 1
-                    If intFeedPumpNum < 7 Then
+                    If intPumpNum < 7 Then
                         .picPumpLProduct(intPumpNum).Visible = True
                         .picPumpLProduct(intPumpNum).Top = intNewTop - 29 * .lblH1.Height
                     End If
@@ -324,8 +324,10 @@ Partial Module ObdeFenMain
                     ' is placed at the section bottom.
                     Case 6, 8, 16, 20, 22, 24, 26, 28, 30, 32
                         intRefluxArrowNum = intRefluxArrowNum + 1 ' reflux
-                        .picRefluxArrow(intFeedPumpNum).Visible = True ' reflux
-                        .picRefluxArrow(intFeedPumpNum).Top = intNewTop
+                        If intRefluxArrowNum < 13 Then
+                            .picRefluxArrow(intRefluxArrowNum).Visible = True ' reflux
+                            .picRefluxArrow(intRefluxArrowNum).Top = intNewTop
+                        End If
                 End Select
 
                 intNewTop = intNewTop + 11 * .lblH1.Height
@@ -367,7 +369,7 @@ Partial Module ObdeFenMain
 
                 If mTower.SectD(intSectionIndex + 1).isVapFeed Then 'Vapor Feed
                     intVapFeedNum = intVapFeedNum + 1
-                    If intVapFeedNum < 10 Then
+                    If intVapFeedNum < 6 Then
                         .lblVapFeed(intVapFeedNum).Visible = True
                         ' Types 29 to 32 are stripper connections and take their names from the
                         ' stripper fields.
@@ -397,7 +399,7 @@ Partial Module ObdeFenMain
                 ' A second feed always goes at the bottom left, whatever the section type.
                 If mTower.SectD(intSectionIndex + 1).isSecondFeed Then 'Vapor Feed #2
                     intVapFeedNum = intVapFeedNum + 1
-                    If intVapFeedNum < 10 Then
+                    If intVapFeedNum < 6 Then
                         .lblVapFeed(intVapFeedNum).Visible = True
                         .lblVapFeed(intVapFeedNum).Text = mTower.SectD(intSectionIndex + 1).Feed2Name
                         .lblVapFeed(intVapFeedNum).Top = intNewTop
@@ -916,8 +918,8 @@ Partial Module ObdeFenMain
                     If intScrollValue < mintTopIndex Then
                         intScrollCases = (mintTopIndex - intScrollValue)
                         If mintTopIndex - intScrollCases < 0 Then
-                            intScrollCases = mintTopIndex
                             mintTopIndex = 0
+                            intScrollCases = mintTopIndex
                         Else
                             ' Scrolling up moves at most one page of intDisplayedCases rows.
                             If intScrollCases > intDisplayedCases Then
