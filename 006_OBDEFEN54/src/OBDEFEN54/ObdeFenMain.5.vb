@@ -179,6 +179,7 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
 
             LineNum = FreeFile()
             FileOpen(LineNum, strFileName, OpenMode.Input)
+            Try
 
             ' Skips up to ten leading empty lines. The first non-empty line is read here and is
             ' never parsed as a record.
@@ -339,7 +340,9 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
 
             Next counter
 
-            FileClose(LineNum)
+            Finally
+                FileClose(LineNum)
+            End Try
 
             ' Set main tower index
             mSimCase.intNumberOfTowers = intSketchIndex
@@ -460,6 +463,8 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
                     ' WriteLine encloses string values in double quotes, so every record in the
                     ' .kgs file is written quoted.
                     FileOpen(intLineNumb, strKGTFileName, OpenMode.Output)
+                    Dim intFileNumb As Short
+                    Try
 
                     ' First record the header section
                     WriteLine(intLineNumb, "VERSION = EVROVEL-TOWER®(" & strVersionNumber & ")")
@@ -482,7 +487,6 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
 
                     WriteCaseHeaderInfo(intLineNumb)
 
-                    Dim intFileNumb As Short
                     intFileNumb = FreeFile()
 
                     FileOpen(intFileNumb, mstrSimFileName, OpenMode.Input)
@@ -569,6 +573,12 @@ SelPrtError: MsgBox(" Selected printer: " & strNewPrinter & " is not valid. Orig
 
                     FileClose(intFileNumb)
                     FileClose(intLineNumb)
+                    Catch
+                        FileClose(intLineNumb)
+                        If intFileNumb <> 0 Then FileClose(intFileNumb)
+                        IO.File.Delete(strKGTFileName)
+                        Throw
+                    End Try
 
 
                 End If
