@@ -63,6 +63,7 @@ Partial Module ObdeFenMain
                 ' Every file starts as STND; an NSIM line anywhere in the first 100 header lines
                 ' switches it to SIMF.
                 mQuotes.SetEquipType(intMaxCases, "STND") 'Default to standard tower
+                intDay = 0 : intMonth = 0 : intYear = 0 : StrTxDivision = ""
 
                 For intLineCnt = 1 To 100
                     If EOF(Qnum) Then Exit For
