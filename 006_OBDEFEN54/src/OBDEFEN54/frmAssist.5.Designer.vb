@@ -579,7 +579,7 @@ Partial Friend Class frmAssist
         Me.picMailTaiwan.Size = New System.Drawing.Size(238, 25)
         Me.picMailTaiwan.TabIndex = 97
         Me.picMailTaiwan.TabStop = False
-        Me.ToolTip1.SetToolTip(Me.picMailTaiwan, "Mail to: EVROVEL-TOWER® technical support in Korea.")
+        Me.ToolTip1.SetToolTip(Me.picMailTaiwan, "Mail to: EVROVEL-TOWER® technical support in Taiwan.")
         '
         'picMailSingapore
         '
@@ -594,7 +594,7 @@ Partial Friend Class frmAssist
         Me.picMailSingapore.Size = New System.Drawing.Size(272, 25)
         Me.picMailSingapore.TabIndex = 97
         Me.picMailSingapore.TabStop = False
-        Me.ToolTip1.SetToolTip(Me.picMailSingapore, "Mail to: EVROVEL-TOWER® technical support in Korea.")
+        Me.ToolTip1.SetToolTip(Me.picMailSingapore, "Mail to: EVROVEL-TOWER® technical support in Singapore.")
         '
         'picMailKorea
         '
@@ -706,7 +706,7 @@ Partial Friend Class frmAssist
         Me.fraMailSingapore.Size = New System.Drawing.Size(336, 97)
         Me.fraMailSingapore.TabIndex = 135
         Me.fraMailSingapore.TabStop = False
-        Me.fraMailSingapore.Text = "Taiwan"
+        Me.fraMailSingapore.Text = "Singapore"
         Me.fraMailSingapore.Visible = False
         '
         'TextBox5
