@@ -17,6 +17,7 @@ Partial Public Class frmReportViewer
 
 		' Replaces the document created at field initialisation with the shared one held by
 		' rptDocumentClass.
+		If rptDoc IsNot KGCrystalReport.rptDocumentClass.reportdoc Then rptDoc.Dispose()
 		rptDoc = KGCrystalReport.rptDocumentClass.reportdoc
 		CrystalReportViewer1.ReportSource = rptDoc
 		CrystalReportViewer1.RefreshReport()
