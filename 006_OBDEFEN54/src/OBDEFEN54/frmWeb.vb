@@ -30,7 +30,6 @@ Partial Friend Class frmWeb
 
     Private Sub frmWeb_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
 
-        WebBrowser1 = New System.Windows.Forms.WebBrowser
         ' Runs on every activation. For example, a 1920x1080 primary screen gives a 1920x1056
         ' form.
         Me.Height = Screen.PrimaryScreen.Bounds.Height - 24
