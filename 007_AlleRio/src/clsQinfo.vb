@@ -295,6 +295,7 @@ Partial Public Class clsQinfo
         Next J
 
         intPos = -1
+        intNoOfQuotes = intMax + 1
         FoundRev = False
         FoundQuote = False
         FoundTowerPrefix = False
@@ -407,13 +408,10 @@ Partial Public Class clsQinfo
                                                 'IsEqual means the quotes or filenames are the same, so we compare other criteria:
                                                 If intCriterion = -3 Then
                                                     'Sort quotes by latest creation date:
-                                                    If isDateOlder(QLine(J).YearCreated, QLine(J).MonthCreated, QLine(J).DayCreated, QLine(L).YearCreated, QLine(L).MonthCreated, QLine(L).DayCreated) Then
-                                                        ' This writes the earlier of the two creation dates
-                                                        ' into both lines, so sorting by -3 changes stored
-                                                        ' data.
-                                                        QLine(L).YearCreated = QLine(J).YearCreated : QLine(L).MonthCreated = QLine(J).MonthCreated : QLine(L).DayCreated = QLine(J).DayCreated
-                                                    Else
-                                                        QLine(J).YearCreated = QLine(L).YearCreated : QLine(J).MonthCreated = QLine(L).MonthCreated : QLine(J).DayCreated = QLine(L).DayCreated
+                                                    If Not isDateOlder(B1, B2, B3, QLine(L).YearCreated, QLine(L).MonthCreated, QLine(L).DayCreated) Then
+                                                        ' The candidate key keeps the earlier of the two
+                                                        ' creation dates.
+                                                        B1 = QLine(L).YearCreated : B2 = QLine(L).MonthCreated : B3 = QLine(L).DayCreated
                                                     End If
                                                 End If
                                                 If isDateOlder(B9, B8, B7, .YearModified, .MonthModified, .DayModified) Then
@@ -539,8 +537,8 @@ Partial Public Class clsQinfo
                 Next O
                 If FoundRev Then FoundRev = False Else Exit For
             Next M
-            ' intNoOfQuotes is set only here, to the number of quote groups placed. If every K
-            ' pass finds a quote, it keeps the value it came in with.
+            ' intNoOfQuotes starts as intMax + 1 and is lowered here to the number of quote
+            ' groups placed when a K pass finds no quote.
             If FoundQuote Then FoundQuote = False Else intNoOfQuotes = K : Exit For
         Next K
     End Sub

@@ -17,4 +17,15 @@ Public Class ClsQinfoTests
         Assert.Equal("b.kgt", q.TxFileName(1))
     End Sub
 
+    ' Sorting by creation date (-3) leaves each line of a quote its own creation date.
+    <Fact>
+    Public Sub SortByCreationDateKeepsTheDates()
+        Dim q As New clsQinfo
+        Dim n As Short
+        q.SetQuoteNumber(0, "Q1") : q.SetDateCreated(0, 1, 1, 2020)
+        q.SetQuoteNumber(1, "Q1") : q.SetDateCreated(1, 1, 1, 2021)
+        q.SortQuotes(-3, n)
+        Assert.Equal(2021, Math.Max(q.YearCreated(0), q.YearCreated(1)))
+    End Sub
+
 End Class
