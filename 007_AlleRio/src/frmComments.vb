@@ -96,7 +96,7 @@ Partial Public Class frmComments
         Dim Index As Short = CType(sender, System.Windows.Forms.TextBox).Tag
         ' Backspace (8) never moves focus on.
         If (KeyAscii <> 8) And (KeyAscii <> 37) Then
-            If txtComment(Index).TextLength > txtComment(Index).MaxLength Then
+            If txtComment(Index).TextLength >= txtComment(Index).MaxLength Then
                 If Index < 7 Then
                     txtComment(Index + 1).Focus()
                 End If
