@@ -83,7 +83,7 @@ Public Class frmLoadCopy
         ' front for the name boxes to show.
         fraTwrCase.Visible = True
         fraTwrCase.BringToFront()
-        txtCaseName.Focus()
+        Me.ActiveControl = txtCaseName
         Me.ShowDialog()
     End Sub
     Public Sub OpenForNewTower()
@@ -98,7 +98,7 @@ Public Class frmLoadCopy
         Me.Text = "New Tower Name"
         fraTwrCase.Visible = True
         fraTwrCase.BringToFront()
-        txtTowerName.Focus()
+        Me.ActiveControl = txtTowerName
         Me.ShowDialog()
     End Sub
     Public Sub OpenForTowerSaveAs()
@@ -111,7 +111,7 @@ Public Class frmLoadCopy
         txtCaseName.Visible = False
         fraTwrCase.Visible = True
         fraTwrCase.BringToFront()
-        txtTowerName.Focus()
+        Me.ActiveControl = txtTowerName
         Me.ShowDialog()
     End Sub
     Public Sub OpenForSaveCaseAs(ByVal strModuleName As String, ByVal strTwrName As String)
@@ -126,7 +126,7 @@ Public Class frmLoadCopy
         Me.Text = "Save As " & strModuleName & " Case Name"
         fraTwrCase.Visible = True
         fraTwrCase.BringToFront()
-        txtCaseName.Focus()
+        Me.ActiveControl = txtCaseName
         Me.ShowDialog()
     End Sub
 
