@@ -49,6 +49,7 @@ Public Class frmLoadDele
             ' "KGDS" as the first value tells listeners the second value is a workbook name, not
             ' an end number.
             RaiseEvent ReturnFromLoadDele("KGDS", cboKGDSSheets.Text)
+            Me.Hide()
             Exit Sub
         End If
         RaiseEvent ReturnFromLoadDele(medStart.Text, medEnd.Text)
@@ -79,6 +80,7 @@ Public Class frmLoadDele
         Dim intPos As Short, I As Short
         Dim strName As String, objxls As Object
 
+        On Error GoTo NoExcelSheet
         objxls = CreateObject("Excel.Sheet")
         cboKGDSSheets.Items.Clear()
 
@@ -109,6 +111,7 @@ Public Class frmLoadDele
         Me.ShowDialog()
         objxls.close()
         Exit Sub
+NoExcelSheet:
         MsgBox("No open Excel sheet found.")
         On Error Resume Next
     End Sub
