@@ -739,6 +739,7 @@ Public Class clsGasCalc
             Y0 = Y(N)
         Else
             IW = 0
+            Y0 = Y(N)
             For I = 1 To N
                 If X0 <= X(I) Then
                     ' The line through (X(I-1), Y(I-1)) and (X(I), Y(I)), written as one fraction.
