@@ -105,21 +105,24 @@ Partial Public Class frmGasDensity
 
 	''' <summary>
 	''' CheckedChanged fires both when this button becomes checked and when it is cleared. Checked
-	''' is not tested here, so OptChange is raised on either change, always with the value 1.
+	''' is tested here, so OptChange is raised only when this button becomes checked, with the value 1.
 	''' </summary>
 	Private Sub optTotalRates_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optTotalRates.CheckedChanged
 		' 104 is the control index shared by both rate options; only the second argument, 1 for
 		' total rates and 0 for dry rates, tells the receiver which option raised the event.
-		RaiseEvent OptChange(104, 1)
+		If optTotalRates.Checked Then
+			RaiseEvent OptChange(104, 1)
+		End If
 	End Sub
 
 	''' <summary>
-	''' When this button and optTotalRates are in one group, a single click raises OptChange from
-	''' both handlers, once with 0 and once with 1, so the receiver sees two events with opposite
-	''' values.
+	''' As for optTotalRates, OptChange is raised only when this button becomes checked, with the
+	''' value 0.
 	''' </summary>
 	Private Sub optDryRates_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optDryRates.CheckedChanged
-		RaiseEvent OptChange(104, 0)
+		If optDryRates.Checked Then
+			RaiseEvent OptChange(104, 0)
+		End If
 	End Sub
 #End Region
 
