@@ -397,12 +397,12 @@ Partial Public Class FeedPipe
 
             Dim OneSq As Double
 
-            ' For round holes both branches give the same quantity, because an area ratio squared
-            ' equals the diameter ratio to the fourth power. For example, a 0.5 in hole in a 2 in
+            ' The first branch gives the area ratio (Beta squared) and the second the diameter
+            ' ratio to the fourth power. For example, a 0.5 in hole in a 2 in
             ' lateral gives 0.25 ^ 4, about 0.0039. A zero lateral area or diameter gives Infinity
             ' or NaN.
             If Me.isTotalHoleAreaF(intDIndex) Or Me.isSlots(intDIndex) Then
-                OneSq = (FinalHoleAreaIn2(intDIndex, intSplitIndex) / LateralAreaIn2(intDIndex, intSplitIndex)) ^ 2
+                OneSq = FinalHoleAreaIn2(intDIndex, intSplitIndex) / LateralAreaIn2(intDIndex, intSplitIndex)
             Else
                 OneSq = (HoleHydrDiaIn(intDIndex, intSplitIndex) / LateralDiaIn(intDIndex, intSplitIndex)) ^ 4
             End If
