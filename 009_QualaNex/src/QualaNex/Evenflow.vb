@@ -1730,7 +1730,7 @@ Public Class Evenflow
             BoltSetM16Cost = BoltSetM16CostEuro(intIndex) / YEV_SL.CurrencyConversionFactor
         End Get
         Set(value As Double)
-            BoltSetM16CostEuro(intIndex) = value * YEV_SL.CurrencyPerMassConversionFactor
+            BoltSetM16CostEuro(intIndex) = value * YEV_SL.CurrencyConversionFactor
             RaiseEvent UpdateAndCalculate()
         End Set
     End Property
@@ -1749,7 +1749,7 @@ Public Class Evenflow
             BoltSetM12Cost = BoltSetM12CostEuro(intIndex) / YEV_SL.CurrencyConversionFactor
         End Get
         Set(value As Double)
-            BoltSetM12CostEuro(intIndex) = value * YEV_SL.CurrencyPerMassConversionFactor
+            BoltSetM12CostEuro(intIndex) = value * YEV_SL.CurrencyConversionFactor
             RaiseEvent UpdateAndCalculate()
         End Set
     End Property
@@ -4179,7 +4179,7 @@ Public Class Evenflow
 
         If (PlateMPointL1Mm < 0) Then
             PlateMValidationLengthMm = 0
-        ElseIf (PlateLPointL1Mm > TotalStraightLengthMm - EndPlateWithMm - FinalLengthCoveredByLPlatesMm) Then
+        ElseIf (PlateMPointL1Mm > TotalStraightLengthMm - EndPlateWithMm - FinalLengthCoveredByLPlatesMm) Then
             PlateMValidationLengthMm = TotalStraightLengthMm - EndPlateWithMm - FinalLengthCoveredByLPlatesMm
         Else
             PlateMValidationLengthMm = PlateMPointL1Mm
@@ -4292,10 +4292,10 @@ Public Class Evenflow
             ' plate. The result ranges from 0 to 3.
             If (MinWidthEndPlateMm + PlateKActualWidthMm > FrontCPMaxWidthMm And LengthEndPlateWith1KMm > FrontCPMaxWidthMm) Then
                 intEndPlatesWithKPlatesToFitManway = 0
-            ElseIf (FrontCPRestWidthMm + PlateKActualWidthMm * 2 > FrontCPMaxWidthMm And
+            ElseIf (MinWidthEndPlateMm + PlateKActualWidthMm * 2 > FrontCPMaxWidthMm And
                     LengthEndPlateWith2KMm > FrontCPMaxWidthMm) Then
                 intEndPlatesWithKPlatesToFitManway = 1
-            ElseIf (FrontCPRestWidthMm + PlateKActualWidthMm * 3 > FrontCPMaxWidthMm And
+            ElseIf (MinWidthEndPlateMm + PlateKActualWidthMm * 3 > FrontCPMaxWidthMm And
                     LengthEndPlateWith3KMm > FrontCPMaxWidthMm) Then
                 intEndPlatesWithKPlatesToFitManway = 2
             Else
