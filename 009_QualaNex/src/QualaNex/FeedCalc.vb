@@ -393,9 +393,9 @@ Partial Public Class FeedCalc
                                     intRowCount = (intPageNo + 1) * intOutRows
 
                                     'copy the template
-                                    strRow = "14" & ":" & Format(intOutRows, "#0")
-                                    ' Rows 14 to 67 of the first block are copied into the new
-                                    ' block, e.g. rows 68 to 121 for the second page, so its
+                                    strRow = "1" & ":" & Format(intOutRows, "#0")
+                                    ' Rows 1 to 67 of the first block are copied into the new
+                                    ' block, e.g. rows 68 to 134 for the second page, so its
                                     ' layout matches the first page.
                                     .Rows(strRow).Select()
                                     .Selection.Copy()
@@ -948,7 +948,7 @@ Partial Public Class FeedCalc
                 strUnitName = "microns"
             Case 566
                 strName = "Liquid Entrainmt"
-                strUnitName = "cm3/h"
+                strUnitName = "%"
             Case 839
                 strName = "Vapor Load"
                 strUnitName = mUConv.strCurUnitName(3)
