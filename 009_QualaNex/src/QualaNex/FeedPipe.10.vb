@@ -403,7 +403,7 @@ Partial Public Class FeedPipe
                     End If
 
                 Case cTPipe
-                    If isTPipeAndLateralDiaEqual(intDIndex) Then
+                    If isTPipeAndLateralDiaEqual(intDIndex, intSIndex) Then
                         sngPipeOD1In = PipeODIn(LateralClosestNominalDiaIn(intDIndex, intSIndex))
                     Else
                         Select Case strLocationOfTPipeToLateralDia(intDIndex, intSIndex)
