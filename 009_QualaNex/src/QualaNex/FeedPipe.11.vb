@@ -54,7 +54,7 @@ Partial Public Class FeedPipe
                     strLowImpactWall = gc_strAtHopperBtm
                 End If
             ElseIf strFlashDevice(intDIndex) = "Wall" Then
-                If Y4 < TroughDepth Then
+                If Y4 >= TroughDepth Then
                     strLowImpactWall = "At Trough Btm Section"
                 Else
                     strLowImpactWall = "At Trough Sump Section"
