@@ -227,10 +227,9 @@ Namespace QualaNex
 
         Public ReadOnly Property DowntubesClosestNominalDiaIn(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Double
             Get
-                ' Unlike the tower pipe and lateral versions, this does not fall back to
-                ' ClosestNominalDiaIn when the nominal is 0. It returns the stored nominal as it
-                ' is.
-                If _pipes(intDIndex).blnDowntubesDiaF(intSplitIndex) Then
+                ' As in the tower pipe and lateral versions, this falls back to
+                ' ClosestNominalDiaIn when the nominal is 0, so it agrees with DowntubesDiaM.
+                If _pipes(intDIndex).blnDowntubesDiaF(intSplitIndex) Or DowntubesNominalDiaIn(intDIndex, intSplitIndex) = 0.0 Then
                     Return ClosestNominalDiaIn(DowntubesDiaIn(intDIndex, intSplitIndex))
                 Else
                     Return DowntubesNominalDiaIn(intDIndex, intSplitIndex)
