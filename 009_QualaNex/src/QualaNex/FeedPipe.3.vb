@@ -436,14 +436,14 @@ Partial Public Class FeedPipe
     Public ReadOnly Property HeaderToTPipeBeta(ByVal intDIndex As Short) As Double
         Get
             ' Ratio of the smaller of the header and T-pipe diameters to the larger.
-            If Me.TPipeDiaIn(intDIndex) > 0.0# And Me.HeaderDiaIn(intDIndex) Then If Me.HeaderDiaIn(intDIndex) < Me.TPipeDiaIn(intDIndex) Then Return Me.HeaderDiaIn(intDIndex) / Me.TPipeDiaIn(intDIndex) Else Return Me.TPipeDiaIn(intDIndex) / Me.HeaderDiaIn(intDIndex)
+            If Me.TPipeDiaIn(intDIndex) > 0.0# And Me.HeaderDiaIn(intDIndex) > 0.0# Then If Me.HeaderDiaIn(intDIndex) < Me.TPipeDiaIn(intDIndex) Then Return Me.HeaderDiaIn(intDIndex) / Me.TPipeDiaIn(intDIndex) Else Return Me.TPipeDiaIn(intDIndex) / Me.HeaderDiaIn(intDIndex)
             Return 0.0
         End Get
     End Property
 
     Public ReadOnly Property HeaderToLateralBeta(ByVal intDIndex As Short) As Double
         Get
-            If Me.LateralDiaIn(intDIndex, 0) > 0.0# And Me.HeaderDiaIn(intDIndex) Then If Me.HeaderDiaIn(intDIndex) < Me.LateralDiaIn(intDIndex, 0) Then Return Me.HeaderDiaIn(intDIndex) / Me.LateralDiaIn(intDIndex, 0) Else Return Me.LateralDiaIn(intDIndex, 0) / Me.HeaderDiaIn(intDIndex)
+            If Me.LateralDiaIn(intDIndex, 0) > 0.0# And Me.HeaderDiaIn(intDIndex) > 0.0# Then If Me.HeaderDiaIn(intDIndex) < Me.LateralDiaIn(intDIndex, 0) Then Return Me.HeaderDiaIn(intDIndex) / Me.LateralDiaIn(intDIndex, 0) Else Return Me.LateralDiaIn(intDIndex, 0) / Me.HeaderDiaIn(intDIndex)
             Return 0.0
         End Get
     End Property
