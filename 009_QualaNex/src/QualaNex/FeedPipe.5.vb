@@ -247,7 +247,7 @@ Namespace QualaNex
                 ' Width is derived only when the total area is set, no width is stored, and a
                 ' length and total count are stored. For example, (0.01 − 0.002) m² / 20 / 0.04 m
                 ' = 0.01 m.
-                If _pipes(intDIndex).totalHoleAreaSet And _pipes(intDIndex).SlotWidth = 0 And _pipes(intDIndex).HoleSlotLenM > 0 And _pipes(intDIndex).intNumOfHolesOrSlots(0) > 0 Then
+                If _pipes(intDIndex).totalHoleAreaSet And _pipes(intDIndex).SlotWidth = 0 And _pipes(intDIndex).HoleSlotLenM > 0 And intNumOfHolesOrSlots(intDIndex, 0) > 0 Then
                     SlotWidthM = (WrapTotalHoleAreaM2(intDIndex, 0) - LostSlotAreaM2(intDIndex)) / intNumOfHolesOrSlots(intDIndex, 0) / _pipes(intDIndex).HoleSlotLenM
                 Else
                     SlotWidthM = _pipes(intDIndex).SlotWidth
@@ -278,7 +278,7 @@ Namespace QualaNex
             Get
                 ' Width takes precedence: when a width is stored, the length is derived from the
                 ' area instead.
-                If _pipes(intDIndex).totalHoleAreaSet And _pipes(intDIndex).SlotWidth > 0 And _pipes(intDIndex).intNumOfHolesOrSlots(0) > 0 Then
+                If _pipes(intDIndex).totalHoleAreaSet And _pipes(intDIndex).SlotWidth > 0 And intNumOfHolesOrSlots(intDIndex, 0) > 0 Then
                     SlotLengthM = (WrapTotalHoleAreaM2(intDIndex, 0) - LostSlotAreaM2(intDIndex)) / intNumOfHolesOrSlots(intDIndex, 0) / _pipes(intDIndex).SlotWidth
                 Else
                     SlotLengthM = _pipes(intDIndex).HoleSlotLenM
