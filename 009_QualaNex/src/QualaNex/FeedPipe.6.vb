@@ -51,7 +51,7 @@ Namespace QualaNex
                     'Poplulate from refined slot area and number of Slots
                     WrapTotalHoleAreaM2 = Me.intNumOfHolesOrSlots(intDIndex, intSplitIndex) * Me.RefinedSlotAreaM2(intDIndex)
 
-                ElseIf _pipes(0).totalHoleAreaSet Then
+                ElseIf _pipes(intDIndex).totalHoleAreaSet Then
 
                     'If no LateralArea was specified for section B, then populate from WrapTotalHoleAreaA
                     WrapTotalHoleAreaM2 = _pipes(intDIndex).totalHoleArea / 2
@@ -1440,7 +1440,8 @@ Namespace QualaNex
                 '   Notes:      None
                 '=============================================================================================
 
-                PipeWallThkM(intDIndex, intSplitIndex) = value * _unitConverter.HeightConversionFactor
+                _pipes(intDIndex).pipeWallThkValues(intSplitIndex) = value * _unitConverter.HeightConversionFactor
+                _pipes(intDIndex).pipeWallThkSet(intSplitIndex) = value > 0
 
                 RaiseEvent UpdateValues()
 
