@@ -354,9 +354,8 @@ Namespace QualaNex
 
         Public ReadOnly Property isTPipeAndLateralDiaEqual(ByVal intDIndex As Short, ByVal intSplitIndex As Short) As Boolean
             Get
-                ' The comparison uses the lateral at intSplitIndex, but the flag test always reads
-                ' split 0.
-                If LateralClosestNominalDiaIn(intDIndex, intSplitIndex) = TPipeClosestNominalDiaIn(intDIndex) Or Not isLateralNominalDiaF(intDIndex, 0) And Not isLateralDiaF(intDIndex, 0) Then
+                ' The comparison and the flag test both use the lateral at intSplitIndex.
+                If LateralClosestNominalDiaIn(intDIndex, intSplitIndex) = TPipeClosestNominalDiaIn(intDIndex) Or Not isLateralNominalDiaF(intDIndex, intSplitIndex) And Not isLateralDiaF(intDIndex, intSplitIndex) Then
                     isTPipeAndLateralDiaEqual = True
                 Else
                     isTPipeAndLateralDiaEqual = False
