@@ -156,7 +156,7 @@ lTheEnd:
 
             dPipeODRad = PipeODIn(dTPipeDia) / 2
             dMinLgt = dPipeODRad + 3 - dTPipeDia
-            dMinLgt = 2 + FlangeODIn(intDIndex, dTPipeDia) - StdTeeBranchDimensionIn(dTPipeDia)
+            dMinLgt = 2 + FlangeThkIn(dTPipeDia) - StdTeeBranchDimensionIn(dTPipeDia)
             dMinLgt1 = 0
 
             ' Only MA counts on this side, and the previous-transition length added at the end is
