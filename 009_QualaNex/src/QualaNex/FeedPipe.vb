@@ -414,6 +414,9 @@ Partial Public Class FeedPipe
             For dIndex As Short = 0 To 99
 
                 .strRevisionNumber(dIndex) = ""
+                .strRevisionDate(dIndex) = ""
+                .strRevisionBy(dIndex) = ""
+                .strRevisionDescription(dIndex) = ""
 
             Next
 
