@@ -500,8 +500,9 @@ Partial Public Class MeshPad
                 .UseCorrection = False
                 .Height = 0.0#
                 .Width = 0.0#
-                ' IsFoaming is not cleared here, so isPadSizedOnKValueLimit keeps its value after
+                ' IsFoaming is cleared here, so isPadSizedOnKValueLimit reads False after
                 ' ratings are disabled.
+                .IsFoaming = False
                 .Length = 0.0#
             End With
         Next Zone
