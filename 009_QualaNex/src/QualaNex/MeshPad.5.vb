@@ -603,9 +603,14 @@ Partial Public Class MeshPad
             intStyleID = Val(strProductNamex(intDIndex, True))
             If intStyleID = 0 Then
                 StdStyleNumbers(intDIndex, intStyleID, intStdID1, intStdID2, intStdID3)
-                ' A single-zone design never sets intStdID2, so it stays 0 and the factor is 1.
-                ' The same applies when either of the first two zone styles is 0.
-                If intStdID1 = 0 Or intStdID2 = 0 Then
+                ' A single-zone design uses its global style. The factor is 1 when a needed
+                ' zone style is 0 or unmatched (-1).
+                If intNoOfZonesx(intDIndex) = 1 Then
+                    If intStyleID <= 0 Then
+                        DefaultCorrectionFactor = 1
+                        Exit Function
+                    End If
+                ElseIf intStdID1 <= 0 Or intStdID2 <= 0 Then
                     DefaultCorrectionFactor = 1
                     Exit Function
                 ElseIf intNoOfZonesx(intDIndex) = 2 Then
@@ -615,7 +620,7 @@ Partial Public Class MeshPad
                     DefaultCorrectionFactor = ((CorrectionFactor(intStdID1) * MeshZone1x(intDIndex).PctVolFraction) + (CorrectionFactor(intStdID2) * MeshZone2x(intDIndex).PctVolFraction)) / 100
                     Exit Function
                 ElseIf intNoOfZonesx(intDIndex) = 3 Then
-                    If intStdID3 = 0 Then
+                    If intStdID3 <= 0 Then
                         DefaultCorrectionFactor = 1
                     Else
                         DefaultCorrectionFactor = ((CorrectionFactor(intStdID1) * MeshZone1x(intDIndex).PctVolFraction) + (CorrectionFactor(intStdID2) * MeshZone2x(intDIndex).PctVolFraction) + (CorrectionFactor(intStdID3) * MeshZone3x(intDIndex).PctVolFraction)) / 100
