@@ -693,7 +693,7 @@ Partial Public Class MeshPad
                     ' gpm/ft2 at 10 percent entrained gives 20 gpm/ft2. A zero result falls back
                     ' to the plain liquid load.
                     DesignLiqLoadGpmFt2(intLIndex) = mLoading.EntrainedLiquidLoadGpmFt2(intLIndex, rtVapRate, rtLiqRate) * 100 / mLoading.PctLiquidEntrainedInGas(intLIndex, rtVapRate, rtLiqRate)
-                    If DesignLiqLoadGpmFt2(intLIndex) = 0 Then DesignLiqLoadGpmFt2(intLIndex) = mLoading.LiquidLoadGPMFt2(intLIndex, rtLiqRate, 0, StringResources.ReadPackedString(7749))
+                    If DesignLiqLoadGpmFt2(intLIndex) = 0 Or Double.IsNaN(DesignLiqLoadGpmFt2(intLIndex)) Then DesignLiqLoadGpmFt2(intLIndex) = mLoading.LiquidLoadGPMFt2(intLIndex, rtLiqRate, 0, StringResources.ReadPackedString(7749))
                     DesignCFactorFtS(intLIndex) = uc
                     DesignFFactorEng(intLIndex) = mLoading.FFactorEng(intLIndex, rtVapRate, 0, StringResources.ReadPackedString(7749))
                     a0b = DPmmHg(intLIndex) + DPFromInWToMmHg(mLoading.PlateDPInW(PctOpenArea(intDIndex), intLIndex, rtVapRate, mLoading.TwrAreaM2(intLIndex, 0, StringResources.ReadPackedString(7749))))
