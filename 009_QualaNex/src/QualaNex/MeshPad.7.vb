@@ -135,9 +135,8 @@ Partial Public Class MeshPad
         ' The load starts from the column diameter unless one of the branches below replaces it.
         dLiqLoadGpm = dTrayDiameterCol
         If (clsLoadings.isEntrainedLiquidLoadF(intStage)) Then
-            ' The vapor-rate flags come from whether the two rates read above are nonzero, not
-            ' from the caller's flags.
-            dLiqLoadGpm = clsLoadings.EntrainedLiquidLoadGpmFt2(intStage, clsLoadings.rtVapRate(intStage, dVapLoadRtTemp <> 0, dLiqLoadRtTemp <> 0), clsLoadings.rtLiqRate(intStage, bIsCalculatedVL, bIsCalculatedVV))
+            ' The vapor-rate flags come from the caller's flags, the same as the liquid rate.
+            dLiqLoadGpm = clsLoadings.EntrainedLiquidLoadGpmFt2(intStage, clsLoadings.rtVapRate(intStage, bIsCalculatedVL, bIsCalculatedVV), clsLoadings.rtLiqRate(intStage, bIsCalculatedVL, bIsCalculatedVV))
         ElseIf (bIsKeskarArea) Then
             dLiqLoadGpm = dLiqRate * dPctFloodY * 0.01 / dVapMw
         End If
