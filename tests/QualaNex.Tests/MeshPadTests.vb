@@ -28,4 +28,36 @@ Public Class MeshPadTests
         Assert.Equal(0.045622, PDrop(pad, 2, 5), 5)
     End Sub
 
+    ' Device 14, 6 in: 34.5 layers, 5 to a reference cell, so 6 whole cells and 4 extra layers.
+    <Fact>
+    Public Sub ZoneCountsWholeReferenceCellsAndExtraLayers()
+        Dim pad As New MeshPad
+        pad.DefDeviceIDNewX(0, 14, 6)
+        Dim z As clsMeshZone = pad.MeshZone1x(0)
+        Assert.Equal(34.5, z.LayerThicknessMM, 6)
+        Assert.Equal(5.0, z.NoOfLayersPerReferenceCell)
+        Assert.Equal(6.0, z.NoOfReferenceCells)
+        Assert.Equal(4.0, z.NoOfExtraLayers)
+    End Sub
+
+    ' In scenario mode a one-zone design takes the factor of its style: 0.3 for style 25.
+    <Fact>
+    Public Sub ScenarioOneZoneCorrectionFactorFollowsItsStyle()
+        Dim pad As New MeshPad
+        pad.DefDeviceIDNewX(0, 25, 6)
+        pad.intApplicationIDx(0) = 2
+        Assert.Equal(0.3, pad.DefaultCorrectionFactor(0), 9)
+    End Sub
+
+    ' Grid device 17, dry: FS = 10 ft3/s / 5 ft2 * sqrt(0.25) = 1, so the drop is its V1, 0.0216.
+    <Fact>
+    Public Sub GridDevice17DryPressureDrop()
+        Dim area As Double = 5, vapDens As Double = 0.25
+        Dim pct, fs, cv, cvMax, fsCrit, dp As Double
+        Dim calc As New clsChDPCalc
+        calc.FSCRIT(area, pct, 0, 10, fs, cv, cvMax, 62.4, vapDens, 72, 17, 1, fsCrit, dp, False)
+        Assert.Equal(1.0, fs, 9)
+        Assert.Equal(0.0216, dp, 9)
+    End Sub
+
 End Class

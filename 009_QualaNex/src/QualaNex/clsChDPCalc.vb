@@ -258,7 +258,7 @@ Public Class clsChDPCalc
                 data(8) = 2.89
                 data(9) = 0.205
                 p_GPHole = data
-            Case -1
+            Case -1, 17
                 Dim data(9)
                 data(0) = 0.0216
                 data(1) = 0.0266
