@@ -866,7 +866,7 @@ Partial Public Class clsEffCalc
             Case 129
                 If (Not m_intSelectedGraphCurve = intIndex2) And (m_isSavedEffCalc) Then
                     m_EffPar.GVeloc(intIndex2) = m_EffPar.GVeloc(0)
-                    For intCount = intIndex2 + 1 To 9
+                    For intCount = intIndex2 + 1 To 10
                         m_EffPar.GVeloc(intCount) = 0
                     Next
                     CheckEffParGV()
@@ -1046,7 +1046,7 @@ Partial Public Class clsEffCalc
             Else
                 m_sngMaxDiaAt100Mic = 0
                 For intOptCnt = intFirstIndex To intIndexCnt
-                    If m_sngMaxDiaAt100Mic < m_EffPar.MaxDiaAt100Mic(intOptCnt - intFirstIndex) Then
+                    If m_sngMaxDiaAt100Mic < m_EffPar.MaxDiaAt100Mic(intOptCnt - intFirstIndex) * 1.2 Then
                         m_sngMaxDiaAt100Mic = m_EffPar.MaxDiaAt100Mic(intOptCnt - intFirstIndex) * 1.2
                     End If
                 Next
@@ -1313,14 +1313,14 @@ Partial Public Class clsEffCalc
                                 mPadCalc.DesignVelocityFtS(0) = m_EffPar.GasVelocityFtS(intCalcMI)
                                 sngCurVelFt = mPadCalc.DesignVelocityFtS(0)
                             Else
-                                intDesignIndex = mPadCalc.GetDesignIndex(mLoading.strDesignName(intFirstIndex))
+                                intDesignIndex = mPadCalc.GetDesignIndex(mLoading.strDesignName(intOptCnt))
                             End If
                             If isChevronCall Then
                                 isModCalc = isChevronCall
                             Else
                                 isModCalc = (Not (mLoading.isAreaSet(intOptCnt)))
                             End If
-                            sngOutLetWt = DropEffCalc3(mLoading, mPadCalc, intOptCnt, mPadCalc.GetDesignIndex(mLoading.strDesignName(intOptCnt)), 0.01, m_EffPar.CorrFactor(intCalcMI), m_isMin, m_isMax, isModCalc)
+                            sngOutLetWt = DropEffCalc3(mLoading, mPadCalc, intOptCnt, intDesignIndex, 0.01, m_EffPar.CorrFactor(intCalcMI), m_isMin, m_isMax, isModCalc)
                             .Range(strRange2).Value = sngOutLetWt
                         End If
                     Next
