@@ -177,7 +177,7 @@ Public Class clsFBDPCalc
 
             Else
                 ' Back-solves velocity from 90% of the incoming PDrop90.
-                Velocity = (PDrop90 * 0.9 / (PdropCoeff * BedThickness * BedDensLbFt3 * intN)) ^ (1.0 / intB)
+                Velocity = (PDrop90 * 0.9 / (PdropCoeff * BedThickness * BedDensLbFt3 * (11.0 / FiberDia) ^ intH * intN)) ^ (1.0 / intB)
             End If
         End If
 
