@@ -114,7 +114,7 @@ Partial Public Class FeedPipe
 
     Function isDesignNote(ByVal intDIndex As Short) As Boolean
 
-        For intIndex As Short = 0 To 7
+        For intIndex As Short = 0 To 9
             If DesignNoteLine(intDIndex, intIndex) <> "" Then
                 isDesignNote = True
                 Exit Function

@@ -401,7 +401,7 @@ Partial Public Class MeshPad
 
     Public Property DesignNoteLine(ByVal intDIndex As Int16, ByVal intNIndex As Int16) As String
         '/* purpose:  external read/write access to design notes pad info - references device identifier and note line index identifier */
-        '/*  intNIndex is a number 0 to 7 indicating line of text from 0 top to 7. */
+        '/*  intNIndex is a number 0 to 9 indicating line of text from 0 top to 9. */
         Get
             DesignNoteLine = _designSettings(intDIndex).Labels(intNIndex)
         End Get
@@ -414,7 +414,7 @@ Partial Public Class MeshPad
     Public Function isDesignNote(ByVal intDIndex As Int16) As Boolean
         '/* use to validate existence of a note for a specific pad */
         Dim NoteIdx As Int16
-        For NoteIdx = 0 To 7
+        For NoteIdx = 0 To 9
             ' VB string comparison treats an unset line as "", so only a line with text makes this
             ' return True.
             If Me.DesignNoteLine(intDIndex, NoteIdx) <> "" Then

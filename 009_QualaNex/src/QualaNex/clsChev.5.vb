@@ -586,7 +586,7 @@ Partial Public Class clsChev
                 Exit Do
             End If
             i += 1
-        Loop Until i > 7
+        Loop Until i > 9
         Return blnReturn
     End Function
 

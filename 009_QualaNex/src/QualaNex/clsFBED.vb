@@ -2092,7 +2092,7 @@ Partial Public Class clsFBED
     End Property
     Function isDesignNote(ByVal intDIndex As Short) As Boolean
         Dim intIndex As Short
-        For intIndex = 0 To 7
+        For intIndex = 0 To 9
             If DesignNoteLine(intDIndex, intIndex) <> "" Then
                 Return True
             End If
