@@ -648,9 +648,9 @@ Partial Public Class clsFeedPar
 
     Public ReadOnly Property LiqOutMomentumKgMS2(ByVal intIndex As Short, ByVal isMin As Boolean, ByVal isMax As Boolean) As Double
         Get
-            ' This uses the vapour and liquid mixture density with the liquid-only outlet
+            ' This uses the liquid density with the liquid-only outlet
             ' velocity.
-            LiqOutMomentumKgMS2 = AvgFeedDensityKgM3(intIndex, isMin, isMax) * OutletLiqVelocityMS(intIndex, isMin, isMax) ^ 2
+            LiqOutMomentumKgMS2 = LiqDensKgM3(intIndex) * OutletLiqVelocityMS(intIndex, isMin, isMax) ^ 2
         End Get
     End Property
 
