@@ -176,6 +176,7 @@ Namespace QualaNex
                     intGlobalDeviceID = 0
                 Else
                     isWtFractionWireF = False
+                    If Value > 0 Then isWtFractionFiberF = False
                 End If
 
             End Set
@@ -559,7 +560,7 @@ Namespace QualaNex
                 ' The value passes through a formatted string and back to a number, so it carries
                 ' only the precision of that format.
                 NoOfLayersOfMeshPInThickness _
-                = Val(Format$(NoOfLayersOfMeshPMMThickness * 1000 * objUConv.MtoInCFac, _
+                = CDbl(Format$(NoOfLayersOfMeshPMMThickness * 1000 * objUConv.MtoInCFac, _
                               gstrDEFAULT_STRING_FORMAT_2DECPL))
             End Get
         End Property
@@ -881,7 +882,11 @@ Namespace QualaNex
 
         Public ReadOnly Property LfPFt2() As Double
             Get
-                LfPFt2 = Vf / AfFt2
+                If AfFt2 > 0 Then
+                    LfPFt2 = Vf / AfFt2
+                Else
+                    LfPFt2 = 0
+                End If
             End Get
         End Property
 
@@ -994,8 +999,8 @@ Namespace QualaNex
         Public ReadOnly Property NoOfReferenceCells() As Double
             Get
                 If NoOfLayersPerReferenceCell > 0 Then
-                    ' The count of cells is not truncated, so it can be fractional.
-                    NoOfReferenceCells = LayerThicknessMM / NoOfLayersPerReferenceCell
+                    ' The count of cells is truncated to whole cells; the remainder is the extra layers.
+                    NoOfReferenceCells = Int(LayerThicknessMM / NoOfLayersPerReferenceCell)
                 Else
                     NoOfReferenceCells = 0
                 End If
