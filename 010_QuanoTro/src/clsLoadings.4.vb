@@ -23,10 +23,10 @@ Partial Public Class clsLoadings
             Select Case objU.intCurrentPressureUnitID
                 Case 0, 1, 4, 6, 8, 10, 12, 14, 16, 18, 20
                     'Bar(g),Barg,kPa(g),kPag,Pag,mbarg,mBarg
-                    Pressure = PressurePsia(intLIndex) * objU.PressureConversionFactor
+                    Pressure = PressurePsia(intLIndex) / objU.PressureConversionFactor
                 Case Else
                     'abs
-                    Pressure = PressurePsia(intLIndex) * objU.PressureConversionFactor - 14.7
+                    Pressure = (PressurePsia(intLIndex) - 14.7) / objU.PressureConversionFactor
             End Select
 
         End Get
