@@ -157,9 +157,9 @@ Partial Public Class clsLoadings
             Dim dValue As Double
             ' Precedence: continuous-phase specific gravity (when the equipment-type test passes),
             ' then a stored density, then calculated value slot 21.
+            If intLIndex < 0 Then Exit Property
             With strReC(intLIndex)
-                If intLIndex < 0 Then
-                ElseIf strEqType = "" And isSpecGravityContF(intLIndex) Then
+                If strEqType = "" And isSpecGravityContF(intLIndex) Then
                     ' Specific gravity times 1000 gives kg/m3, e.g. 0.85 becomes 850.
                     VapDensKgM3 = strReC(intLIndex).dSpecGravityCont * 1000
                 ElseIf .bVapDensF Then
