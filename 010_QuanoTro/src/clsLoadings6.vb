@@ -181,7 +181,7 @@ Partial Public Class clsLoadings
 #Region " Loading Factor Properties "
     Public ReadOnly Property CFactorMS(ByVal intLIndex As Short, ByVal rtVap As Double, ByVal WallDistanceM As Double, ByVal strEqType As String) As Double
         Get
-            If Me.TwrAreaM2(intLIndex, WallDistanceM, strEqType) > 0.0# And Me.VapDensKgM3(intLIndex, strEqType) > 0.0# Then
+            If Me.TwrAreaM2(intLIndex, WallDistanceM, strEqType) > 0.0# And Me.VapDensKgM3(intLIndex, strEqType) > 0.0# And Me.DensDiffKgM3(intLIndex, strEqType) > 0.0# Then
                 ' The C-factor is velocity times sqrt(rhoV / (rhoL - rhoV)). For example, 0.5 m/s
                 ' with a vapour density of 4 and a liquid density of 804 gives 0.5 * sqrt(4 / 800)
                 ' = 0.0354 m/s.
@@ -231,14 +231,14 @@ Partial Public Class clsLoadings
     End Function
 
     ''' <summary>
-    ''' The Fahrenheit branch returns Centigrade and the Centigrade branch passes the input through.
+    ''' The Fahrenheit branch passes the input through and the Centigrade branch converts to Centigrade.
     ''' For Kelvin, 212 gives (212 - 32) / 1.8 + 273.16 = 373.16. Any other unit ID returns 0.
     ''' </summary>
     Public Function ValTemperatureDisplay(ByVal TempF As Double) As Double
 
         Select Case m_Imports2.intCurrentTemperatureUnitID
-            Case TemperatureMeasures.Fahrenheit : Return (TempF - 32.0#) / 1.8    'to Centigrade
-            Case TemperatureMeasures.Centigrade : Return TempF
+            Case TemperatureMeasures.Fahrenheit : Return TempF
+            Case TemperatureMeasures.Centigrade : Return (TempF - 32.0#) / 1.8    'to Centigrade
             Case TemperatureMeasures.Kelvin : Return ((TempF - 32.0#) / 1.8 + 273.16)
         End Select
     End Function
