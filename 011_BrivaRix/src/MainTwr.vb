@@ -112,8 +112,8 @@ Public Class MainTwr
 
     Public ReadOnly Property TrayD(ByVal intI As Short) As TrayPar
         Get
-            ' An index above 199 returns Nothing instead of throwing.
-            If intI > 199 Then
+            ' An index above 200 returns Nothing instead of throwing.
+            If intI > 200 Then
                 TrayD = Nothing
             Else
                 TrayD = m_tabTrays(intI)
