@@ -62,9 +62,9 @@ Public Class Stripper
 
     Public Sub SetNewTray()
         ' The count rises on every call, but a tray is only created while the count stays
-        ' below 10. So slots 1 to 9 get trays, and later calls only raise the count.
+        ' at most 10. So slots 1 to 10 get trays, and later calls only raise the count.
         Me.intTrayCount = Me.intTrayCount + 1S
-        If Me.intTrayCount < 10 Then
+        If Me.intTrayCount <= 10 Then
             Me.m_Trays(Me.intTrayCount) = New TrayPar
         End If
     End Sub
