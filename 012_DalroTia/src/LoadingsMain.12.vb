@@ -150,9 +150,8 @@ Partial Public Class LoadingsMain
                     .Items.Clear()
                     .Items.Add("VALVE")
                     .Items.Add("SIEVE")
-                    ' Only VALVE and SIEVE are in the list when the index is set, so
-                    ' intDesTrayIndex must be 0 or 1 here or the assignment throws.
-                    .SelectedIndex = TrayStd.intDesTrayIndex
+                    ' The index is set after the list is filled, and only when the list holds
+                    ' that many entries.
                     If isTraysOn = True Then
                         .Items.Add("TRITON®")
                         .Items.Add("SUPERFRAC®")
@@ -163,6 +162,7 @@ Partial Public Class LoadingsMain
                         ' results for an invalid design.
                         RemoveTrayResults()
                     End If
+                    If TrayStd.intDesTrayIndex < .Items.Count Then .SelectedIndex = TrayStd.intDesTrayIndex
                 End With
                 With mfrmTrayDesignXL
                     .cmdResults.Enabled = isTraysOn
@@ -175,7 +175,6 @@ Partial Public Class LoadingsMain
                     .Items.Clear()
                     .Items.Add("VALVE")
                     .Items.Add("SIEVE")
-                    .SelectedIndex = TrayStd.intDesTrayIndex
                     If isTraysOn = True Then
                         .Items.Add("TRITON®")
                         .Items.Add("SUPERFRAC®")
@@ -183,6 +182,7 @@ Partial Public Class LoadingsMain
                     Else
                         RemoveTrayResults()
                     End If
+                    If TrayStd.intDesTrayIndex < .Items.Count Then .SelectedIndex = TrayStd.intDesTrayIndex
                 End With
                 With mfrmTrayDesign
                     .cmdResults.Enabled = isTraysOn

@@ -104,4 +104,28 @@ Public Class LoadingsTests
         Assert.True(f.fraCntr.Visible)
     End Sub
 
+    ' Committing the system factor ends the edit: leaving the liquid density box afterwards
+    ' without typing keeps its stored 800 kg/m3, shown rounded in lb/ft3, unchanged.
+    <Fact>
+    Public Sub SystemFactorEditEndsBeforeNextBox()
+        Dim lm As LoadingsMain = NewCase()
+        Run(lm, "UpdateCaseUnits", CShort(8), "PACK")
+        Enter(lm, 31, 0, "800")
+        Run(lm, "UpdateCaseUnits", CShort(7), "PACK")
+        Enter(lm, 16, 0, "0.9")
+        Run(lm, "LoadingFieldAction", CShort(71), CShort(31), CShort(0), CShort(0))
+        Assert.Equal(800.0, Member(lm, "mLoading").LiqDensKgM3(0, "PACK"), 3)
+    End Sub
+
+    ' A case whose tray is of a high-performance type (TTPN 3 in its file) keeps the tray design
+    ' screen working when the menus are reset: the type list is refilled without throwing.
+    <Fact>
+    Public Sub MenuResetKeepsHighPerformanceTrayType()
+        Dim lm As LoadingsMain = NewCase()
+        Member(lm, "TrayStd").intTrayTypeN = 3
+        CType(Member(Member(lm, "mfrmLoadings"), "mnuWindowTrayDesign"), MenuItem).PerformClick()
+        Run(lm, "ResetMenuOptions")
+        Assert.Equal(2, CType(Member(lm, "mfrmTrayDesign"), EvviVio.frmTrayDesign).cboTrayType.Items.Count)
+    End Sub
+
 End Class
