@@ -187,17 +187,16 @@ Partial Public Class LoadingsMain
 
                         End If
                         If isWarning Then
-                            ' Design-check numbering carries on from iW1. After the coded-warning
-                            ' loop runs, iW1 leaves it at 12, so the first design check prints as
-                            ' 13. When that loop is skipped, iW1 is still 0 and the first check
-                            ' prints as 1.
-                            iW1 += 1
+                            ' Design-check numbering carries on from intW0, the last number the
+                            ' coded-warning loop printed. When no coded warning printed, intW0 is
+                            ' still 0 and the first check prints as 1.
+                            intW0 += 1
                             iW0 += 1
                             ' Standard tray reports use slots up to 14, high-performance ones up
                             ' to 5. iW0 keeps advancing past the cap, so once it is reached every
                             ' later check and continuation line is dropped.
                             If (isHPT = False And iW0 < 15) Or (isHPT = True And iW0 < 6) Then
-                                strWNum = Trim(Str(iW1))
+                                strWNum = Trim(Str(intW0))
                                 strW = Trim(Str(iW0))
                                 intF += 1
                                 report.DataDefinition.FormulaFields("Warning" & strW).Text = "'" & strWNum & ". " & strWarning2 & "'"
@@ -401,14 +400,14 @@ Partial Public Class LoadingsMain
         strName = GetSetting("KGHPCV", "Param", "UserName", "")
         strCompany = GetSetting("KGHPCV", "Param", "CompanyName", "")
         intF += 1
-        report.DataDefinition.FormulaFields("Registration").Text = "'Registered To: " & strName & ", " & strCompany & "'"
+        report.DataDefinition.FormulaFields("Registration").Text = "'Registered To: " & Replace(strName, "'", "''") & ", " & Replace(strCompany, "'", "''") & "'"
 
 
         ' strName and strCompany are reused here, so the registration line must already be
         ' written. Whatever strCompany holds after this call fills the FileName field.
         mPackMain.GetName(strActiveFileName, strName, strCompany)
         intF += 1
-        report.DataDefinition.FormulaFields("FileName").Text = "'" & strCompany & "'"
+        report.DataDefinition.FormulaFields("FileName").Text = "'" & Replace(strCompany, "'", "''") & "'"
 
         intF += 1
 
