@@ -257,8 +257,8 @@ Partial Public Class LoadingsMain
 					.Text = "SNOWFLAKE® Random Packing Efficiency"
 					.fraSnow.Visible = True
 					.fraSnow.BringToFront()
-					.Width = .fraSIS.Width + mFormWidth
-					.Height = .fraSIS.Height + mFromHeight
+					.Width = .fraSnow.Width + mFormWidth
+					.Height = .fraSnow.Height + mFromHeight
 
 				Case 12
 					.Text = "IMTP® Random Packing Efficiency"
