@@ -232,7 +232,7 @@ Partial Public Class LoadingsMain
                                 ' together from triggering: limit 85.004 over a system factor of
                                 ' 1.0 against a capacity of 85.000 stays black, but 85.010 turns
                                 ' orchid, bold, with the tooltip.
-                                If (mLoading.PctSystemLimitFlood(intZ) / mLoading.SystemFactor(0)) > mLoading.PctFloodBilinConstLV(intZ) + 0.005 Then
+                                If (mLoading.PctSystemLimitFlood(intZ) / mLoading.SystemFactor(0)) > If(mLoading.isConstLiq, mLoading.PctFloodBilinConstLiq(intZ), mLoading.PctFloodBilinConstLV(intZ)) + 0.005 Then
                                     .txtCapacity(intZ).ForeColor = Color.DarkOrchid
                                     FileSupport.SetTextBoxFont(.txtCapacity(intZ), True)
                                     If mGlobalInfo.isLargeFonts Then
