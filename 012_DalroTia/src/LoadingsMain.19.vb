@@ -114,6 +114,7 @@ Partial Public Class LoadingsMain
                             DcmHP.isWeirHtF = False
                             If (.intType = 1) Then
                                 .SetWeirHtIn = 2
+                                DcmHP.SetWeirHtIn = 2
                             Else
                                 .SetWeirHtIn = TrayStd.DcmSide.WeirHtIn
                                 DcmHP.SetWeirHtIn = .WeirHtIn
@@ -145,6 +146,7 @@ Partial Public Class LoadingsMain
                             DcmHP.isClearanceF = False
                             If (.intType = 1) Then
                                 .ClearanceIn = 1.5
+                                DcmHP.ClearanceIn = 1.5
                             Else
                                 .ClearanceIn = TrayStd.DcmSide.ClearanceIn
                                 DcmHP.ClearanceIn = .ClearanceIn
@@ -310,6 +312,8 @@ Partial Public Class LoadingsMain
         Dim value, entry, ValueMM As Double
 
         TrayStd.isCalculationNeed = True
+        TrayStd.isGeomNeed = True
+        TrayHP.isCalculationNeed = True
         TrayHP.isGeomNeed = True
 
         strEnt = mskTray.Text
@@ -597,6 +601,8 @@ Partial Public Class LoadingsMain
                 'Will work even if the IsAreasOK is not calculated.
                 If Not .isEscAreaOK Or Not .isTrayParamOK Then
                     misOptimization = False
+                    mfrmOpt.Cursor = Cursors.Default
+                    MsgBox("Downcomer design could not be completed. Please check the tray areas and parameters.")
                     Exit Sub
                 End If
 
@@ -886,10 +892,12 @@ Partial Public Class LoadingsMain
                     .isSelectedDesignZoneF = False
                     .isManualSetting = False    ' Fix for Issue 74868
                     isMin = CalculateLimitsForAll(MaxJF, MaxDF, intMaxJetFloodIndex, intMaxDcmFloodIndex) Or MaxDF = 0
-                    If MaxJF = 0 Or MaxDF = 0 Then rl = 1000 + value 'This is done to hit the extreme using Newton method
-
-                    FloodRatio = MaxJF / MaxDF
-                    rl = ratio - FloodRatio
+                    If MaxJF = 0 Or MaxDF = 0 Then
+                        rl = 1000 + value 'This is done to hit the extreme using Newton method
+                    Else
+                        FloodRatio = MaxJF / MaxDF
+                        rl = ratio - FloodRatio
+                    End If
                 Else
                     'We need valuet(0, 1) anyway just for convergence by Newton method. 
                     Select Case .intPasses
