@@ -190,15 +190,14 @@ Partial Public Class LoadingsMain
                     'dcm area is to low and fraction calculation crashed. move to a higher sidewidth!!!
                     If tmpJetFlood = 0 Or tmpDcmFlood = 0 Then
                         DcmArea = 1000 + AreaDone
+                    Else
+                        ' The error is rel minus the achieved ratio. For example, jet 72 and
+                        ' downcomer 100 give g = 0.72, so the error is 0.8 - 0.72 = 0.08. When both
+                        ' floods are nonzero, the error comes from this ratio.
+                        g = tmpJetFlood / tmpDcmFlood
+                        'calculate error
+                        DcmArea = rel - g
                     End If
-
-                    ' The error is rel minus the achieved ratio. For example, jet 72 and downcomer
-                    ' 100 give g = 0.72, so the error is 0.8 - 0.72 = 0.08. The value stored at
-                    ' the previous step is overwritten here, so the error always comes from this
-                    ' ratio.
-                    g = tmpJetFlood / tmpDcmFlood
-                    'calculate error
-                    DcmArea = rel - g
 
                 Else
 
@@ -331,7 +330,7 @@ Partial Public Class LoadingsMain
                     End If
                 Else
                     If .intPasses = 4 Then
-                        .EstimateOffCenterDcmNew(True, True, PctSlope)
+                        .EstimateOffCenterDcmNew(True, False, 1)
                     End If
                 End If
                 .isGeomNeed = False
