@@ -27,9 +27,9 @@ Partial Public Class LoadingsMain
         strCode = ""
         strData = ""
 
-        ' Any statement that raises an error is skipped and reading carries on. A bad date, an
-        ' out-of-range index or an unreadable line leaves its target unchanged instead of stopping
-        ' the load, and the file is still closed at the end.
+        ' Apart from opening the file, any statement that raises an error is skipped and reading
+        ' carries on. A bad date, an out-of-range index or an unreadable line leaves its target
+        ' unchanged instead of stopping the load, and the file is still closed at the end.
         On Error Resume Next
 
         Dim zone As Short
@@ -50,7 +50,9 @@ Partial Public Class LoadingsMain
 
         intFLoading = FreeFile()
 
+        On Error GoTo 0
         FileOpen(intFLoading, strFileName, OpenMode.Input)
+        On Error Resume Next
 
         ' Up to 10 lines are read to find the first non-blank one. That line is taken as the
         ' header and is never parsed as data.
