@@ -351,6 +351,8 @@ Partial Public Class LoadingsMain
             mfrmLoadingsXL.ToolTip1.SetToolTip(txtField, "Value is not within design limits.")
         Else
             FileSupport.SetTextBoxFont(txtField, False)
+            mfrmLoadings.ToolTip1.SetToolTip(txtField, "")
+            mfrmLoadingsXL.ToolTip1.SetToolTip(txtField, "")
             If isFixed Then
                 txtField.ForeColor = Drawing.Color.Red
             Else
