@@ -873,7 +873,7 @@ Partial Public Class LoadingsMain
                 ' to look up a stored file name.
                 If strTxt = "" Then 'the special case for a file sent from ADVENT
                     SavePrompt(True, blnCancel)
-                    If Not blnCancel Then Exit Sub
+                    If Not blnCancel Then SetCursorToDefault() : Exit Sub
                     ClosePackings()
                     CloseTrays()
                     mfrmLoadings.Hide()
@@ -881,7 +881,7 @@ Partial Public Class LoadingsMain
                     RaiseEvent ModuleReturn(enumModName.Load, enumRetValue.OpenFile_KGTube, "")
                 Else 'the usual case
                     SavePrompt(True, blnCancel)
-                    If Not blnCancel Then Exit Sub
+                    If Not blnCancel Then SetCursorToDefault() : Exit Sub
                     ClosePackings()
                     CloseTrays()
 
@@ -998,6 +998,7 @@ Partial Public Class LoadingsMain
                         If .LoadByNumber(i).isLoadPresent Then
                             If .LoadByNumber(i).SpacingIn = 0 Then
                                 MsgBox("Please specify Tray Spacing first.")
+                                SetCursorToDefault()
                                 Exit Sub
                             End If
                         End If
@@ -1025,6 +1026,7 @@ Partial Public Class LoadingsMain
                         If .LoadByNumber(i).isLoadPresent Then
                             If .LoadByNumber(i).SpacingIn = 0 Then
                                 MsgBox("Please specify Tray Spacing first.")
+                                SetCursorToDefault()
                                 Exit Sub
                             End If
                         End If
