@@ -132,10 +132,6 @@ Partial Public Class LoadingsMain
     Private Sub SaveTheCurrentCase()
         Dim strFileName As String
 
-        isLoadChange = False
-        isTrayDesignChange = False
-        isPackDesignChange = False
-
         strFileName = strActiveFileName
         ' A case that has never been saved has no active name, so the user is asked for one. An
         ' empty result returns without writing anything.
@@ -153,6 +149,9 @@ Partial Public Class LoadingsMain
             RefreshQuoteHeaders()
             RaiseEvent RefreshQuotes(strActiveFileName)
         End If
+        isLoadChange = False
+        isTrayDesignChange = False
+        isPackDesignChange = False
         WriteCaseFile(strFileName)
 
     End Sub
@@ -332,6 +331,7 @@ Partial Public Class LoadingsMain
                             Else
                                 mLoading.SystemFactor(0) = Val(txtSystemFactor().Text)
                             End If
+                            isChange = False
                         End If
                     Case 93  'Headers
 
