@@ -808,8 +808,8 @@ Partial Public Class LoadingsMain
                 Next
             Case 10 'downcomer off-center
                 ' Off-center boxes run 0 to 44.
-                For X As Short = intIndex + 1 To 44
-                    If intIndex > 43 Then
+                For X As Short = intIndex + 1 To 45
+                    If X > 44 Then
                         If TrayStd.intPasses = 4 Then
                             txtBoxTrayDown = txtDcmCenter(0)
                         Else
@@ -868,7 +868,7 @@ Partial Public Class LoadingsMain
                 ' which gives box 1 when it is visible.
                 txtBoxTrayUp = txtBoxTrayDown(7, 11)
             Case 9 'downcomer center
-                For X As Short = intIndex - 1 To 0 Step -1
+                For X As Short = intIndex - 1 To -1 Step -1
                     If X < 0 Then
                         If TrayStd.intPasses = 2 Then
                             txtBoxTrayUp = txtBoxTrayDown(8, 0)
@@ -883,7 +883,7 @@ Partial Public Class LoadingsMain
                 Next
                 txtBoxTrayUp = txtTray(0)
             Case 10 'downcomer off-center
-                For X As Short = intIndex - 1 To 0 Step -1
+                For X As Short = intIndex - 1 To -1 Step -1
                     If X < 0 Then
                         txtBoxTrayUp = txtBoxTrayDown(8, 0)
                         Exit Function
@@ -897,7 +897,7 @@ Partial Public Class LoadingsMain
 
             Case Else 'header
                 If intIndex = 0 Then
-                    txtBoxTrayUp = txtHeaderTray(1)
+                    txtBoxTrayUp = txtTray(0)
                 Else
                     txtBoxTrayUp = txtHeaderTray(intIndex - 1)
                 End If
@@ -933,7 +933,7 @@ Partial Public Class LoadingsMain
 
     Private ReadOnly Property isLiqDensWarning(ByVal intLoadIndex As Short) As Boolean
         Get
-            If mLoading.LiqDensLbFt3(intLoadIndex, "PACK") < 18 Or mLoading.LiqDensLbFt3(intLoadIndex, "PACK") > 100 And mLoading.isValidLoad(intLoadIndex, "PACK") Then
+            If (mLoading.LiqDensLbFt3(intLoadIndex, "PACK") < 18 Or mLoading.LiqDensLbFt3(intLoadIndex, "PACK") > 100) And mLoading.isValidLoad(intLoadIndex, "PACK") Then
                 Return True
             Else
                 Return False
