@@ -79,6 +79,7 @@ Public Class DowncomerVolume
             ' Each layer is clipped so the layers together never exceed the liquid height.
             If TotDcmDpthFt > WeirHdWholeFt Then
                 TotDcmDpthFt = WeirHdWholeFt
+                ClearanceFt = 0#
             Else
                 If TotDcmDpthFt + ClearanceFt > WeirHdWholeFt Then
                     ClearanceFt = WeirHdWholeFt - TotDcmDpthFt
@@ -140,13 +141,13 @@ Public Class DowncomerVolume
                         End If
 
                     Case 3
-                        ' Centre-to-weir distance moves from BtmCtoWDistFt toward TopCtoWDistFt at
-                        ' the same rate as the width.
-                        StripCtoWDistFt = .BtmCtoWDistFt + idx * StripDltWdtFt * (.TopCtoWDistFt - .BtmCtoWDistFt) / DcmSlantDpthFt
+                        ' Centre-to-weir distance moves from BtmCtoWDistFt toward TopCtoWDistFt in
+                        ' step with the strip height.
+                        StripCtoWDistFt = .BtmCtoWDistFt + idx * StripBtmWdtFt * (.TopCtoWDistFt - .BtmCtoWDistFt) / DcmSlantDpthFt
                         DcmAreaFt = DcmAreaFt + StripBtmWdtFt * (aTrayFunc.SgmAreaCalc(TwrDiaFtmWallWdt, StripCtoWDistFt + 0.5 * DistCtoWeirFt, TowerWallToWeirFt) - aTrayFunc.SgmAreaCalc(TwrDiaFtmWallWdt, StripCtoWDistFt - 0.5 * DistCtoWeirFt, TowerWallToWeirFt))
 
                     Case 5
-                        StripCtoWDistFt = .BtmCtoWDistFt + idx * StripDltWdtFt * (.TopCtoWDistFt - .BtmCtoWDistFt) / DcmSlantDpthFt
+                        StripCtoWDistFt = .BtmCtoWDistFt + idx * StripBtmWdtFt * (.TopCtoWDistFt - .BtmCtoWDistFt) / DcmSlantDpthFt
                         DcmAreaFt = DcmAreaFt + StripBtmWdtFt * (aTrayFunc.SgmAreaCalc(TwrDiaFtmWallWdt, StripCtoWDistFt + 0.5 * DistCtoWeirFt, TowerWallToWeirFt) - aTrayFunc.SgmAreaCalc(TwrDiaFtmWallWdt, StripCtoWDistFt - 0.5 * DistCtoWeirFt, TowerWallToWeirFt))
 
                     End Select

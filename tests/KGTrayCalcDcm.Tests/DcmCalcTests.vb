@@ -34,4 +34,31 @@ Public Class DcmCalcTests
         Assert.Equal(58.474, res.PctDcmFldNorPro, 3)
     End Sub
 
+    ' Liquid 1 in deep, below the 2 in inlet weir: the 3 in clearance lies above the liquid and
+    ' holds none, so the volume is the receive area (the 0.4 m side segment, 4.814646 ft2) times
+    ' 1 in: 4.814646 / 12 = 0.401221 ft3.
+    <Fact>
+    Public Sub DcmCalc_LiquidBelowInletWeir_HoldsNoClearanceVolume()
+        Dim tray As New wTray
+        tray.LiqDensLbFt3 = 50
+        tray.VapDensLbFt3 = 2
+        tray.SurfTen = 20
+        tray.SystemFactor = 1
+        Dim dcm As New Downcomer
+        dcm.intType = Downcomer.DcmType.Side
+        dcm.TwrDiaM = 2.0
+        dcm.TopWdtM = 0.4
+        dcm.SpacingAboveIn = 24
+        dcm.SpacingBelowIn = 24
+        dcm.InlWeirHtM = 0.0508
+        dcm.ClearanceM = 0.0762
+        Dim res As New wDcmRes
+        res.LiqRateGPM = 500
+        res.BackupInFinal = 1
+
+        Call New DcFMain().DcmCalc(tray, dcm, res)
+
+        Assert.Equal(0.401221, res.LiqVolume, 5)
+    End Sub
+
 End Class
