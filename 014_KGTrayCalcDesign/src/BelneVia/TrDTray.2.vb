@@ -202,7 +202,10 @@ Partial Public Class TrDTray
                         End If
                     End If
                 End With
-                If Not _isCalcValid Then Exit Sub
+                If Not _isCalcValid Then
+                    intRatesType = tempRatesType
+                    Exit Sub
+                End If
             Next zone_Count
             'set any future scanning of all zones to false
             termFlg = False
@@ -553,7 +556,9 @@ Partial Public Class TrDTray
                     ' The centre downcomer feeds both sides, so the target is twice the escape
                     ' area; escArea is ByRef, so the caller sees this value.
                     escArea = myDcm.EscAreaM2 * 2.0
-                    area = TwrAreaM2 - 2.0 * _trayFunc.SgmAreaCalc(TwrDiaM, halfRest, WallDistanceActM)
+                    If Not isClampingBarStraight Then
+                        area = TwrAreaM2 - 2.0 * _trayFunc.SgmAreaCalc(TwrDiaM, halfRest, WallDistanceActM)
+                    End If
                 Case 3
                     myDcm.SFrReceiveWdtM = width
                     If ThirdDowncomer.isSFTrays3T Then
