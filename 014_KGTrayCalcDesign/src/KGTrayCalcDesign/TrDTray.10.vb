@@ -261,7 +261,7 @@ Partial Public Class TrDTray
                         ' Priority: MinBtmAreaSFFt2 when positive, then 0.15 m for limited width,
                         ' then 0.5 ft. Each applies only when the top is wider than the result.
                         If .MinBtmAreaSFFt2 > 0.0 Then
-                            Dim BtmWdtDcmSideM As Double = CalcDowncomerWidth(CenterDowncomer, (.MinBtmAreaSFFt2), False)
+                            Dim BtmWdtDcmSideM As Double = CalcDowncomerWidth(CenterDowncomer, (.MinBtmAreaSFFt2 * _unitConverter.M2toFt2CFac), False)
 
                             If BtmWdtDcmSideM < .TopWdtM Then
                                 .BtmWdtFtSet = BtmWdtDcmSideM / _unitConverter.MtoFtCFac
