@@ -460,9 +460,9 @@ Namespace KGTrayCalcDesign
                     _weirLimits.HasCoverage = False
                 End If
 
-                dblssRadius = _trayFunc.SgmLgtCalc(TwrDiaFt, .TopWdtFt + RlvWeirSBFt, Me.WallDistanceActM)
+                dblssRadius = _trayFunc.SgmLgtCalc(TwrDiaFt, .TopWdtFt + RlvWeirSBFt, Me.WallDistanceActM / Me._unitConverter.MtoFtCFac)
 
-                dblcDP = _trayFunc.SgmAreaCalc(TwrDiaFt, .TopWdtFt + RlvWeirSBFt, Me.WallDistanceActM)
+                dblcDP = _trayFunc.SgmAreaCalc(TwrDiaFt, .TopWdtFt + RlvWeirSBFt, Me.WallDistanceActM / Me._unitConverter.MtoFtCFac)
 
                 ' This is piecewise linear and continuous at 7 ft (4.9) and 14 ft (about 5.9). A
                 ' 10 ft tower gives 5.329, which is 0.444 after dividing by 12.
