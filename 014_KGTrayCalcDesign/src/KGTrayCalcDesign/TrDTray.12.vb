@@ -544,7 +544,7 @@ Namespace KGTrayCalcDesign
                         WidTemp = CenterDowncomer.TopEtoWDistM - .EtoWDistM
                         'Added the /2.0#
                         If isClampingBarStraight Then
-                            AffNet = _trayFunc.SgmAreaCalc(TwrDiaM, CenterDowncomer.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TwrDiaM, ThirdDowncomer.TopCtoWDistM + ThirdDowncomer.TopWdtM / 2.0#, WallDistanceActM) + ThirdDowncomer.BtmExtraAreaForStraightBarsM2
+                            AffNet = _trayFunc.SgmAreaCalc(TwrDiaM, CenterDowncomer.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TwrDiaM, ThirdDowncomer.BtmCtoWDistM + ThirdDowncomer.TopWdtM / 2.0#, WallDistanceActM) + ThirdDowncomer.BtmExtraAreaForStraightBarsM2
                         Else
                             AffNet = _trayFunc.SgmAreaCalc(TwrDiaM, CenterDowncomer.TopEtoWDistM, WallDistanceActM) - _trayFunc.SgmAreaCalc(TwrDiaM, ThirdDowncomer.BtmCtoWDistM + ThirdDowncomer.ReceiveWdtM / 2.0#, WallDistanceActM)
                         End If
