@@ -638,13 +638,10 @@ Partial Public Class TrDTray
                                     _rowPitchOverride.HasCoverage = False
                                 Else
                                     If FourthPanel2.isRowPitchF Or FourthPanel2.isNoOfRowsPerPathF Then
-                                        _rowPitchOverride.HasCoverage = False
-                                    End If
-                                    If _panelCount = 4 Then
-                                        _rowPitchOverride.HasCoverage = False
-                                    Else
-                                        If FifthPanel2.isRowPitchF Or FifthPanel2.isNoOfRowsPerPathF _
-                                         Or FifthPanel2.isRowPitchF Or FifthPanel2.isNoOfRowsPerPathF Then
+                                        If _panelCount = 4 Then
+                                            _rowPitchOverride.HasCoverage = False
+                                        ElseIf (FifthPanel2.isRowPitchF Or FifthPanel2.isNoOfRowsPerPathF) _
+                                         And (SixthPanel2.isRowPitchF Or SixthPanel2.isNoOfRowsPerPathF) Then
                                             _rowPitchOverride.HasCoverage = False
                                         End If
                                     End If
