@@ -62,6 +62,7 @@ Partial Public Class TrDTray
                 End If
             Else
                 MaxPitch = Me.PitchMinIn - 1
+                MaxRowPitch = PanelRef.RowPitchIn
             End If
         End If
 
@@ -296,6 +297,7 @@ Partial Public Class TrDTray
             HoleCount = CountHolesPerRow(1, PanelRef.RowPitchIn, PanelRef.BasePitchIn, PanelRef)
             If HoleCount < TargetValue Then
                 PanelRef.isRowPitchF = isRowFixed And Not PanelRef.isNoOfRowsPerPathF
+                PanelRef.isBasePitchF = isBasePitchF
                 Exit Sub
             End If
         End If
@@ -461,7 +463,7 @@ Partial Public Class TrDTray
             TotalHoles = 0
             isOddRow = True
             RowCount = CShort(RowsEst)
-            LastRowPos = .BtmEtoWDistM * 1000 + SpanMm - 9 - EdgeMargin
+            LastRowPos = .BtmEtoWDistM * 1000 + SpanMm + 9 + EdgeMargin
 
             For RowIdx = 1 To RowCount
                 ' The length is halved and measured from the centre line, less the end clearance,
