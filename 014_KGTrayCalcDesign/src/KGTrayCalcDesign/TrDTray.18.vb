@@ -397,7 +397,7 @@ ByPassStatement:
                                 If PnlFD.isNoOfLouvresF Then
                                     lstNoOfLvsFD = PnlFD.intNoOfLouvres
                                 Else
-                                    lstNoOfLvsFD = System.Math.Floor(CountDowncomerHoles(intPlateHoleType, PnlT.LouvreDiaM, tDcmFDT))
+                                    lstNoOfLvsFD = System.Math.Floor(CountDowncomerHoles(intPlateHoleType, PnlFD.LouvreDiaM, tDcmFDT))
                                 End If
                                 istGapAreaM2 = lstNoOfLvsFD * PnlFD.LouvreAreaM2(intPlateHoleType)
                             Else
@@ -512,7 +512,7 @@ ByPassStatement:
                                         .isCLHolesHigh = True
                                     End If
                                     LouvreAreaTM2 = lstNoOfLvs * PnlT.LouvreAreaM2(intPlateHoleType)
-                                    istGapAreaM2 = lstNoOfLvsFD * PnlT.LouvreAreaM2(intPlateHoleType)
+                                    istGapAreaM2 = lstNoOfLvsFD * PnlFD.LouvreAreaM2(intPlateHoleType)
                                     'Figure out number of louvres to first allocate to each panel
                                     If .isSFTraysWithMF And Not .isCLHolesHigh Then
                                         ' With one panel fixed, the other panel gets the remaining
