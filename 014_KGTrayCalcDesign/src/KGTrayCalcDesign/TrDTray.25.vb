@@ -289,7 +289,7 @@ Partial Public Class TrDTray
                         If .isNoBoxx Then
                             dmeMin = FourthDowncomer.BtmChordLgtIn
                         Else
-                            dmeMin = .BoxLgtM / _unitConverter.MtoInCFac
+                            dmeMin = FourthDowncomer.BoxLgtM / _unitConverter.MtoInCFac
                         End If
                         minTop = dmeMin * dblUnit
                         If minTop < dmeMin - 0.001 Then FourthDowncomer.BtmEfChordLgt = minTop * _unitConverter.MtoInCFac / _unitConverter.LengthConversionFactor
