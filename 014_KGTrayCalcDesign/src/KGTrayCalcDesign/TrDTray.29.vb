@@ -137,6 +137,12 @@ Namespace KGTrayCalcDesign
         If .intPasses > 4 Then
           Call _weepageCalculator.Leaking(FifthPanel, PnlERes, Tray)
           Call _weepageCalculator.Leaking(SixthPanel, PnlFRes, Tray)
+          If .isDesignSet = False Then
+            FifthPanel.SetNyeFaceHoles = PnlERes.NyeFaceHoles
+            FifthPanel.SetNyeBtmHoles = PnlERes.NyeBtmHoles
+            SixthPanel.SetNyeFaceHoles = PnlFRes.NyeFaceHoles
+            SixthPanel.SetNyeBtmHoles = PnlFRes.NyeBtmHoles
+          End If
         End If
         'flooding
         Call RunFloodCheck(Tray, FirstPanel, PnlARes)
@@ -422,6 +428,12 @@ Namespace KGTrayCalcDesign
           End If
           If .intPasses > 3 Then
             jrf = Me._floodCalculator.JetFloodCalc(Tray, PnlD, PnlDRes)    '4th pass tray (D SectionPanel Numbers)
+            If PctJFLoad < jrf Then PctJFLoad = jrf
+          End If
+          If .intPasses > 4 Then
+            jrf = Me._floodCalculator.JetFloodCalc(Tray, PnlE, PnlERes)
+            If PctJFLoad < jrf Then PctJFLoad = jrf
+            jrf = Me._floodCalculator.JetFloodCalc(Tray, PnlF, PnlFRes)
             If PctJFLoad < jrf Then PctJFLoad = jrf
           End If
           ' A zero load ends the search at the current rate.
