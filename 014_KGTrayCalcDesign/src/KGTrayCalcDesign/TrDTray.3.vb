@@ -246,7 +246,7 @@ Partial Public Class TrDTray
                         If TwrDiaM > 9 Then lRignWdth = 6
                         RingWdtIn = lRignWdth
                     End If
-                    CstmRingWdt.CoverageValue = lRignWdth * _unitConverter.MtoInCFac
+                    CstmRingWdt.CoverageValue = If(_isLimitedWidth = True, lRignWdth * 0.001, lRignWdth * _unitConverter.MtoInCFac)
                 End If
             Else
                 RingWdtIn = CstmRingWdt.CoverageValue / _unitConverter.MtoInCFac
