@@ -620,7 +620,7 @@ Partial Public Class TrDTray
 								End If
 								If cTray.isVapTunnelinOC Then
 									dblBackupMatrix(i + 3) = (PnlD.PDropInFinal - PnlE.PDropInFinal - dblDP_LVF) / dblDEPDelta
-									dblBackupMatrix(i + 6) = (PnlD.PDropInFinal - PnlF.PDropInFinal - dblDP_VLF) / dblDEPDelta
+									dblBackupMatrix(i + 6) = (If(cTray.intPasses = 3, PnlD.PDropInFinal - PnlF.PDropInFinal, PnlF.PDropInFinal - PnlH.PDropInFinal) - dblDP_VLF) / dblDEPDelta
 								ElseIf cTray.intPasses = 3 Then
 									dblBackupMatrix(i + 2) = (PnlD.PDropInFinal + PnlF.PDropInFinal - 2 * PnlE.PDropInFinal - dblDP_LVF) / dblDEPDelta
 								Else
