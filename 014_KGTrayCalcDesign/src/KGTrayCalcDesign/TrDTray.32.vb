@@ -299,7 +299,7 @@ Partial Public Class TrDTray
             Case 2
                 _pressureDropBackup.BackupCalcNew(m, FirstPanel, SecondPanel, ARes, BRes)
                 _pressureDropBackup.BackupCalcNew(m, SecondPanel, FirstPanel, BRes, ARes)
-                If m.isProValve Then
+                If m.isProValve And Not m.isSFrType3or4Trays Then
                     _pressureDropNormal.NorProBackupCalc(m, FirstPanel, SecondPanel, ARes, BRes)
                     _pressureDropNormal.NorProBackupCalc(m, SecondPanel, FirstPanel, BRes, ARes)
                 End If
