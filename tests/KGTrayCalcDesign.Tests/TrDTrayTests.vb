@@ -136,4 +136,27 @@ Public Class TrDTrayTests
         Assert.True(t.DcmSide.ClearanceIn > 0)
     End Sub
 
+    ' A divided wall set 0.5 m from the wall of a 1.8 m tower reads back 0.5 m.
+    <Fact>
+    Public Sub WallDistanceReadsBackAsSet()
+        Dim t As TrDTray = NewTray(1.8, 1, 0.3, 20000, 30000)
+        t.isDividedWallSet = True
+        t.WallDistanceM = 0.5
+        Assert.Equal(0.5, t.WallDistanceM, 6)
+    End Sub
+
+    ' A six-pass zone takes its downcomer flood from all four downcomer kinds: side 50 %,
+    ' centre 60 %, off-centre 70 % and off-side 90 % give 90 %, over the 85 % limit.
+    <Fact>
+    Public Sub SixPassDowncomerFloodCountsEveryDowncomer()
+        Dim z As New TrDZone()
+        z.intPasses = 6
+        z.DcmSide.PctDCChokeFloodKGDC1 = 50
+        z.DcmCenter.PctDCChokeFloodKGDC1 = 60
+        z.DcmOffCenter.PctDCChokeFloodKGDC1 = 70
+        z.DcmOffSide.PctDCChokeFloodKGDC1 = 90
+        Assert.Equal(90.0, z.pctDcmFld, 6)
+        Assert.False(z.isPctDcmFldOK)
+    End Sub
+
 End Class

@@ -609,7 +609,7 @@ Partial Public Class TrDTray
             End If
         End Get
         Set(ByVal value As Double)
-            WallOffsetM = value - TwrDiaM / 2
+            WallOffsetM = TwrDiaM / 2 - value
         End Set
     End Property
 
