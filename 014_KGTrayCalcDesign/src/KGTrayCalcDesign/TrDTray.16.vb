@@ -229,7 +229,7 @@ Partial Public Class TrDTray
                 'Squares have same value
                 FFDis = StandHoleRingDiam
                 SFDis = StandHoleRingDiam
-                CapODadj = 2.9735 - StandHoleRingDiam
+                CapODadj = 2.9375 - StandHoleRingDiam
                 LatDownCmrWdt = 7 - HoleDiaIn
             Else
                 FFDis = 2.5
@@ -391,7 +391,7 @@ Partial Public Class TrDTray
                 End If
 
             ElseIf HasBiFraction Then
-                CapODadj = 2.9735 - BasePtch
+                CapODadj = 2.9375 - BasePtch
                 latDownCmrWdt = 7 - HoleDiaIn
             Else
                 If TrayThkIn < 0.14 Then

@@ -416,7 +416,7 @@ Namespace KGTrayCalcDesign
                     End If
                 End If
             ElseIf HasBiFraction Then
-                PlateThk = 2.9735 - BasePitch
+                PlateThk = 2.9375 - BasePitch
                 h = 7.0# - HoleDiaIn
             Else
                 If TrayThkIn < 0.14 Then
