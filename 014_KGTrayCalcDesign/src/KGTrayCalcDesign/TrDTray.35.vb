@@ -51,7 +51,7 @@ Partial Public Class TrDTray
             End If
 
             'Requirement was that the lowest available was applied to all
-            If _panelCount > 4 AndAlso
+            If _panelCount > 5 AndAlso
                 lowestCoverage > Me.SixthPanel2.pctCoverageFP Then
                 lowestCoverage = Me.SixthPanel2.pctCoverageFP
             End If
