@@ -171,12 +171,13 @@ Partial Public Class TrDTray
                         dblPitch = FourthPanel2.RowPitchIn
                     End If
                 End If
-                ' Above four panels, both the fifth and sixth panels are compared in this one
-                ' step.
+                ' Above four panels the fifth panel is compared, and above five the sixth.
                 If _panelCount > 4 Then
                     If dblPitch > FifthPanel2.RowPitchIn Then
                         dblPitch = FifthPanel2.RowPitchIn
                     End If
+                End If
+                If _panelCount > 5 Then
                     If dblPitch > SixthPanel2.RowPitchIn Then
                         dblPitch = SixthPanel2.RowPitchIn
                     End If
