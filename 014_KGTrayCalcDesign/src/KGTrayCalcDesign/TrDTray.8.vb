@@ -752,23 +752,23 @@ Namespace KGTrayCalcDesign
 
             Select Case intValveTypeNum
                 Case 7
-                    If HtToBtmLouver > 0.2501 Then
+                    If HtToBtmLouverM > 0.2501 Then
                         _NetRiseOK = False
                     End If
                     If Not isSuperFracTrays Then
-                        If HtToBtmLouver < 0.17 Then _NetRiseOK = False
+                        If HtToBtmLouverM < 0.17 Then _NetRiseOK = False
                     End If
                 Case 8, 36
-                    If HtToBtmLouver > 0.2201 Then _NetRiseOK = False
+                    If HtToBtmLouverM > 0.2201 Then _NetRiseOK = False
                     If Not isSuperFracTrays Then
-                        If HtToBtmLouver < 0.15 Then _NetRiseOK = False
+                        If HtToBtmLouverM < 0.15 Then _NetRiseOK = False
                     End If
                 Case 9
-                    If HtToBtmLouver > 0.62501 Then
+                    If HtToBtmLouverM > 0.62501 Then
                         _NetRiseOK = False
                     End If
                     If Not isSuperFracTrays Then
-                        If HtToBtmLouver < 0.375 Then _NetRiseOK = False
+                        If HtToBtmLouverM < 0.375 Then _NetRiseOK = False
                     End If
             End Select
 
@@ -790,8 +790,7 @@ Namespace KGTrayCalcDesign
             End If
 
             If intValveTypeNum = 21 Then
-                ' This failure writes _errorMessage rather than strDesignMsg. If the thickness
-                ' check passed, strDesignMsg keeps whatever it held before this call.
+                ' strDesignMsg reads _errorMessage, so this failure also sets the status message.
                 If TwrDiaM = 0 Then
                     _errorMessage = TrayCalcResources.StringTable.ReadString(223)
                     _isDesignValid = False
