@@ -374,7 +374,7 @@ Partial Public Class TrDTray
                 End If
             End If
 
-            .SetUnitsDensFP = .UnitsFP / dblActiveArea
+            If Not blUnitsDensFPFSet Then .SetUnitsDensFP = .UnitsFP / dblActiveArea
             ' Pitch is derived only when no tray-level pitch is given, or when open area was taken
             ' first.
             If Not isPitchFPF Or blOpenAreaFirst Then
@@ -392,7 +392,7 @@ Partial Public Class TrDTray
                 End If
                 If isNewUnitCount Then
                     If Not .isBasePitchFPF Or (Not .isBasePitchFPF And Not .isNoOfRowsPerPathFPF) Then
-                        Call FitPitch(dblFixingValue, .UnitsFP, NewPanel)
+                        Call FitPitch(dblFixingValue, dblUnitsFP, NewPanel)
                     End If
                     .SetGlobalPitchFP = .BasePitchFPM
                 Else
