@@ -477,7 +477,7 @@ Partial Public Class TrDTray
                                         End If
                                         Exit Sub
                                     ElseIf i = 3 Then
-                                        SixthPanel.rtLiqFlow = 0
+                                        SixthPanel.rtVapFlow = 0
                                     End If
                                 Else
                                     'Dualflow
