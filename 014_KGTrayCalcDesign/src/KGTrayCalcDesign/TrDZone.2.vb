@@ -305,7 +305,10 @@ Partial Public Class TrDZone
 				isOk = _fourthPanel.isJetFldOK
 			End If
 			If intPasses > 4 And isOk Then
-				isOk = _fifthPanel.isJetFldOK And _sixthPanel.isJetFldOK
+				isOk = _fifthPanel.isJetFldOK
+			End If
+			If intPasses > 5 And isOk Then
+				isOk = _sixthPanel.isJetFldOK
 			End If
 			isJetFldOK = isOk
 		End Get
@@ -314,6 +317,8 @@ Partial Public Class TrDZone
 			_secondPanel.isJetFldOK = value
 			_thirdPanel.isJetFldOK = value
 			_fourthPanel.isJetFldOK = value
+			_fifthPanel.isJetFldOK = value
+			_sixthPanel.isJetFldOK = value
 		End Set
 	End Property
 
