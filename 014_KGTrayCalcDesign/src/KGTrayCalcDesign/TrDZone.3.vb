@@ -89,7 +89,7 @@ Namespace KGTrayCalcDesign
 
                 ' The max entrainment will be taken.
                 cPctEntrainmentKittel = _firstPanel.pctEntrainmentKittel
-                If cPctEntrainmentKittel < _secondPanel.pctEntrainmentKittel Then cPctEntrainmentKittel = _
+                If intPasses > 1 And cPctEntrainmentKittel < _secondPanel.pctEntrainmentKittel Then cPctEntrainmentKittel = _
                     _secondPanel.pctEntrainmentKittel
 
                 Return cPctEntrainmentKittel
@@ -480,7 +480,7 @@ Namespace KGTrayCalcDesign
                 If _passCount > 4 Then
                     If cWeirLoad < _fifthPanel.WeirLoadM3HrM Then _
                         cWeirLoad = _fifthPanel.WeirLoadM3HrM
-                    If cWeirLoad < _sixthPanel.WeirLoadM3HrM Then _
+                    If _passCount > 5 And cWeirLoad < _sixthPanel.WeirLoadM3HrM Then _
                         cWeirLoad = _sixthPanel.WeirLoadM3HrM
                 End If
 
@@ -512,7 +512,7 @@ Namespace KGTrayCalcDesign
                 If _passCount > 4 Then
                     If cWeirLoad > _fifthPanel.WeirLoadM3HrM Then _
                         cWeirLoad = _fifthPanel.WeirLoadM3HrM
-                    If cWeirLoad > _sixthPanel.WeirLoadM3HrM Then _
+                    If _passCount > 5 And cWeirLoad > _sixthPanel.WeirLoadM3HrM Then _
                         cWeirLoad = _sixthPanel.WeirLoadM3HrM
                 End If
 
