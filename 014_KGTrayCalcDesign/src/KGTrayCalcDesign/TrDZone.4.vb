@@ -50,6 +50,8 @@ Partial Public Class TrDZone
             If _passCount > 1 And res > _secondPanel.PctTrayActivity Then res = _secondPanel.PctTrayActivity
             If _passCount > 2 And res > _thirdPanel.PctTrayActivity Then res = _thirdPanel.PctTrayActivity
             If _passCount > 3 And res > _fourthPanel.PctTrayActivity Then res = _fourthPanel.PctTrayActivity
+            If _passCount > 4 And res > _fifthPanel.PctTrayActivity Then res = _fifthPanel.PctTrayActivity
+            If _passCount > 5 And res > _sixthPanel.PctTrayActivity Then res = _sixthPanel.PctTrayActivity
 
             Return res
         End Get
@@ -123,7 +125,7 @@ Partial Public Class TrDZone
 
             Dim res As Double
 
-            res = _firstPanel.pctWeepFinal
+            res = _firstPanel.pctWeepFinalCurr
             If _passCount > 1 And res < _secondPanel.pctWeepFinalCurr Then res = _secondPanel.pctWeepFinalCurr
             If _passCount > 2 And res < _thirdPanel.pctWeepFinalCurr Then res = _thirdPanel.pctWeepFinalCurr
             If _passCount > 3 And res < _fourthPanel.pctWeepFinalCurr Then res = _fourthPanel.pctWeepFinalCurr
