@@ -52,8 +52,7 @@ Partial Public Class TrDZone
 
             daTemp = _firstPanel.SlotSealFRIM
             ' Nested Ifs mean a panel beyond the pass count is never read, so unused panels may
-            ' stay unassigned. Only the first four panels are compared, so the fifth and sixth
-            ' never affect the result.
+            ' stay unassigned. All active panels, up to the sixth, are compared.
             If _passCount > EnumPnls.onepnl Then
                 If daTemp > _secondPanel.SlotSealFRIM Then
                     daTemp = _secondPanel.SlotSealFRIM
@@ -69,6 +68,16 @@ Partial Public Class TrDZone
             If _passCount > EnumPnls.threepnl Then
                 If daTemp > _fourthPanel.SlotSealFRIM Then
                     daTemp = _fourthPanel.SlotSealFRIM
+                End If
+            End If
+            If _passCount > EnumPnls.fourpnl Then
+                If daTemp > _fifthPanel.SlotSealFRIM Then
+                    daTemp = _fifthPanel.SlotSealFRIM
+                End If
+            End If
+            If _passCount > EnumPnls.fivepnl Then
+                If daTemp > _sixthPanel.SlotSealFRIM Then
+                    daTemp = _sixthPanel.SlotSealFRIM
                 End If
             End If
             SlotSealFRIM = daTemp
@@ -325,11 +334,11 @@ Partial Public Class TrDZone
 
     Public ReadOnly Property LiqLoadAA() As Double
         Get
-            ' Only the first two panels are compared, whatever the pass count, so _secondPanel
-            ' must be assigned even for one pass.
+            ' Only panels A and B carry this load, so the second panel is read only above one
+            ' pass.
             Dim daTemp As Double
             daTemp = _firstPanel.LiqLoadAA
-            If _secondPanel.LiqLoadAA > _firstPanel.LiqLoadAA Then
+            If _passCount > EnumPnls.onepnl AndAlso daTemp < _secondPanel.LiqLoadAA Then
                 daTemp = _secondPanel.LiqLoadAA
             End If
             LiqLoadAA = daTemp
