@@ -85,6 +85,7 @@ Partial Public Class TrDZone
 				End If
 			Else 
 				If dblFHFac < _fourthPanel.FHFactor Then dblFHFac = _fourthPanel.FHFactor
+				blnHaveFHFtS = False
 			End If
 		End If 
 		
@@ -101,19 +102,22 @@ Partial Public Class TrDZone
 				End If
 			Else 
 				If dblFHFac < _fifthPanel.FHFactor Then dblFHFac = _fifthPanel.FHFactor
+				blnHaveFHFtS = False
 			End If
 			
 			'Need to compare the factors
 			'Which one takes priority for the design FHFactor - we'll use FtS/SafeDesignFtS
-			If blnHaveFHFtS And _sixthPanel.FHSafeDesignFtS > 0 Then 
-				If dblFHFacFtS < _sixthPanel.FHFactorFtS / _sixthPanel.FHSafeDesignFtS Then 
-					'this is the new higher factor
-					dblFHFacFtS = _sixthPanel.FHFactorFtS / _sixthPanel.FHSafeDesignFtS
-					dblFHFac = _sixthPanel.FHFactor
-					dblFHSafeDesign = _sixthPanel.FHSafeDesign
+			If _passCount > 5 Then 
+				If blnHaveFHFtS And _sixthPanel.FHSafeDesignFtS > 0 Then 
+					If dblFHFacFtS < _sixthPanel.FHFactorFtS / _sixthPanel.FHSafeDesignFtS Then 
+						'this is the new higher factor
+						dblFHFacFtS = _sixthPanel.FHFactorFtS / _sixthPanel.FHSafeDesignFtS
+						dblFHFac = _sixthPanel.FHFactor
+						dblFHSafeDesign = _sixthPanel.FHSafeDesign
+					End If
+				Else 
+					If dblFHFac < _sixthPanel.FHFactor Then dblFHFac = _sixthPanel.FHFactor
 				End If
-			Else 
-				If dblFHFac < _sixthPanel.FHFactor Then dblFHFac = _sixthPanel.FHFactor
 			End If
 		End If 
 		
