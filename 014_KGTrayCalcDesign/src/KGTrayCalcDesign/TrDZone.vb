@@ -126,11 +126,14 @@ Partial Public Class TrDZone
     Public ReadOnly Property pctDcmFld() As Double
         Get
             pctDcmFld = _dcm1Res.PctDCChokeFloodKGDC1
-            If intPasses = 2 Or intPasses = 4 Then
+            If intPasses = 2 Or intPasses = 4 Or intPasses = 6 Then
                 If pctDcmFld < _dcm3Res.PctDCChokeFloodKGDC1 Then pctDcmFld = _dcm3Res.PctDCChokeFloodKGDC1
             End If
             If intPasses > 2 Then
                 If pctDcmFld < _dcm2Res.PctDCChokeFloodKGDC1 Then pctDcmFld = _dcm2Res.PctDCChokeFloodKGDC1
+            End If
+            If intPasses > 4 Then
+                If pctDcmFld < _dcmDefaultRes.PctDCChokeFloodKGDC1 Then pctDcmFld = _dcmDefaultRes.PctDCChokeFloodKGDC1
             End If
 
         End Get
