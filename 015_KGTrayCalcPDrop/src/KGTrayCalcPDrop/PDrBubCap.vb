@@ -21,6 +21,7 @@ Public Class PDrBubCap
     Dim piVal As Double                 'PI
     Dim basePitch As Double             'BASE PITCH, IN
     Dim rowPitch As Double              'ROW PITCH, IN
+    Dim isSqPitch As Boolean            'TRUE IF CAPS ARE ON SQUARE PITCH
     Dim noSlots As Double               'NO OF SLOTS PER CAP
     Dim slotHt As Double                'SLOT HEIGHT, IN
     Dim slotWdtTop As Double            'SLOT WIDTH AT TOP, IN
@@ -144,6 +145,7 @@ Public Class PDrBubCap
             basePitch = Pnl.BasePitchIn
             rowPitch = Pnl.RowPitchIn
             skirtClr = .SkirtClearanceIn
+            isSqPitch = .isSquarePitch
 
             nrp = CShort(Pnl.NoOfRowsPerPath)
             For rowNo = 1 To nrp
@@ -606,8 +608,11 @@ Public Class PDrBubCap
     Private Sub CalcAreas(ByRef riserArea As Double, ByRef annArea As Double, ByRef slotArea As Double, ByRef pitchArea As Double, ByRef freeArea As Double, ByRef revArea As Double, ByRef slotSkirtArea As Double)
         riserArea = piVal * riserID * riserID / 4
         annArea = piVal * (capID * capID - riserOD * riserOD) / 4
-        pitchArea = 0.866 * basePitch * rowPitch
-        pitchArea = basePitch * rowPitch
+        If isSqPitch Then
+            pitchArea = basePitch * rowPitch
+        Else
+            pitchArea = 0.866 * basePitch * rowPitch
+        End If
         freeArea = pitchArea - piVal * capOD * capOD / 4
         slotArea = noSlots * (slotWdtTop + slotWdtBtm) * slotHt / 2
         Dim capThk As Double = (capOD - capID) / 2
@@ -736,7 +741,7 @@ Public Class PDrBubCap
                 deriv = slotWdtTop * (sq - r1)
                 deriv += (slotWdtBtm - slotWdtTop) * (2 * sq3 + r13 - 3 * sq2 * r1) / (3 * slotHt)
                 deriv += slotPitchWdt * (r2 - r3)
-                corr = fval
+                corr = fval / deriv
                 If Math.Abs(corr) < 0.0001 Then
                     Exit For
                 End If
