@@ -80,12 +80,14 @@ Public Class PDrMain
             cPDrBubCap = Nothing
         End If
 
-        rf = cTrayFunc.CalcLiqHtColwellM(Tray.VapDensFact, Pnl.pctOpenArea * 0.01, Pnl.WeirHtM, _
-                                         PnlRes.VapRatePnlOnlyM3S / Pnl.GrossActiveAreaM2, _
-                                         Tray.LiqRateM3S * PnlRes.rtLiqFlow / Pnl.WeirLgtOutletM, chfordefl, 1.0#)
+        If Pnl.WeirLgtOutletM <> 0.0# Then
+            rf = cTrayFunc.CalcLiqHtColwellM(Tray.VapDensFact, Pnl.pctOpenArea * 0.01, Pnl.WeirHtM, _
+                                             PnlRes.VapRatePnlOnlyM3S / Pnl.GrossActiveAreaM2, _
+                                             Tray.LiqRateM3S * PnlRes.rtLiqFlow / Pnl.WeirLgtOutletM, chfordefl, 1.0#)
 
-        ' Vapor velocity though the openScrcArea
-        PnlRes.CriticalHoleVelocityFtS = 23 * Tray.DensDiffLbFt3 * rf / 0.3048 * Pnl.pctOpenArea * 0.01 / (PnlRes.ChForVibration * Math.Sqrt(Tray.VapDensLbFt3))
+            ' Vapor velocity though the openScrcArea
+            PnlRes.CriticalHoleVelocityFtS = 23 * Tray.DensDiffLbFt3 * rf / 0.3048 * Pnl.pctOpenArea * 0.01 / (PnlRes.ChForVibration * Math.Sqrt(Tray.VapDensLbFt3))
+        End If
         ' The panel's share of tray vapour is divided by open area, not by hole area.
         PnlRes.HoleVelocityFtS = Tray.vapRateCFS * PnlRes.rtVapFlow / Pnl.OpenAreaSqFt
 
