@@ -338,7 +338,7 @@ Namespace KGTrayCalcPDrop
                         Do
                             WeirClearLiqHtInAt100WeepIn = _
                                 ((0.00156 * Weir_Load / Pnl.OpenAreaUnderPlateFt2) ^ 2)
-                            ExpoB2 = LiqRateGPM - Weir_Load
+                            ExpoB2 = (LiqRateGPM - Weir_Load) * 0.8
                             fp2Velocity = aTFn.HtOverNotchedWeirIn(ExpoB2, Pnl.NumberOfNotches, _
                                     Tray.NotchWeirAngleDeg, Tray.NotchWeirHeightIn)
 
@@ -680,7 +680,7 @@ Namespace KGTrayCalcPDrop
                     If WtHeadIn = 0 Or UnitNetRiseIn = 0 Then
                         HeadIn = 0
                     Else
-                        DryCoeff = 0.011532 / Tray.TrayThkIn + 0.02131 / Tray.NetRiseIn ^ 2 + 0.0004409 * DensTerm + 0.15421 - 0.22383 * DensFrac
+                        DryCoeff = 0.011532 / Tray.TrayThkIn + 0.02131 / UnitNetRiseIn ^ 2 + 0.0004409 * DensTerm + 0.15421 - 0.22383 * DensFrac
                         ' A dry coefficient below the minimum leaves HeadIn at 0.
                         If DryCoeff < MinCoeff Then
                             Exit Select
