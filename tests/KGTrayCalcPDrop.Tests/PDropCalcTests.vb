@@ -33,6 +33,14 @@ Public Class PDropCalcTests
         Assert.Equal(1.575596, res.PDropWetInStd, 5)
     End Sub
 
+    <Fact>
+    Public Sub PDropCalc_Type14_KeepsItsLightHeavyDryDrop()
+        ' Type 14 runs the same open/lift valve correlation as type 0, so both give one dry drop.
+        Dim dry0 As Double = Run(0).PDropDryInStd
+        Assert.True(dry0 > 0)
+        Assert.Equal(dry0, Run(14).PDropDryInStd, 9)
+    End Sub
+
     Private Function Run(ByVal intValveType As Short) As wPnlRes
         Dim tray As New wTray
         tray.intValveTypeNum = intValveType
@@ -47,6 +55,10 @@ Public Class PDropCalcTests
         tray.HoleDiaIn = 0.5
         tray.TrayThkIn = 0.1
         tray.NetRiseIn = 0.3
+        tray.ValveDiaIn = 1.875
+        tray.LUnitThkIn = 0.06
+        tray.LUnitNetRiseIn = 0.35
+        tray.ValveMatDensLbFt3 = 500
         tray.VapRateLbHr = 0.2 * 3600 * 20
         tray.LiqRateLbHr = 40 * 3600 * 600 / 448.8312
         tray.LiqRateKgHr = tray.LiqRateLbHr * 0.45359237
@@ -63,6 +75,7 @@ Public Class PDropCalcTests
         pnl.OpenAreaM2 = 2 * 0.09290304
         pnl.HoleAreaSqFt = 2
         pnl.Units = 200
+        pnl.UnitsRev = 200
         Dim res As New wPnlRes
         res.rtVapFlow = 1
         res.rtLiqFlow = 1

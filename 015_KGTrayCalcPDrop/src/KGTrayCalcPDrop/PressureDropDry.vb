@@ -145,7 +145,8 @@ Public Class PressureDropDry
         Else
             With Tray
                 ' After this block the code continues into the type switch below. Types 0, 1, 2
-                ' and 13 then map to predefined types, while 14 and 23 fall through unmapped.
+                ' and 13 then map to predefined types, 14 is flagged predefined under its own
+                ' number, and 23 falls through unmapped.
                 If .intValveTypeNum = 1 Or .intValveTypeNum = 2 Or .intValveTypeNum = 13 Or _
                            .intValveTypeNum = 0 Or .intValveTypeNum = 14 Or .intValveTypeNum = 23 Then 'A-Frame O-Type
                     '******** calculation of balanced light stage drop and reference velocity/units
@@ -434,6 +435,7 @@ Public Class PressureDropDry
                     Case 0 : blnPredefined = True : iTypePredefined = 3 'thermal/injet valve
                     Case 1 : blnPredefined = True : iTypePredefined = 16 'universal valve
                     Case 2 : blnPredefined = True : iTypePredefined = 18 'universal valve dimpled
+                    Case 14 : blnPredefined = True
                     Case 13 : blnPredefined = True : iTypePredefined = 16 'ballast balanced
                         ' Area of a 1.125 in circle: 0.994 in2, or about 0.0069 ft2 per unit; 100
                         ' units give 0.69 ft2.
@@ -457,14 +459,14 @@ Public Class PressureDropDry
                         DiaValvePredef = VelS / (1.0 - 0.01 * Pnl.pctHeavys)
                         VeloHolePredef = VelH2DVL * DiaValvePredef * DiaValvePredef
                         ChFact = AdjHeadDropToTray(iTypePredefined, .TrayThkIn, .LUnitNetRiseIn, .LUnitThkIn, VeloHolePredef, .LiqDensLbFt3, Pnl.UnitsDenspSqFt, .ValveMatDensLbFt3, UnitRefL, ParK2L, ConstK2L)
-                        If Pnl.pctHeavys = 0.0 Then Exit For
+                        If Pnl.pctHeavys = 0.0 Then DiaValve = ConstK2L : Exit For
                         'calculate area of heavy units
                         DiaValvePredef = (1.0 - VelS) / (0.01 * Pnl.pctHeavys)
                         VeloHolePredef = VelH2DVL * DiaValvePredef * DiaValvePredef
                         ' The heavy call's ParK2 and ConstantK2 outputs land in DiaHole and
                         ' DiaValve, so the vibration constant below averages the light and heavy
                         ' constants. When pctHeavys is zero this call never runs, and DiaValve
-                        ' still holds the pitch.
+                        ' takes the light constant instead.
                         A4 = AdjHeadDropToTray(iTypePredefined, .TrayThkIn, .HUnitNetRiseIn, .HUnitThkIn, VeloHolePredef, .LiqDensLbFt3, Pnl.UnitsDenspSqFt, .ValveMatDensLbFt3, UnitRefH, DiaHole, DiaValve)
                         ' A zero heavy drop gives a large residual instead of a division by zero.
                         If A4 = 0.0 Then
@@ -488,8 +490,8 @@ Public Class PressureDropDry
                 ' or Karbob block set them earlier.
                 PnlRes.UnitRefLights = UnitRefL
                 PnlRes.UnitRefHeavys = UnitRefH
-                ' Types 0, 1, 2 and 13 keep the drop from the light/heavy balance above unless it
-                ' is zero. Every other type that reaches here, including 14 and 23, gets the
+                ' Types 0, 1, 2, 13 and 14 keep the drop from the light/heavy balance above unless
+                ' it is zero. Every other type that reaches here, including 23, gets the
                 ' light-unit drop from this search instead.
                 If blnPredefined = False Or PnlRes.PDropDryInStd = 0.0 Then
                     PnlRes.ParK2 = ParK2L
@@ -904,7 +906,7 @@ Public Class PressureDropDry
         PnlRes.NyeBtmVapVelFpS = VelVapLgt
         PnlRes.NyeFaceVH2DVLFpS = VelAlongShtNye * VelAlongShtNye * Tray.VapDensLbFt3 / Tray.LiqDensLbFt3
         PnlRes.NyeBtmVH2DVLFpS = VelVapLgt * VelVapLgt * Tray.VapDensLbFt3 / Tray.LiqDensLbFt3
-        Pnl.FaceUnitHolesFt = Pnl.NyeFaceHoles / Pnl.NyeInsertFaceLgtFt
+        Pnl.FaceUnitHolesFt = PnlRes.NyeFaceHoles / Pnl.NyeInsertFaceLgtFt
         Pnl.NyeInsertHtIn = PnlRes.NyeInsertHtIn
 
     End Sub
@@ -1039,7 +1041,7 @@ Public Class PressureDropDry
         Bk = New Object() {0.0, 0.28676, -0.0039627, -0.000085487, 0.0000027433, _
               0.028299, -0.0012114, 0.000088382, -0.0000023225, _
               -0.00097889, 0.00012331, -0.000012086, 0.00000031706, _
-              0.0000040641, -0.0000034591, 0.0000004186, -0.000000011181}
+              0.0000040641, -0.0000034591, 0.00000041586, -0.000000011181}
 
         ParC = pctOpenArea : ParD = RatioThk
         'make sure that the parameters are within the intervals of the calibration
