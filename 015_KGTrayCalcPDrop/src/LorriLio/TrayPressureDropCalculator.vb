@@ -220,7 +220,7 @@ Namespace KGTrayCalcPDrop
                                         ' the slope comes out at exactly 25°, then reruns the
                                         ' outer loop.
                                         If (SlopeAngle < 25#) Then
-                                            PnlRes.MSDHtInFinal = Pnl.SpacingAboveIn - PnlUp.ClearanceIn _
+                                            PnlRes.MSDHtInFinal = PnlRes.MSDHtInFinal + SpacgIn _
                                             - Pnl.DcmOutKickbackFt * 12 * Math.Tan(25 * m_UConv.Pi / 180)
                                             Pnl.MSDHtInSet = PnlRes.MSDHtInFinal
                                             LimitReached = True
@@ -810,7 +810,7 @@ Namespace KGTrayCalcPDrop
                     RelHt = 1 - PtHt * StepHt / ProfileHt
                     DensPt = FrDensBase + (1 - FrDensBase) * (1 - (1 + ShapeFac) * RelHt * RelHt + ShapeFac * RelHt * RelHt * RelHt)
                     Incr = StepHt * (DensPrev + DensPt) / 2
-                    If Incr < 0 Then ReturnFlags = True
+                    If Incr < 0 Then ReturnFlags = False
                     HtSum += StepHt * (DensPrev + DensPt) / 2
                     LiqHtArr(iPt) = HtSum
                     DensPrev = DensPt
@@ -1281,8 +1281,9 @@ CalcFinal:
                         Slope = (HtErr - ErrPrev) / (HtGuess - HtPrev)
                         HtPrev = HtGuess
                         HtGuess -= HtErr / Slope
+                    Else
+                        HtGuess = ClearLiqHt
                     End If
-                    HtGuess = ClearLiqHt
                 Else
                     Exit For
                 End If
