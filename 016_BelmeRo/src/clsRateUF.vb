@@ -237,6 +237,7 @@ Public Class clsRateUF
                     'Based on Activator with 50 mm run down
                     VaporizedHeadCoefficient = 14.304 / FAN / FAN
                     LiquidHeadCoefficient = 1.636
+                    PressDropKgM2 = UnitLoadingKgM2 * UnitLoadingKgM2 * (VaporizedHeadCoefficient + LiquidHeadCoefficient * Sqrt(.VapDensKgM3) * .LiqRateKgHr / .VapRateKgHr)
 
                     'Liquid: Steady-State Pilot Tests with Air-Water System
                 Case 2
