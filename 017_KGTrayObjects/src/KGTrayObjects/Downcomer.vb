@@ -264,7 +264,7 @@ Public Class Downcomer
             TopWdtFlatM = Value * objUCV.LengthConversionFactor
             ' A zero or negative flat width also resets the point width to the tower diameter,
             ' unflagged.
-            If Value <= 0 Or Value >= m_dblTwrDia Then
+            If Value <= 0 Or m_valTopFltWdt.val >= m_dblTwrDia Then
                 m_valTopWdt.val = m_dblTwrDia
                 m_valTopWdt.bFld = False 'not entered yet
             End If
@@ -404,7 +404,7 @@ Public Class Downcomer
                         BtmWdtM = TopWdtM - KickBackM
                     End If
                 ElseIf isTopWdtFlatF Then
-                    BtmWdtM = objTF.SideWidthToPoints(m_valTopFltWdt.val - (2 * KickBackM), m_dblTwrDia, intNumberOfChords)
+                    BtmWdtM = objTF.WidthToPoints(m_valTopFltWdt.val - (2 * KickBackM), intNumberOfChords)
                 Else
                     BtmWdtM = TopWdtM - (2 * KickBackM)
                 End If
@@ -1197,7 +1197,7 @@ Public Class Downcomer
                 BtmEfChordLgtM = BtmChordLgtM
             Else
                 Dim CLPLgtMod, cGAFac As Double
-                If (RadiusM < 1) Then
+                If (RadiusIn < 1) Then
                     cGAFac = 0
                 Else
                     cGAFac = RadiusM
