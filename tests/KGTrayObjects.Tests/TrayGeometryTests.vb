@@ -77,6 +77,16 @@ Public Class TrayGeometryTests
         Assert.Equal(0.2, centre.BtmWdtM, 9)
     End Sub
 
+    <Fact>
+    Public Sub BubblePromoters_OfKindTwo_TakeTheSieveHolesAndLength()
+        ' Kind 2 with no explicit type resolves to type 5: 13 holes over 0.046 m = 1.811024 in.
+        Dim pnl As New Panel
+        pnl.intBubblePromotersType = 2
+        Assert.Equal(5S, pnl.intBubblePromType)
+        Assert.Equal(13.0, pnl.BPromHoles, 9)
+        Assert.Equal(1.811024, pnl.BPromLgtIn, 6)
+    End Sub
+
     Private Function NewDcm(ByVal intType As Short) As Downcomer
         Dim dcm As New Downcomer
         dcm.intType = intType

@@ -2662,7 +2662,7 @@ Public Class Panel
         Get
             'Holes in the face of the BPromoters by type:
             ' BPromHoles:A valve =15, B Valve=19, Cal Holes 23 , top loading valve 27, sieve 13
-            Select Case _intBubblePromTypeSet
+            Select Case intBubblePromType
                 Case 2 : Return 19
                 Case 3 : Return 23
                 Case 4 : Return 27
@@ -2676,7 +2676,7 @@ Public Class Panel
         Get
             ' Same selection rule as BPromHoles. Case 5 is given in metres and converted to
             ' inches.
-            Select Case _intBubblePromTypeSet
+            Select Case intBubblePromType
                 Case 2 : Return 3.85
                 Case 3 : Return 4.67
                 Case 4 : Return 5.49
