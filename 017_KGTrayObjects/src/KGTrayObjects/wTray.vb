@@ -562,7 +562,11 @@ Public Class wTray
     ''' </summary>
     Public ReadOnly Property LiqRateCFS() As Double
         Get
-            LiqRateCFS = (m_LiqRateLbHr / (LiqDensLbFt3 * 3600.0#))
+            If m_LiqDensLbFt3 > 0.0# Then
+                LiqRateCFS = (m_LiqRateLbHr / (LiqDensLbFt3 * 3600.0#))
+            Else
+                LiqRateCFS = 0.0
+            End If
         End Get
     End Property
     Public ReadOnly Property LiqRateGPM() As Double
