@@ -154,10 +154,9 @@ Partial Public Class UConv
             If _cachedSystemNumber > 0 Then
                 intCurrentWeirLoadUnitID = _cachedSystemNumber - 1
             Else
-                ' Unlike the other current getters, this fallback skips the stored default weir
-                ' load unit and goes straight to intDefaultUnitID. A saved default weir load unit
-                ' therefore has no effect on the current unit until a current unit is saved.
-                intCurrentWeirLoadUnitID = intDefaultUnitID
+                ' A missing current weir load unit follows the stored default weir load unit,
+                ' as the other current getters do.
+                intCurrentWeirLoadUnitID = intDefaultWeirLoadUnitID
             End If
         End Get
         Set(value As Short)
