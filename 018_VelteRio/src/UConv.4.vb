@@ -107,6 +107,7 @@ Partial Public Class UConv
 			.intDefaultPDropTrayUnitID = .intCurrentPDropTrayUnitID
 			.intDefaultPDropAbsUnitID = .intCurrentPDropAbsUnitID
 			.intDefaultPDropIntUnitID = .intCurrentPDropIntUnitID
+			.intDefaultPDropIntPerLgtUnitID = .intCurrentPDropIntPerLgtUnitID
 			.intDefaultHeadUnitID = .intCurrentHeadUnitID
 			.intDefaultPDropPackUnitID = .intCurrentPDropPackUnitID
 			.intDefaultWeirLoadUnitID = .intCurrentWeirLoadUnitID
