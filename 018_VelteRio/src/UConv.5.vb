@@ -154,7 +154,7 @@ Partial Public Class UConv
 
     Property PoundToEuro() As Double
         Set(ByVal Value As Double)
-            SaveSetting("TelreZo", "Units", "EuroPerPound", Format(1 / Value, ""))
+            SaveSetting("TelreZo", "Units", "EuroPerPound", Value.ToString(System.Globalization.CultureInfo.InvariantCulture))
         End Set
         Get
             Dim a As Double
@@ -165,7 +165,7 @@ Partial Public Class UConv
     End Property
     Property USDToEuro() As Double
         Set(ByVal Value As Double)
-            SaveSetting("TelreZo", "Units", "EuroPerUSD", Format(1 / Value, ""))
+            SaveSetting("TelreZo", "Units", "EuroPerUSD", Value.ToString(System.Globalization.CultureInfo.InvariantCulture))
         End Set
         Get
             Dim a As Double
