@@ -16,7 +16,7 @@ Partial Module AppGlobals
 	Private WithEvents mLoadings As DalroTia.LoadingsMain
 	Private WithEvents mfrmQuotes As App.Forms.MainForm
 	Private WithEvents mfrmQuotesXL As App.RevisionViewer.MainForm
-	Private WithEvents mfrmTools As p4baswzsYtCdCelp1k.PageSetupForm
+	Private WithEvents mfrmTools As PageSetup.PageSetupForm
 	Private WithEvents mUConv As VelteRio.UConv
 	Dim _utilities As AlleRio.UtType
 	Dim _globalInfo As AlleRio.GlobalInfo
@@ -44,7 +44,7 @@ Partial Module AppGlobals
 	Private WithEvents mfrmAbout As WebLinkDialogs.AboutForm
 	Public WithEvents mfrmReportViewer As OBDEFEN54.frmReportViewer
 	Private WithEvents mfrmDisclaimer As LicenseRenewal.RenewalForm
-	Private WithEvents mfrmAssist As Ae3NalDrSchQucoQWN.MainForm
+	Private WithEvents mfrmAssist As SupportContacts.MainForm
 
 	Dim _lastButtonIndex As Short
 	Dim _dataDirectory As String

@@ -1,4 +1,4 @@
-Namespace Ae3NalDrSchQucoQWN
+Namespace SupportContacts
     Partial Friend Class MainForm
         Inherits System.Windows.Forms.Form
     #Region "Windows Form Designer generated code "

@@ -1,4 +1,4 @@
-Namespace Ae3NalDrSchQucoQWN
+Namespace SupportContacts
     Partial Class MainForm
         Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
 Option Strict Off
 Option Explicit On
-Namespace Ae3NalDrSchQucoQWN
+Namespace SupportContacts
     Partial Friend Class MainForm
     	Inherits System.Windows.Forms.Form
     	''' <summary>

@@ -1,4 +1,4 @@
-Namespace p4baswzsYtCdCelp1k
+Namespace PageSetup
     Friend Class PageSetupForm
     	Inherits System.Windows.Forms.Form
 

@@ -1,4 +1,4 @@
-Namespace p4baswzsYtCdCelp1k
+Namespace PageSetup
     Partial Class PageSetupForm
     #Region "Windows Form Designer generated code "
     	Private components As System.ComponentModel.IContainer
