@@ -29,8 +29,8 @@ Partial Public Class TrDTray
         ' This is a strip BtmWdtM wide, found as the difference of two segment areas, less the
         ' receiving area, then halved.
         If isSFTraysWithMFOr3T Then
-            Return ((_trayFunc.SgmAreaCalc(ArcAngle, CalcDc.BtmEtoWDistM - EnvelopeWdtM + CalcDc.BtmWdtM, (WallDistanceActM - EnvelopeWdtM)) _
-                     - _trayFunc.SgmAreaCalc(ArcAngle, CalcDc.BtmEtoWDistM - EnvelopeWdtM, (WallDistanceActM - EnvelopeWdtM)) - CalcDc.ReceiveAreaM2) / 2)
+            Return ((_trayFunc.SgmAreaCalc(EnvelopeDiaM, CalcDc.BtmEtoWDistM - EnvelopeWdtM + CalcDc.BtmWdtM, (WallDistanceActM - EnvelopeWdtM)) _
+                     - _trayFunc.SgmAreaCalc(EnvelopeDiaM, CalcDc.BtmEtoWDistM - EnvelopeWdtM, (WallDistanceActM - EnvelopeWdtM)) - CalcDc.ReceiveAreaM2) / 2)
         Else
             Return CalcDc.BtmNetAreaM2 / 2
         End If

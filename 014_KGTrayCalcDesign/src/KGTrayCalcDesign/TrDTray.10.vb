@@ -139,7 +139,7 @@ Partial Public Class TrDTray
                 .BtmEfChordLgtFt = (TopWeirLgtIn + BtmEfChordLgtIn) / 12.0
 
                 .SFrReceiveWdtM = CalcDowncomerWidth(FirstDowncomer, SgmNetAreaM2, False)
-                .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(ArcAngle, .TopWdtM - EnvelopeWdtM, WallDistanceM - EnvelopeWdtM) _
+                .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(EnvelopeDiaM, .TopWdtM - EnvelopeWdtM, WallDistanceM - EnvelopeWdtM) _
                                     - SgmAreaFt2 * _unitConverter.M2toFt2CFac
             Else
                 If _applySieveJetFactor = True Then
@@ -187,7 +187,7 @@ Partial Public Class TrDTray
                 End If
                 ' The SFr types already set SetBtmAreaM2 above, so it is not overwritten here.
                 If isSFrType3or4Trays = False And isSFTraysWithMFOr3T = False Then
-                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(ArcAngle, .BtmWdtM - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
+                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(EnvelopeDiaM, .BtmWdtM - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
                 End If
             End If
 #End Region
@@ -281,8 +281,8 @@ Partial Public Class TrDTray
                 If EnvelopeWdtM > 0.0 Then
                     ' Tower area minus the two side segments left outside the bottom width, both
                     ' reduced by the envelope.
-                    .SetBtmAreaM2 = _trayFunc.TowerAreaCalc(ArcAngle, WallDistanceActM - EnvelopeWdtM) _
-                                    - (2 * _trayFunc.SgmAreaCalc(ArcAngle, (ArcAngle - .BtmWdtM) / 2.0, WallDistanceActM - EnvelopeWdtM))
+                    .SetBtmAreaM2 = _trayFunc.TowerAreaCalc(EnvelopeDiaM, WallDistanceActM - EnvelopeWdtM) _
+                                    - (2 * _trayFunc.SgmAreaCalc(EnvelopeDiaM, (EnvelopeDiaM - .BtmWdtM) / 2.0, WallDistanceActM - EnvelopeWdtM))
                 End If
 
                 ' Up to four panels the centre bar comes from SecondPanel, otherwise from
@@ -375,8 +375,8 @@ Partial Public Class TrDTray
                 With ThirdDowncomer
                     ' Area between the two chords at the bottom centre ± half the bottom width,
                     ' both reduced by the envelope.
-                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(ArcAngle, .BtmCtoWDistM - .OffcOffsetToWM + .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM) _
-                                  - _trayFunc.SgmAreaCalc(ArcAngle, .BtmCtoWDistM - .OffcOffsetToWM - .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
+                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(EnvelopeDiaM, .BtmCtoWDistM - .OffcOffsetToWM + .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM) _
+                                  - _trayFunc.SgmAreaCalc(EnvelopeDiaM, .BtmCtoWDistM - .OffcOffsetToWM - .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
                 End With
             End If
 
@@ -480,8 +480,8 @@ Partial Public Class TrDTray
 
             If EnvelopeWdtM > 0.0 Then
                 With ThirdDowncomer2
-                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(ArcAngle, .BtmCtoWDistM - .OffcOffsetToWM + .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM) _
-                                  - _trayFunc.SgmAreaCalc(ArcAngle, .BtmCtoWDistM - .OffcOffsetToWM - .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
+                    .SetBtmAreaM2 = _trayFunc.SgmAreaCalc(EnvelopeDiaM, .BtmCtoWDistM - .OffcOffsetToWM + .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM) _
+                                  - _trayFunc.SgmAreaCalc(EnvelopeDiaM, .BtmCtoWDistM - .OffcOffsetToWM - .BtmWdtM / 2.0 - EnvelopeWdtM, WallDistanceActM - EnvelopeWdtM)
                 End With
             End If
             FourthPanel.DefaultBarWdtIn = DefaultClampingBarWdtIn(False)

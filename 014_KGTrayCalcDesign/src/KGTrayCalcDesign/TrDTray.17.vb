@@ -468,7 +468,7 @@ Partial Public Class TrDTray
             For RowIdx = 1 To RowCount
                 ' The length is halved and measured from the centre line, less the end clearance,
                 ' so each hole beyond the centre counts twice.
-                AvailLength = _trayFunc.SgmLgtCalc(ArcAngle * 1000, RowPos, WallDistanceActM * 1000) / 2 - EndClearance
+                AvailLength = _trayFunc.SgmLgtCalc(EnvelopeDiaM * 1000, RowPos, WallDistanceActM * 1000) / 2 - EndClearance
                 ' Rows alternate. Odd rows have one hole on the centre line plus pairs every
                 ' pitch. Even rows start with a pair at half a pitch.
                 If isOddRow Then

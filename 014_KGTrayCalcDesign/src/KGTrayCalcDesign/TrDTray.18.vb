@@ -769,7 +769,7 @@ ByPassStatement:
                             ' no opening exists. The sub exits before the escape area and
                             ' RefClearanceIn are set.
                             If DcmClearanceM <= 0.0 And Abs(AreaIt) < 0.0001 Then
-                                _isDesignError = False
+                                _isDesignOK = False
                                 _errorMessage = TrayCalcResources.StringTable.ReadString(3353) & .strDCName & TrayCalcResources.StringTable.ReadString(3390)
                                 If lDcmSideLogic = 1 Then
                                     RaiseEvent DesignUpdate()

@@ -187,7 +187,7 @@ Partial Public Class TrDTray
             ' Dual-flow and baffle trays skip downcomer sizing and go straight to hydraulics.
             If Not isDualflowTray And Not isBaffleTray Then
                 Me.CheckDesign(False)    'For Center when>5, to find main Ascending Area
-                If Not _isDesignError Then
+                If Not _isDesignOK Then
                     UpdateZoneLoads()
                     If calOpt = 1 Then RaiseEvent DesignUpdate()
                     Exit Sub
@@ -207,9 +207,9 @@ Partial Public Class TrDTray
                 'Cal (Flow Path L) up Seg then MF or 3TLg
 
                 Call Me.SizeDowncomerArea(FirstDowncomer, calOpt)
-                If isCenterDcm() And _isDesignError Then Call Me.SizeDowncomerArea(CenterDowncomer, calOpt)
+                If isCenterDcm() And _isDesignOK Then Call Me.SizeDowncomerArea(CenterDowncomer, calOpt)
 
-                If _panelCount > 2 And _isDesignError Then
+                If _panelCount > 2 And _isDesignOK Then
                     ' Order matters: the fourth value is copied first, so when both clearances are
                     ' user-set the fourth one wins.
                     If FourthDowncomer.isClearanceF Then ThirdDowncomer.SetClearance = FourthDowncomer.ClearanceM
@@ -241,7 +241,7 @@ Partial Public Class TrDTray
                 End If
 
                 'Cal (Flow Path L) up Seg then MF, 3T, or 4TLg
-                If _panelCount > 4 And _isDesignError Then
+                If _panelCount > 4 And _isDesignOK Then
                     ' Here the order is reversed, so when both are user-set ThirdDowncomer2's
                     ' clearance wins.
                     If ThirdDowncomer2.isClearanceF Then DcmSix.SetClearance = ThirdDowncomer2.ClearanceM
@@ -265,8 +265,8 @@ Partial Public Class TrDTray
                     Me.SizeDowncomerArea(ThirdDowncomer2, calOpt)
                     If Not isSFTraysWithMFOr3T Then Me.SizeDowncomerArea(DcmSix, calOpt)
                 End If
-                If _isDesignError Then Me.CheckDesign(True)  'For Center when >5, to find Descending Area
-                If Not _isDesignError Then
+                If _isDesignOK Then Me.CheckDesign(True)  'For Center when >5, to find Descending Area
+                If Not _isDesignOK Then
                     UpdateZoneLoads()
                     If calOpt = 1 Then RaiseEvent DesignUpdate()
                     Exit Sub

@@ -23,8 +23,8 @@ Partial Public Class TrDTray
                 If Not (isBaffleTray Or isDualflowTray) Then
                     CheckDesign(True)
                     ' For types other than 21, this returns unless CheckDesign leaves
-                    ' _isDesignError set to True.
-                    If (_isDesignError = False) Then Exit Sub
+                    ' _isDesignOK set to True.
+                    If (_isDesignOK = False) Then Exit Sub
                 End If
             Else : Exit Sub
             End If
@@ -234,7 +234,7 @@ Partial Public Class TrDTray
         Zone.PctTNFFlood = 100 * dblC / dblSmallCFlood
 
         ' The separator branch never calls TrayHydrCalc or fills DesignLoad. It marks the
-        ' hydraulics OK and sets isTraySelectOK and _isDesignError to True.
+        ' hydraulics OK and sets isTraySelectOK and _isDesignOK to True.
         If intValveTypeNum = 21 Then
 
             With Zone
@@ -323,7 +323,7 @@ Partial Public Class TrDTray
 
                 .isHydraulicsOK = True
                 isTraySelectOK = True
-                _isDesignError = True
+                _isDesignOK = True
             End With
 
         Else  '(intValveType = 21) then

@@ -160,12 +160,12 @@ Partial Public Class TrDTray
 #End Region ' ***TOWER DIAMETER management functions *** 
 
     ''' <summary>
-    ''' Despite its name this returns a length in metres, the diameter left inside the envelope on
+    ''' A length in metres, the diameter left inside the envelope on
     ''' both sides. Example: 3.0 m tower with 0.05 m envelope gives 2.9.
     ''' </summary>
-    Private ReadOnly Property ArcAngle() As Double
+    Private ReadOnly Property EnvelopeDiaM() As Double
         Get
-            ArcAngle = TwrDiaM - 2 * EnvelopeWdtM ' precalculate diameter inside envelope
+            EnvelopeDiaM = TwrDiaM - 2 * EnvelopeWdtM ' precalculate diameter inside envelope
         End Get
     End Property
 

@@ -465,21 +465,21 @@ Partial Public Class TrDTray
         ' With no spacing set, the weir checks are skipped and only the missing spacing is
         ' reported.
         If zone.SpacingIn = 0 Then
-            _isDesignError = False
+            _isDesignOK = False
             strDesignMsg = TrayCalcResources.StringTable.ReadString(3844) & zoneName
         Else
             ' A weir as tall as the spacing fails. Each later failing check overwrites the
             ' message, so the last one that fails is what gets reported.
             If FirstDowncomer.WeirHtIn >= zone.SpacingIn Then
-                _isDesignError = False
+                _isDesignOK = False
                 strDesignMsg = zoneName & TrayCalcResources.StringTable.ReadString(3909)
             End If
             If isCenterDcm() And CenterDowncomer.WeirHtIn >= zone.SpacingIn Then
-                _isDesignError = False
+                _isDesignOK = False
                 strDesignMsg = zoneName & TrayCalcResources.StringTable.ReadString(3982)
             End If
             If _panelCount > 2 And ThirdDowncomer.WeirHtIn >= zone.SpacingIn Then
-                _isDesignError = False
+                _isDesignOK = False
                 strDesignMsg = zoneName & TrayCalcResources.StringTable.ReadString(4059)
             End If
         End If

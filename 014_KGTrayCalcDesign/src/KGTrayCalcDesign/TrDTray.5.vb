@@ -15,7 +15,7 @@ Partial Public Class TrDTray
 #Region "OPEN AREA"
     Public Property OpenAreaM2() As Double
         Get
-            If isCompetitorDesign Then Return CompValveMass * intCompUnits
+            If isCompetitorDesign Then Return CompValveOpenArea * intCompUnits
             ' A stored open area wins only for tray types whose open area is not derived from
             ' their own geometry. It is already in internal units, so it is returned without
             ' conversion.

@@ -488,137 +488,137 @@ Partial Public Class TrDTray
         End Get
     End Property
 
-    Private ReadOnly Property CompValveMass() As Double
+    Private ReadOnly Property CompValveOpenArea() As Double
         Get
-            Dim dblMass As Double
+            Dim dblArea As Double
             ' Select Case on a Double matches only exact values, so _compHoleDia and LegLgtComp
-            ' must equal these literals exactly or the Case Else mass is used.
+            ' must equal these literals exactly or the Case Else area is used.
             Select Case intCompValveTypeNum
                 Case 50
                     Select Case _compHoleDia
                         Case 0.3125
-                            dblMass = 455.69
+                            dblArea = 455.69
                         Case 0.33125
-                            dblMass = 494.07
+                            dblArea = 494.07
                         Case 0.3543
-                            dblMass = 542.95
+                            dblArea = 542.95
                         Case Else
-                            dblMass = 336.81
+                            dblArea = 336.81
                     End Select
                 Case 51
                     Select Case _compHoleDia
                         Case 0.3125
-                            dblMass = 576.66
+                            dblArea = 576.66
                         Case 0.33125
-                            dblMass = 622.29
+                            dblArea = 622.29
                         Case 0.3543
-                            dblMass = 680.1
+                            dblArea = 680.1
                         Case 0.375
-                            dblMass = 733.62
+                            dblArea = 733.62
                         Case 0.4375
-                            dblMass = 904.45
+                            dblArea = 904.45
                         Case 0.5
-                            dblMass = 1089.16
+                            dblArea = 1089.16
                         Case Else
-                            dblMass = 433.58
+                            dblArea = 433.58
                     End Select
                 Case 52
                     Select Case _compHoleDia
                         Case 0.3125
-                            dblMass = 1637.14
+                            dblArea = 1637.14
                         Case 0.33125
-                            dblMass = 1746.4
+                            dblArea = 1746.4
                         Case 0.3543
-                            dblMass = 1882.43
+                            dblArea = 1882.43
                         Case 0.375
-                            dblMass = 2006.2
+                            dblArea = 2006.2
                         Case 0.4375
-                            dblMass = 2389.13
+                            dblArea = 2389.13
                         Case 0.5
-                            dblMass = 2785.93
+                            dblArea = 2785.93
                         Case Else
-                            dblMass = 1281.97
+                            dblArea = 1281.97
                     End Select
                 Case 53
                     Select Case intTrayThkGaComp
                         Case 14
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 959.78
+                                    dblArea = 959.78
                                 Case 0.4375
-                                    dblMass = 1144.18
+                                    dblArea = 1144.18
                                 Case 0.5
-                                    dblMass = 1328.58
+                                    dblArea = 1328.58
                                 Case Else
-                                    dblMass = 775.38
+                                    dblArea = 775.38
                             End Select
                         Case 12
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 871.57
+                                    dblArea = 871.57
                                 Case 0.4375
-                                    dblMass = 1055.97
+                                    dblArea = 1055.97
                                 Case 0.5
-                                    dblMass = 1240.37
+                                    dblArea = 1240.37
                                 Case Else
-                                    dblMass = 687.16
+                                    dblArea = 687.16
                             End Select
                         Case 20
                             ' Gauges 20 to 35 match LegLgtComp against 9.5, 11.1 and 12.7 rather
                             ' than the 0.375, 0.4375 and 0.5 used for the other gauges.
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 948.48
+                                    dblArea = 948.48
                                 Case 11.1
-                                    dblMass = 1133.0#
+                                    dblArea = 1133.0#
                                 Case 12.7
-                                    dblMass = 1317.52
+                                    dblArea = 1317.52
                                 Case Else
-                                    dblMass = 763.95
+                                    dblArea = 763.95
                             End Select
                         Case 25
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 890.36
+                                    dblArea = 890.36
                                 Case 11.1
-                                    dblMass = 1074.88
+                                    dblArea = 1074.88
                                 Case 12.7
-                                    dblMass = 1259.41
+                                    dblArea = 1259.41
                                 Case Else
-                                    dblMass = 705.84
+                                    dblArea = 705.84
                             End Select
                         Case 30
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 832.24
+                                    dblArea = 832.24
                                 Case 11.1
-                                    dblMass = 1016.77
+                                    dblArea = 1016.77
                                 Case 12.7
-                                    dblMass = 1201.29
+                                    dblArea = 1201.29
                                 Case Else
-                                    dblMass = 647.72
+                                    dblArea = 647.72
                             End Select
                         Case 35
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 774.12
+                                    dblArea = 774.12
                                 Case 11.1
-                                    dblMass = 958.65
+                                    dblArea = 958.65
                                 Case 12.7
-                                    dblMass = 1143.17
+                                    dblArea = 1143.17
                                 Case Else
-                                    dblMass = 589.6
+                                    dblArea = 589.6
                             End Select
                         Case Else
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 783.34
+                                    dblArea = 783.34
                                 Case 0.4375
-                                    dblMass = 967.75
+                                    dblArea = 967.75
                                 Case 0.5
-                                    dblMass = 1152.15
+                                    dblArea = 1152.15
                                 Case Else
-                                    dblMass = 598.94
+                                    dblArea = 598.94
                             End Select
                     End Select
                 Case 54
@@ -626,89 +626,89 @@ Partial Public Class TrDTray
                         Case 14
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 2009.13
+                                    dblArea = 2009.13
                                 Case 0.4375
-                                    dblMass = 2395.14
+                                    dblArea = 2395.14
                                 Case 0.5
-                                    dblMass = 2781.16
+                                    dblArea = 2781.16
                                 Case Else
-                                    dblMass = 1623.11
+                                    dblArea = 1623.11
                             End Select
                         Case 12
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 1824.47
+                                    dblArea = 1824.47
                                 Case 0.4375
-                                    dblMass = 2210.49
+                                    dblArea = 2210.49
                                 Case 0.5
-                                    dblMass = 2596.5
+                                    dblArea = 2596.5
                                 Case Else
-                                    dblMass = 1438.46
+                                    dblArea = 1438.46
                             End Select
                         Case 20
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 1984.4
+                                    dblArea = 1984.4
                                 Case 11.1
-                                    dblMass = 2370.93
+                                    dblArea = 2370.93
                                 Case 12.7
-                                    dblMass = 2757.07
+                                    dblArea = 2757.07
                                 Case Else
-                                    dblMass = 1598.66
+                                    dblArea = 1598.66
                             End Select
                         Case 25
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 1863.18
+                                    dblArea = 1863.18
                                 Case 11.1
-                                    dblMass = 2249.32
+                                    dblArea = 2249.32
                                 Case 12.7
-                                    dblMass = 2635.45
+                                    dblArea = 2635.45
                                 Case Else
-                                    dblMass = 1477.04
+                                    dblArea = 1477.04
                             End Select
                         Case 30
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 1741.56
+                                    dblArea = 1741.56
                                 Case 11.1
-                                    dblMass = 2127.7
+                                    dblArea = 2127.7
                                 Case 12.7
-                                    dblMass = 2513.83
+                                    dblArea = 2513.83
                                 Case Else
-                                    dblMass = 1355.43
+                                    dblArea = 1355.43
                             End Select
                         Case 35
                             Select Case LegLgtComp
                                 Case 9.5
-                                    dblMass = 1619.95
+                                    dblArea = 1619.95
                                 Case 11.1
-                                    dblMass = 2006.08
+                                    dblArea = 2006.08
                                 Case 12.7
-                                    dblMass = 2392.22
+                                    dblArea = 2392.22
                                 Case Else
-                                    dblMass = 1233.81
+                                    dblArea = 1233.81
                             End Select
                         Case Else
                             Select Case LegLgtComp
                                 Case 0.375
-                                    dblMass = 1639.79
+                                    dblArea = 1639.79
                                 Case 0.4375
-                                    dblMass = 2025.81
+                                    dblArea = 2025.81
                                 Case 0.5
-                                    dblMass = 2411.83
+                                    dblArea = 2411.83
                                 Case Else
-                                    dblMass = 1253.78
+                                    dblArea = 1253.78
                             End Select
                     End Select
                 Case Else
-                    ' Unknown competitor types get a small nonzero mass, which becomes 1E-09 after
+                    ' Unknown competitor types get a small nonzero area, which becomes 1E-09 after
                     ' scaling.
-                    dblMass = 0.001
+                    dblArea = 0.001
             End Select
             ' Table values are scaled by 1E-6. For example, type 50 with a 0.3125 hole gives
             ' 455.69 * 0.000001 = 0.00045569.
-            CompValveMass = dblMass * 0.000001
+            CompValveOpenArea = dblArea * 0.000001
         End Get
     End Property
 

@@ -546,7 +546,7 @@ Partial Public Class TrDTray
       If isBaffleTray Or isDualflowTray Then
         isEscAreaOK = True
       Else
-        isEscAreaOK = _isDesignError
+        isEscAreaOK = _isDesignOK
       End If
     End Get
   End Property

@@ -291,7 +291,7 @@ Private _pressureDropTr123 As KGTrayCalcPDrop.PDrTR123
     Private _isCalcValid As Boolean
     Private _flag36 As Boolean
     Private _allUnitsDensOK As Boolean
-    Private _isDesignError As Boolean
+    Private _isDesignOK As Boolean
     Private _isDesignValid As Boolean
     Private _text2 As String
     Private _errorMessage As String

@@ -574,9 +574,9 @@ Partial Public Class TrDTray
                 ' Trays flagged isSFTraysWithMF measure the gap from the bottom width and all
                 ' others from the top width; in both cases the envelope width is subtracted first.
                 If FirstDowncomer.isSFTraysWithMF Then
-                    FirstDowncomer.SetGapLgtM = _trayFunc.ArcLgtCalc(ArcAngle, FirstDowncomer.BtmWdtM - EnvelopeWdtM, WallDistanceActM)
+                    FirstDowncomer.SetGapLgtM = _trayFunc.ArcLgtCalc(EnvelopeDiaM, FirstDowncomer.BtmWdtM - EnvelopeWdtM, WallDistanceActM)
                 Else
-                    FirstDowncomer.SetGapLgtM = _trayFunc.ArcLgtCalc(ArcAngle, FirstDowncomer.TopWdtM - EnvelopeWdtM, WallDistanceActM)
+                    FirstDowncomer.SetGapLgtM = _trayFunc.ArcLgtCalc(EnvelopeDiaM, FirstDowncomer.TopWdtM - EnvelopeWdtM, WallDistanceActM)
                 End If
                 ' set Bubble PromotersType
                 If (isSFrType3or4Trays Or DcmSide.isSFTrays3T Or DcmSide.isSFTraysWithMF) AndAlso (_isBubbleSetLocked = False) Then
