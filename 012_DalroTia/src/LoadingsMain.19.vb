@@ -359,7 +359,7 @@ Partial Public Class LoadingsMain
                 ' The new spacing goes to the loading object. All five metric spacings are
                 ' then copied into both trays before they recalculate.
                 Case 5 To 9
-                    If TraySpacing(Index - 5) <> entry Then 'Fix for Issue 97974
+                    If TraySpacing(Index - 5) <> entry Then
                         mLoading.TraySpacing(Index - 5) = entry
                         .Load1.SpacingM = TraySpacingM(0)
                         .Load2.SpacingM = TraySpacingM(1)
@@ -890,7 +890,7 @@ Partial Public Class LoadingsMain
                     .isCalculationNeed = True
                     .isAutomaticSelection = True
                     .isSelectedDesignZoneF = False
-                    .isManualSetting = False    ' Fix for Issue 74868
+                    .isManualSetting = False
                     isMin = CalculateLimitsForAll(MaxJF, MaxDF, intMaxJetFloodIndex, intMaxDcmFloodIndex) Or MaxDF = 0
                     If MaxJF = 0 Or MaxDF = 0 Then
                         rl = 1000 + value 'This is done to hit the extreme using Newton method
