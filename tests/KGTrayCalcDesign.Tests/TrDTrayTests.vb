@@ -159,4 +159,25 @@ Public Class TrDTrayTests
         Assert.False(z.isPctDcmFldOK)
     End Sub
 
+    ' Heavy valves set on a one-pass valve tray (type 1) stay on its panel through the rating.
+    <Fact>
+    Public Sub HeaviesStayThroughTheRating()
+        Dim t As TrDTray = NewTray(1.8, 1, 0.3, 20000, 30000)
+        t.intValveTypeNum = 1
+        t.isHeaviesSet = True
+        t.FirstPanel.pctHeavysSet = 50
+        Rate(t)
+        Assert.Equal(50.0, t.FirstPanel.pctHeavys)
+    End Sub
+
+    ' The choke-flood check of a zone reports the downcomers' choke results, not their aerated ones.
+    <Fact>
+    Public Sub ChokeFloodCheckReadsTheChokeResults()
+        Dim z As New TrDZone()
+        z.intPasses = 1
+        z.DcmSide.isDcmAerFloodSFOK = True
+        z.DcmSide.isDcmChokeFloodSFOK = False
+        Assert.False(z.isDcmChokeFloodSFOK)
+    End Sub
+
 End Class

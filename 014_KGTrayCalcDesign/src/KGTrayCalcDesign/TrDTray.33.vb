@@ -936,7 +936,7 @@ Partial Public Class TrDTray
 
     Public Property isHeavies() As Boolean
         Get
-            Return _isHeavies
+            Return bisHeaviesSet
         End Get
         Set(ByVal value As Boolean)
             ' Stores through isHeaviesSet, then recalculates the geometry.

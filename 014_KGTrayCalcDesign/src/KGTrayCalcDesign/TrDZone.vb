@@ -238,15 +238,15 @@ Partial Public Class TrDZone
 
     Public ReadOnly Property isDcmChokeFloodSFOK() As Boolean
         Get
-            isDcmChokeFloodSFOK = _dcm1Res.isDcmAerFloodSFOK
+            isDcmChokeFloodSFOK = _dcm1Res.isDcmChokeFloodSFOK
             If intPasses = 2 Or intPasses = 4 Or intPasses = 6 Then
-                If Not _dcm3Res.isDcmAerFloodSFOK Then isDcmChokeFloodSFOK = False
+                If Not _dcm3Res.isDcmChokeFloodSFOK Then isDcmChokeFloodSFOK = False
             End If
             If intPasses > 2 Then
-                If Not _dcm2Res.isDcmAerFloodSFOK Then isDcmChokeFloodSFOK = False
+                If Not _dcm2Res.isDcmChokeFloodSFOK Then isDcmChokeFloodSFOK = False
             End If
             If intPasses > 4 Then
-                If Not _dcmDefaultRes.isDcmAerFloodSFOK Then isDcmChokeFloodSFOK = False
+                If Not _dcmDefaultRes.isDcmChokeFloodSFOK Then isDcmChokeFloodSFOK = False
             End If
 
         End Get
