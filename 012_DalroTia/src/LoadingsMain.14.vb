@@ -319,7 +319,7 @@ Partial Public Class LoadingsMain
                         Case 13
                         Case 15
                     End Select
-                Else 'Sets 12 ga as default
+                Else 'Sets 14 ga, the tray's default gauge
                     .cboTrayThk.SelectedIndex = 3 + intStartCtr
                 End If
             End If
@@ -709,8 +709,8 @@ Partial Public Class LoadingsMain
         With mfrmTrayDetails
             If isHeavies Then
                 .chkHeavy.Text = "Yes"
-                ' Turning heavies on sets 50% on all four panels. The on/off test reads panel
-                ' A only.
+                ' Turning heavies on sets 50% on all four panels, and turning them off sets 0%.
+                ' The on/off test reads panel A only.
                 If TrayStd.FirstPanel.pctHeavys <> 50 Then
                     TrayStd.isHeaviesSet = True
                     TrayStd.FirstPanel.pctHeavysSet = 50
@@ -731,6 +731,9 @@ Partial Public Class LoadingsMain
                 If TrayStd.FirstPanel.pctHeavys <> 0 Then
                     TrayStd.isHeaviesSet = False
                     TrayStd.FirstPanel.pctHeavys = 0
+                    TrayStd.SecondPanel.pctHeavysSet = 0
+                    TrayStd.ThirdPanel.pctHeavysSet = 0
+                    TrayStd.FourthPanel.pctHeavysSet = 0
                     SetHvyValveField()
                     If isUsersInput Then
                         isTrayDesignChange = True

@@ -128,4 +128,18 @@ Public Class LoadingsTests
         Assert.Equal(2, CType(Member(lm, "mfrmTrayDesign"), EvviVio.frmTrayDesign).cboTrayType.Items.Count)
     End Sub
 
+    ' Heavy valves on a valve tray (type 1), checked and then unchecked on the tray details form:
+    ' no panel keeps heavy valves.
+    <Fact>
+    Public Sub HeaviesOffClearsEveryPanel()
+        Dim lm As LoadingsMain = NewCase()
+        Member(lm, "TrayStd").intValveTypeNum = 1
+        CType(Member(Member(lm, "mfrmLoadings"), "mnuWindowTrayDesign"), MenuItem).PerformClick()
+        CType(Member(lm, "mfrmTrayDesign"), EvviVio.frmTrayDesign).cmdTrayDet.PerformClick()
+        Dim details As EvviVio.frmTrayDetails = CType(Member(lm, "mfrmTrayDetails"), EvviVio.frmTrayDetails)
+        details.chkHeavy.CheckState = CheckState.Checked
+        details.chkHeavy.CheckState = CheckState.Unchecked
+        Assert.Equal(0.0, Member(lm, "TrayStd").SecondPanel.pctHeavys)
+    End Sub
+
 End Class
