@@ -226,18 +226,19 @@ Public Class StartTests
     End Sub
 
     ' Each case file gets only its own created date: a file missing a tag does not take it from
-    ' the file read before it.
+    ' the file read before it. An old modified date written mm/dd/yy (NCDX) keeps its year, 1996.
     <Fact>
-    Public Sub CreatedDateIsEachFilesOwn()
+    Public Sub CaseFileDatesAreEachFilesOwn()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "obdefen-dates")
         IO.Directory.CreateDirectory(folder)
-        IO.File.WriteAllLines(IO.Path.Combine(folder, "A.kgt"), {"NMPX = A", "NCDY = 2001", "NCDM = 5"})
+        IO.File.WriteAllLines(IO.Path.Combine(folder, "A.kgt"), {"NMPX = A", "NCDY = 2001", "NCDM = 5", "NCDX = 03/15/96"})
         IO.File.WriteAllLines(IO.Path.Combine(folder, "B.kgt"), {"NMPX = B", "NCDY = 2003", "NCDD = 7"})
         Dim args() As Object = {folder, New AlleRio.clsQinfo, 0S}
         Run(Nothing, Main, "LoadAllQuotes", args)
         Dim quotes As AlleRio.clsQinfo = CType(args(1), AlleRio.clsQinfo)
         For i As Short = 0 To 1S
             If quotes.TxFileName(i) = "A.kgt" Then Assert.NotEqual(7S, quotes.DayCreated(i)) Else Assert.NotEqual(5S, quotes.MonthCreated(i))
+            If quotes.TxFileName(i) = "A.kgt" Then Assert.Equal(1996S, quotes.YearModified(i))
         Next
         IO.Directory.Delete(folder, True)
     End Sub

@@ -196,9 +196,10 @@ Partial Module ObdeFenMain
             ' and keeps "3".
             If Right(strMM, 1) = "/" Then strMM = Left(strMM, 1)
 
-            ' The year is the last four of the first ten characters, so a four-digit year is
-            ' expected. "12/05/1995" gives "1995".
+            ' The year is the last four of the first ten characters: "12/05/1995" gives "1995".
+            ' A two-digit year leaves a slash in them, as "5/96" from "03/15/96", and gives 1996.
             strYY = Right(Left(strDate, 10), 4)
+            If InStr(strYY, "/") > 0 Then strYY = "19" & Mid(strYY, InStrRev(strYY, "/") + 1)
 
             ' Val reads only the leading digits. Since no month is above 12, a value above 12 here
             ' can only be a day.
