@@ -190,10 +190,8 @@ lTheEnd:
 
     ''' <summary>
     ''' Straight piece at a transition from the previous diameter. It is 0 unless the method is MA.
-    ''' The diameter arrives as a Short, so a fractional size is rounded to a whole number first,
-    ''' with halves rounded to even: 2.5 gives 2 and 1.5 gives 2.
     ''' </summary>
-    Public ReadOnly Property LengthOfTransitionPrevForDPCalcIn(ByVal intDIndex As Short, ByVal mPrevDiaIn As Short, ByVal strTransMethod As String) As Double ' DP ONLY
+    Public ReadOnly Property LengthOfTransitionPrevForDPCalcIn(ByVal intDIndex As Short, ByVal mPrevDiaIn As Double, ByVal strTransMethod As String) As Double ' DP ONLY
         Get
             Dim mPipeODRad As Double
             Dim mMinLgt1 As Double
@@ -234,9 +232,8 @@ lTheEnd:
 
     ''' <summary>
     ''' Straight piece at a transition to the next diameter. It is 0 unless the method is MA or TO.
-    ''' The diameter is also taken as a Short, so fractional sizes are rounded the same way.
     ''' </summary>
-    Public ReadOnly Property LengthOfTransitionNextForDPCalcIn(ByVal intDIndex As Short, ByVal mNextDiaIn As Short, ByVal strTransMethod As String) As Double ' DP ONLY
+    Public ReadOnly Property LengthOfTransitionNextForDPCalcIn(ByVal intDIndex As Short, ByVal mNextDiaIn As Double, ByVal strTransMethod As String) As Double ' DP ONLY
         Get
             Dim mPipeODRad As Double
             Dim mMinLgt As Double  ' NOTE: This is dimension to the end - not where it enters the header

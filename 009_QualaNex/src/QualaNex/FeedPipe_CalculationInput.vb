@@ -99,14 +99,12 @@ Partial Public Class FeedPipe
                     End If
                 ElseIf _pipes(intDIndex).DowntubesNominalDiaIn(0) > 0 Then                'Inherit Split1
                     ' For splits 1 and 2, "3 - intSplitIndex" picks the other split (1 gives 2, 2
-                    ' gives 1). This read also copies the source split's entered flag onto this
-                    ' split. If neither split 0 nor the other split holds a positive value, no
-                    ' branch assigns, and the getter returns 0, the Double default.
+                    ' gives 1). The read leaves this split's entered flag as it is, so later reads
+                    ' still follow the source split. If neither split 0 nor the other split holds a
+                    ' positive value, no branch assigns, and the getter returns 0, the Double default.
                     DowntubesNominalDiaIn = _pipes(intDIndex).DowntubesNominalDiaIn(0)
-                    isDowntubesNominalDiaF(intDIndex, intSplitIndex) = isDowntubesNominalDiaF(intDIndex, 0)
                 ElseIf _pipes(intDIndex).DowntubesNominalDiaIn(3 - intSplitIndex) > 0 Then
                     DowntubesNominalDiaIn = _pipes(intDIndex).DowntubesNominalDiaIn(3 - intSplitIndex)
-                    isDowntubesNominalDiaF(intDIndex, intSplitIndex) = isDowntubesNominalDiaF(intDIndex, 3 - intSplitIndex)
                 End If
             Else
                 Return 0

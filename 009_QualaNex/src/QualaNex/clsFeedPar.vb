@@ -446,13 +446,12 @@ Partial Public Class clsFeedPar
         End Get
 
         Set(ByVal Value As Double)
-            ' This writes the stored area field directly and leaves TwrAreaSet unchanged.
-            ' TwrAreaM2 returns the stored value only once TwrAreaSet is true; until then it keeps
-            ' returning the area computed from the diameter. A value of zero or less leaves
-            ' TwrAreaF as it was.
+            ' This writes the stored area field directly. A positive value marks it entered and
+            ' set, so TwrAreaM2 returns it instead of the area computed from the diameter. A value
+            ' of zero or less leaves both flags as they were.
             With tmplFeedPar(intIndex)
                 .TwrAreaM2 = Value * clsUC.AreaConversionFactor
-                If Value > 0 Then .TwrAreaF = True
+                If Value > 0 Then .TwrAreaF = True : .TwrAreaSet = True
             End With
             RaiseEvent UpdateAndCalculate(intIndex)
         End Set
